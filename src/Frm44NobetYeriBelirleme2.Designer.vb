@@ -1,0 +1,62 @@
+Partial Class Frm44NöbetYeriBelirleme2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ımageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents BtnYukariPZT As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents BtnYukariCMT As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiCMT As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariCUM As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiCUM As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariPER As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiPER As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariCAR As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiCAR As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariSAL As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiSAL As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariPAZ As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiPAZ As System.Windows.Forms.Button
+    Friend WithEvents BtnEkdersAktar As System.Windows.Forms.Button
+    Friend WithEvents BtnYazdırTümHaftalar As System.Windows.Forms.Button
+    Friend WithEvents BtnYazdirTekTablo As System.Windows.Forms.Button
+    Friend WithEvents GridNöbetTablosu As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents GBoxMüdYrd As System.Windows.Forms.GroupBox
+    Friend WithEvents GridMüdYrd As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents GridNöbetciMüdYrd As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents MenuMüdYrd As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuDegistir As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSil As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnMüdYrdYerleştir As System.Windows.Forms.Button
+    Friend WithEvents BtnSilMüdYrd As System.Windows.Forms.Button
+    Friend WithEvents GridTarihler As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents BtnYazdirNöbetDefteri As System.Windows.Forms.Button
+
+End Class
