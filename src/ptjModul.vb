@@ -480,23 +480,19 @@ Module ptjModul
         Dim Sorgu1 As String
         Sorgu1 = "Select * from GörevParametreleri"
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs.EOF And rs.EOF Then
-
-        Else
-            rs.MoveFirst()
-            Do While Not rs.EOF
-                If rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN" Then Exit Do
-                rs.MoveNext()
-            Loop
-            ' Exit Do leaves the cursor on the matching row, so reaching EOF means no row matched.
-            If rs.EOF Then
-                rs.AddNew()
-                rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN"
-                ' maaş is a Text column, like every column added by KolonKontrolEt_Ekle, so the
-                ' default is stored as the string "30".
-                rs.Fields("maaş").Value = "30"
-                rs.Update()
-            End If
+        If Not rs.EOF Then rs.MoveFirst()
+        Do While Not rs.EOF
+            If rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN" Then Exit Do
+            rs.MoveNext()
+        Loop
+        ' Exit Do leaves the cursor on the matching row, so reaching EOF means no row matched.
+        If rs.EOF Then
+            rs.AddNew()
+            rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN"
+            ' maaş is a Text column, like every column added by KolonKontrolEt_Ekle, so the
+            ' default is stored as the string "30".
+            rs.Fields("maaş").Value = "30"
+            rs.Update()
         End If
         rs.Close()
         rs = Nothing
@@ -524,20 +520,16 @@ Module ptjModul
         Dim Sorgu1 As String
         Sorgu1 = "Select * from GörevParametreleri"
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs.EOF And rs.EOF Then
-
-        Else
-            rs.MoveFirst()
-            Do While Not rs.EOF
-                If rs.Fields("personel").Value = "UZMAN" Then Exit Do
-                rs.MoveNext()
-            Loop
-            If rs.EOF Then
-                rs.AddNew()
-                rs.Fields("personel").Value = "UZMAN"
-                rs.Fields("maaş").Value = "40"
-                rs.Update()
-            End If
+        If Not rs.EOF Then rs.MoveFirst()
+        Do While Not rs.EOF
+            If rs.Fields("personel").Value = "UZMAN" Then Exit Do
+            rs.MoveNext()
+        Loop
+        If rs.EOF Then
+            rs.AddNew()
+            rs.Fields("personel").Value = "UZMAN"
+            rs.Fields("maaş").Value = "40"
+            rs.Update()
         End If
         rs.Close()
         rs = Nothing
@@ -548,20 +540,16 @@ Module ptjModul
         Dim Sorgu1 As String
         Sorgu1 = "Select * from GörevParametreleri"
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs.EOF And rs.EOF Then
-
-        Else
-            rs.MoveFirst()
-            Do While Not rs.EOF
-                If rs.Fields("personel").Value = "USTA ÖĞRETİCİ" Then Exit Do
-                rs.MoveNext()
-            Loop
-            If rs.EOF Then
-                rs.AddNew()
-                rs.Fields("personel").Value = "USTA ÖĞRETİCİ"
-                rs.Fields("maaş").Value = "40"
-                rs.Update()
-            End If
+        If Not rs.EOF Then rs.MoveFirst()
+        Do While Not rs.EOF
+            If rs.Fields("personel").Value = "USTA ÖĞRETİCİ" Then Exit Do
+            rs.MoveNext()
+        Loop
+        If rs.EOF Then
+            rs.AddNew()
+            rs.Fields("personel").Value = "USTA ÖĞRETİCİ"
+            rs.Fields("maaş").Value = "40"
+            rs.Update()
         End If
         rs.Close()
         rs = Nothing
@@ -572,20 +560,16 @@ Module ptjModul
         Dim Sorgu1 As String
         Sorgu1 = "Select * from GörevParametreleri"
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs.EOF And rs.EOF Then
-
-        Else
-            rs.MoveFirst()
-            Do While Not rs.EOF
-                If rs.Fields("personel").Value = "USTA ÖĞRETİCİ - EMEKLİ" Then Exit Do
-                rs.MoveNext()
-            Loop
-            If rs.EOF Then
-                rs.AddNew()
-                rs.Fields("personel").Value = "USTA ÖĞRETİCİ - EMEKLİ"
-                rs.Fields("maaş").Value = "40"
-                rs.Update()
-            End If
+        If Not rs.EOF Then rs.MoveFirst()
+        Do While Not rs.EOF
+            If rs.Fields("personel").Value = "USTA ÖĞRETİCİ - EMEKLİ" Then Exit Do
+            rs.MoveNext()
+        Loop
+        If rs.EOF Then
+            rs.AddNew()
+            rs.Fields("personel").Value = "USTA ÖĞRETİCİ - EMEKLİ"
+            rs.Fields("maaş").Value = "40"
+            rs.Update()
         End If
         rs.Close()
         rs = Nothing
@@ -596,20 +580,16 @@ Module ptjModul
         Dim Sorgu1 As String
         Sorgu1 = "Select * from GörevParametreleri"
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs.EOF And rs.EOF Then
-
-        Else
-            rs.MoveFirst()
-            Do While Not rs.EOF
-                If rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN - EMEKLİ" Then Exit Do
-                rs.MoveNext()
-            Loop
-            If rs.EOF Then
-                rs.AddNew()
-                rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN - EMEKLİ"
-                rs.Fields("maaş").Value = "30"
-                rs.Update()
-            End If
+        If Not rs.EOF Then rs.MoveFirst()
+        Do While Not rs.EOF
+            If rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN - EMEKLİ" Then Exit Do
+            rs.MoveNext()
+        Loop
+        If rs.EOF Then
+            rs.AddNew()
+            rs.Fields("personel").Value = "ÜCRETLİ ÖĞRETMEN - EMEKLİ"
+            rs.Fields("maaş").Value = "30"
+            rs.Update()
         End If
         rs.Close()
         rs = Nothing
