@@ -360,6 +360,7 @@ Public Class Frm44NöbetYeriBelirleme
 
                     ÖgretmenNöbetDegistir(NbtÖgrt, "", "", "", "")
                     .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = ""
+                    .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Style.BackColor = Color.Empty
                 End If
                 ' This also runs after the "X" warning, which saves the grid unchanged.
                 Kaydet()
@@ -374,6 +375,7 @@ Public Class Frm44NöbetYeriBelirleme
                     ' Only the first occurrence found is cleared.
                     If .Rows(sütunbul).Cells(sütun).Value = ÖgrtAd Then
                         .Rows(sütunbul).Cells(sütun).Value = ""
+                        .Rows(sütunbul).Cells(sütun).Style.BackColor = Color.Empty
                         Exit Sub
                     End If
                 Next
@@ -432,12 +434,13 @@ Public Class Frm44NöbetYeriBelirleme
             NbtGünü = .Rows(.CurrentCell.RowIndex).Cells(3).Value
             NbtYeri = .Rows(.CurrentCell.RowIndex).Cells(4).Value
             NbtDrum = .Rows(.CurrentCell.RowIndex).Cells(5).Value
+            NbtYerKodu = .Rows(.CurrentCell.RowIndex).Cells(6).Value
 
             LBLsecilenÖgrt.Text = NbtÖgrt
             LBLsecilenGün.Text = NbtGünü
             LBLsecilenYer.Text = NbtYeri
             LBLsecilenDurum.Text = NbtDrum
-
+            LBLsecilenYerKodu.Text = NbtYerKodu
 
             TabloÖgretmenSec(NbtÖgrt)
         End With
@@ -605,6 +608,10 @@ Public Class Frm44NöbetYeriBelirleme
             SabitiKaldirToolStripMenuItem.Visible = False
 
             With GridNöbetYerleri
+                If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+                ' The pin and unpin handlers act on CurrentCell, so it is moved to the
+                ' clicked cell first.
+                .CurrentCell = .Rows(e.RowIndex).Cells(e.ColumnIndex)
                 If .CurrentCell.ColumnIndex > 2 Then
                     If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "X" Then Exit Sub
 
@@ -627,10 +634,6 @@ Public Class Frm44NöbetYeriBelirleme
                         ' run before the menu opens.
                         Application.DoEvents()
 
-
-                        ' The pin and unpin handlers act on CurrentCell, so it is moved to the
-                        ' clicked cell before the menu opens.
-                        GridNöbetYerleri.CurrentCell = GridNöbetYerleri.Rows(e.RowIndex).Cells(e.ColumnIndex)
                         If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Style.BackColor = Color.LightCoral Then
                             SabitiKaldirToolStripMenuItem.Visible = True
                         Else
