@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 
 ''' <summary>
 ''' Duty posts (Frm44NöbetYeriBelirleme) and the deputy duty table (Frm44NöbMüdYrd2), opened from the
@@ -44,56 +43,6 @@ Public Class NöbetYeriTests
         Application.DoEvents()
         Kapat()
     End Sub
-
-    ' Raises a grid event the way the grid does on a mouse action (protected On... method).
-    Private Sub Olay(grid As DataGridView, ad As String, e As EventArgs)
-        GetType(DataGridView).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(grid, {e})
-        Application.DoEvents()
-    End Sub
-
-    ' A left click makes the cell current and raises CellClick.
-    Private Sub Tıkla(grid As DataGridView, satır As Integer, sütun As Integer)
-        grid.CurrentCell = grid.Rows(satır).Cells(sütun)
-        Olay(grid, "OnCellClick", New DataGridViewCellEventArgs(sütun, satır))
-    End Sub
-
-    Private Sub ÇiftTıkla(grid As DataGridView, satır As Integer, sütun As Integer)
-        Tıkla(grid, satır, sütun)
-        Olay(grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(sütun, satır))
-    End Sub
-
-    ' A right click does not move the current cell; the handler is given the clicked cell.
-    Private Sub SağTıkla(grid As DataGridView, satır As Integer, sütun As Integer)
-        Olay(grid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(sütun, satır, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
-    End Sub
-
-    ' Runs the action while a timer closes every message box it opens; returns their captions.
-    Private Function Uyarılar(iş As Action) As List(Of String)
-        Dim başlıklar As New List(Of String)
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                   başlıklar.Add(m.Text)
-                                   m.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            iş()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        Return başlıklar
-    End Function
-
-    Private Function Satır(grid As DataGridView, hücre As Integer, değer As String) As Integer
-        Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(hücre).Value & "" = değer).Index
-    End Function
-
-    Private Function Sütun(grid As DataGridView, başlık As String) As Integer
-        Return grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.HeaderText = başlık).Index
-    End Function
 
     ' nöbetgünü|nöbetyeri|nöbetdurumu|nöbetyerkodu of the teacher's saved rows.
     Private Function Kayıt(tcno As String) As List(Of String)
