@@ -39,4 +39,8 @@ Public Class AnaFrm2
     Private Sub BtnMüdYrd_Click(sender As Object, e As EventArgs) Handles BtnMüdYrd.Click
         Frm44NöbMüdYrd2.Show()
     End Sub
+
+    Private Sub BtnBordro_Click(sender As Object, e As EventArgs) Handles BtnBordro.Click
+        Frm551Bordro.Show()
+    End Sub
 End Class

@@ -56,12 +56,10 @@ Partial Public Class Frm551Bordro
     Private pGündüzSaat, pGeceSaat, pDYKhiSaat, pDYKhsSaat As Double
     Private pGündüzTutar, pGeceTutar, pDYKhiTutar, pDYKhsTutar As Double
     Private ToplamTUTAR, PirimGünSayısı, AylıkMatrah, KümülatifMatrah, ToplamHAK As Double
-    Private GvergiOrani20 As Double
-    Private GvergiOrani27 As Double
     Private GvergiOrani35 As Double
-    Private GvergiAlt15, GvergiAlt20, GvergiAlt27, Gvergialt35 As Double
-    Private GvergiÜst15, GvergiÜst20, GvergiÜst27, GvergiÜst35 As Double
-    Private GvergiMax15, GvergiMax20, GvergiMax27, GvergiMax35 As Double
+    Private Gvergialt35 As Double
+    Private GvergiÜst35 As Double
+    Private GvergiMax35 As Double
     Private istVM, istGV, istDV, GVmatrah, KesGV, KesDV As Double
     Private RowindÖgrt As Integer
     Private pTCNO, pADSOYAD, pGÖREV As String
