@@ -59,7 +59,7 @@ Partial Class Frm551Bordro
         Me.GroupBox1.Controls.Add(Me.GridÖgretmenler)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 62)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(420, 560)
+        Me.GroupBox1.Size = New System.Drawing.Size(330, 560)
         Me.GroupBox1.TabIndex = 1
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "ÖĞRETMENLER"
@@ -78,7 +78,7 @@ Partial Class Frm551Bordro
         Me.GridÖgretmenler.ReadOnly = True
         Me.GridÖgretmenler.RowHeadersVisible = False
         Me.GridÖgretmenler.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.GridÖgretmenler.Size = New System.Drawing.Size(414, 541)
+        Me.GridÖgretmenler.Size = New System.Drawing.Size(324, 541)
         Me.GridÖgretmenler.TabIndex = 0
         '
         'Column1
@@ -112,9 +112,9 @@ Partial Class Frm551Bordro
         'GroupBox2
         '
         Me.GroupBox2.Controls.Add(Me.GridEkders)
-        Me.GroupBox2.Location = New System.Drawing.Point(440, 6)
+        Me.GroupBox2.Location = New System.Drawing.Point(350, 6)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(400, 150)
+        Me.GroupBox2.Size = New System.Drawing.Size(350, 150)
         Me.GroupBox2.TabIndex = 2
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "EK DERS SAATLERİ"
@@ -131,7 +131,7 @@ Partial Class Frm551Bordro
         Me.GridEkders.Name = "GridEkders"
         Me.GridEkders.ReadOnly = True
         Me.GridEkders.RowHeadersVisible = False
-        Me.GridEkders.Size = New System.Drawing.Size(394, 131)
+        Me.GridEkders.Size = New System.Drawing.Size(344, 131)
         Me.GridEkders.TabIndex = 0
         '
         'DataGridViewTextBoxColumn1
@@ -165,9 +165,9 @@ Partial Class Frm551Bordro
         'GroupBox3
         '
         Me.GroupBox3.Controls.Add(Me.GridHakedisler)
-        Me.GroupBox3.Location = New System.Drawing.Point(440, 162)
+        Me.GroupBox3.Location = New System.Drawing.Point(350, 162)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(400, 330)
+        Me.GroupBox3.Size = New System.Drawing.Size(350, 460)
         Me.GroupBox3.TabIndex = 3
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "HAKEDİŞLER"
@@ -184,7 +184,7 @@ Partial Class Frm551Bordro
         Me.GridHakedisler.Name = "GridHakedisler"
         Me.GridHakedisler.ReadOnly = True
         Me.GridHakedisler.RowHeadersVisible = False
-        Me.GridHakedisler.Size = New System.Drawing.Size(394, 311)
+        Me.GridHakedisler.Size = New System.Drawing.Size(344, 441)
         Me.GridHakedisler.TabIndex = 0
         '
         'DataGridViewTextBoxColumn2
@@ -204,9 +204,9 @@ Partial Class Frm551Bordro
         'GroupBox4
         '
         Me.GroupBox4.Controls.Add(Me.GridKesintiler)
-        Me.GroupBox4.Location = New System.Drawing.Point(848, 6)
+        Me.GroupBox4.Location = New System.Drawing.Point(708, 6)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(400, 290)
+        Me.GroupBox4.Size = New System.Drawing.Size(350, 290)
         Me.GroupBox4.TabIndex = 4
         Me.GroupBox4.TabStop = False
         Me.GroupBox4.Text = "KESİNTİLER"
@@ -223,7 +223,7 @@ Partial Class Frm551Bordro
         Me.GridKesintiler.Name = "GridKesintiler"
         Me.GridKesintiler.ReadOnly = True
         Me.GridKesintiler.RowHeadersVisible = False
-        Me.GridKesintiler.Size = New System.Drawing.Size(394, 271)
+        Me.GridKesintiler.Size = New System.Drawing.Size(344, 271)
         Me.GridKesintiler.TabIndex = 0
         '
         'DataGridViewTextBoxColumn3
@@ -244,19 +244,19 @@ Partial Class Frm551Bordro
         '
         Me.GroupBox5.Controls.Add(Me.TxtNET)
         Me.GroupBox5.Controls.Add(Me.Label1)
-        Me.GroupBox5.Location = New System.Drawing.Point(848, 302)
+        Me.GroupBox5.Location = New System.Drawing.Point(708, 302)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(400, 60)
+        Me.GroupBox5.Size = New System.Drawing.Size(350, 60)
         Me.GroupBox5.TabIndex = 5
         Me.GroupBox5.TabStop = False
         '
         'TxtNET
         '
         Me.TxtNET.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        Me.TxtNET.Location = New System.Drawing.Point(200, 20)
+        Me.TxtNET.Location = New System.Drawing.Point(170, 20)
         Me.TxtNET.Name = "TxtNET"
         Me.TxtNET.ReadOnly = True
-        Me.TxtNET.Size = New System.Drawing.Size(190, 26)
+        Me.TxtNET.Size = New System.Drawing.Size(170, 26)
         Me.TxtNET.TabIndex = 1
         Me.TxtNET.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -265,7 +265,7 @@ Partial Class Frm551Bordro
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
         Me.Label1.Location = New System.Drawing.Point(10, 20)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(180, 26)
+        Me.Label1.Size = New System.Drawing.Size(150, 26)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "NET ÖDENEN"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -278,9 +278,9 @@ Partial Class Frm551Bordro
         Me.GroupBox6.Controls.Add(Me.BtnNakit)
         Me.GroupBox6.Controls.Add(Me.BtnNakitBilgiler)
         Me.GroupBox6.Controls.Add(Me.Button2)
-        Me.GroupBox6.Location = New System.Drawing.Point(848, 368)
+        Me.GroupBox6.Location = New System.Drawing.Point(708, 368)
         Me.GroupBox6.Name = "GroupBox6"
-        Me.GroupBox6.Size = New System.Drawing.Size(400, 254)
+        Me.GroupBox6.Size = New System.Drawing.Size(350, 254)
         Me.GroupBox6.TabIndex = 6
         Me.GroupBox6.TabStop = False
         Me.GroupBox6.Text = "RAPORLAR"
@@ -289,7 +289,7 @@ Partial Class Frm551Bordro
         '
         Me.BtnYazdırBordro.Location = New System.Drawing.Point(10, 19)
         Me.BtnYazdırBordro.Name = "BtnYazdırBordro"
-        Me.BtnYazdırBordro.Size = New System.Drawing.Size(380, 33)
+        Me.BtnYazdırBordro.Size = New System.Drawing.Size(330, 33)
         Me.BtnYazdırBordro.TabIndex = 0
         Me.BtnYazdırBordro.Text = "BORDRO YAZDIR"
         Me.BtnYazdırBordro.UseVisualStyleBackColor = True
@@ -298,7 +298,7 @@ Partial Class Frm551Bordro
         '
         Me.BtnBankaList.Location = New System.Drawing.Point(10, 57)
         Me.BtnBankaList.Name = "BtnBankaList"
-        Me.BtnBankaList.Size = New System.Drawing.Size(380, 33)
+        Me.BtnBankaList.Size = New System.Drawing.Size(330, 33)
         Me.BtnBankaList.TabIndex = 1
         Me.BtnBankaList.Text = "BANKA LİSTESİ"
         Me.BtnBankaList.UseVisualStyleBackColor = True
@@ -307,7 +307,7 @@ Partial Class Frm551Bordro
         '
         Me.BtnSGK.Location = New System.Drawing.Point(10, 95)
         Me.BtnSGK.Name = "BtnSGK"
-        Me.BtnSGK.Size = New System.Drawing.Size(380, 33)
+        Me.BtnSGK.Size = New System.Drawing.Size(330, 33)
         Me.BtnSGK.TabIndex = 2
         Me.BtnSGK.Text = "SGK LİSTESİ"
         Me.BtnSGK.UseVisualStyleBackColor = True
@@ -316,7 +316,7 @@ Partial Class Frm551Bordro
         '
         Me.BtnNakit.Location = New System.Drawing.Point(10, 133)
         Me.BtnNakit.Name = "BtnNakit"
-        Me.BtnNakit.Size = New System.Drawing.Size(380, 33)
+        Me.BtnNakit.Size = New System.Drawing.Size(330, 33)
         Me.BtnNakit.TabIndex = 3
         Me.BtnNakit.Text = "ÖDEME EMRİ BELGESİ"
         Me.BtnNakit.UseVisualStyleBackColor = True
@@ -325,7 +325,7 @@ Partial Class Frm551Bordro
         '
         Me.BtnNakitBilgiler.Location = New System.Drawing.Point(10, 171)
         Me.BtnNakitBilgiler.Name = "BtnNakitBilgiler"
-        Me.BtnNakitBilgiler.Size = New System.Drawing.Size(380, 33)
+        Me.BtnNakitBilgiler.Size = New System.Drawing.Size(330, 33)
         Me.BtnNakitBilgiler.TabIndex = 4
         Me.BtnNakitBilgiler.Text = "ÖDEME EMRİ VERİLERİ"
         Me.BtnNakitBilgiler.UseVisualStyleBackColor = True
@@ -334,7 +334,7 @@ Partial Class Frm551Bordro
         '
         Me.Button2.Location = New System.Drawing.Point(10, 212)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(380, 33)
+        Me.Button2.Size = New System.Drawing.Size(330, 33)
         Me.Button2.TabIndex = 5
         Me.Button2.Text = "KAPAT"
         Me.Button2.UseVisualStyleBackColor = True
@@ -351,7 +351,7 @@ Partial Class Frm551Bordro
         Me.GroupBox7.Controls.Add(Me.Label2)
         Me.GroupBox7.Location = New System.Drawing.Point(12, 6)
         Me.GroupBox7.Name = "GroupBox7"
-        Me.GroupBox7.Size = New System.Drawing.Size(420, 50)
+        Me.GroupBox7.Size = New System.Drawing.Size(330, 50)
         Me.GroupBox7.TabIndex = 0
         Me.GroupBox7.TabStop = False
         '
@@ -361,7 +361,7 @@ Partial Class Frm551Bordro
         Me.ComboStatü.FormattingEnabled = True
         Me.ComboStatü.Location = New System.Drawing.Point(76, 18)
         Me.ComboStatü.Name = "ComboStatü"
-        Me.ComboStatü.Size = New System.Drawing.Size(334, 21)
+        Me.ComboStatü.Size = New System.Drawing.Size(244, 21)
         Me.ComboStatü.TabIndex = 1
         '
         'Label2
@@ -378,7 +378,7 @@ Partial Class Frm551Bordro
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(1260, 634)
+        Me.ClientSize = New System.Drawing.Size(1070, 634)
         Me.Controls.Add(Me.GroupBox7)
         Me.Controls.Add(Me.GroupBox6)
         Me.Controls.Add(Me.GroupBox5)
