@@ -32,6 +32,10 @@ Public Class AnaFrm2
         BaglantıKapat()
     End Sub
 
+    Private Sub BtnPuantaj_Click(sender As Object, e As EventArgs) Handles BtnPuantaj.Click
+        Frm11PuantajHesapla.Show()
+    End Sub
+
     Private Sub BtnNöbetYeri_Click(sender As Object, e As EventArgs) Handles BtnNöbetYeri.Click
         Frm44NöbetYeriBelirleme.Show()
     End Sub

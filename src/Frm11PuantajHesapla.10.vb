@@ -6,12 +6,9 @@ Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Row indices in GridHesaplama for codes 500 to 540, set by StrYaz.
+    ''' Row index in GridHesaplama for code 500, set by StrYaz (Str501 to Str540 are in Frm11PuantajHesapla.vb).
     ''' </summary>
-    Dim str500, Str501, Str502, Str503, Str504, Str505, Str506, Str507, Str508, Str509, Str510, Str511, Str512,
-    Str513, Str514, Str515, Str516, Str517, Str518, Str519, Str520, Str521, Str522, Str523, Str524, Str525, Str526,
-    Str527, Str528, Str529, Str530, Str531, Str532, Str533, Str534, Str535, Str536, Str537, Str538, Str539,
-    Str540 As Integer
+    Dim str500 As Integer
 
     ''' <summary>
     ''' Builds the monthly summary PDF: one row per staff line of GridPuantaj except code 500, then

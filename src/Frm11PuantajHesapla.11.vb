@@ -246,7 +246,7 @@ Partial Public Class Frm11PuantajHesapla
         Dim cb As PdfContentByte = Nothing
         Dim page As PdfImportedPage = Nothing
         Dim xRotation As Integer = 0
-        Dim fontMavi As Font = FontFactory.GetFont("Helvetica", 12, Font.BOLD, BaseColor.BLUE)
+        Dim fontMavi As Font = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.BOLD, BaseColor.BLUE)
 
         'Once varsa Raporu silelim
         i = 0
@@ -280,11 +280,11 @@ Partial Public Class Frm11PuantajHesapla
         ' IDENTITY_H with an embedded font lets Turkish characters such as ı, ş and ğ render in
         ' the PDF.
         arial = BaseFont.CreateFont("C:\windows\fonts\arial.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
-        font0 = New Font(arial, 18, Font.BOLD)
-        font1 = New Font(arial, 8, Font.BOLD)
-        font2 = New Font(arial, 7, Font.BOLD)
-        font3 = New Font(arial, 7, Font.NORMAL)
-        font4 = New Font(arial, 6, Font.NORMAL)
+        font0 = New Font(arial, 18, iTextSharp.text.Font.BOLD)
+        font1 = New Font(arial, 8, iTextSharp.text.Font.BOLD)
+        font2 = New Font(arial, 7, iTextSharp.text.Font.BOLD)
+        font3 = New Font(arial, 7, iTextSharp.text.Font.NORMAL)
+        font4 = New Font(arial, 6, iTextSharp.text.Font.NORMAL)
         With pdfDoc
             .AddCreationDate()
             .AddProducer()
@@ -402,9 +402,9 @@ Partial Public Class Frm11PuantajHesapla
 
         Dim arial As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
-        Dim fontBaslik As Font = New Font(arial, 13, Font.BOLD)
-        Dim font1 As Font = New Font(arial, 9, Font.BOLD)
-        Dim font2 As Font = New Font(arial, 6, Font.BOLD)
+        Dim fontBaslik As Font = New Font(arial, 13, iTextSharp.text.Font.BOLD)
+        Dim font1 As Font = New Font(arial, 9, iTextSharp.text.Font.BOLD)
+        Dim font2 As Font = New Font(arial, 6, iTextSharp.text.Font.BOLD)
         Dim font3 As Font = New Font(arial, 6)
         Dim BaseColor As iTextSharp.text.BaseColor = New iTextSharp.text.BaseColor(Drawing.Color.LightBlue)
         Dim cell As PdfPCell

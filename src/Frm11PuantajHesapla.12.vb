@@ -30,15 +30,15 @@ again:
         Dim SutunBaslangic = 6
         Dim Yukseklik = Val(TxtStrYük.Text)
         Dim baseFont As iTextSharp.text.pdf.BaseFont = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, True)
-        Dim fontSari As New Font(baseFont, 13, Font.BOLD)
-        Dim fontSari11 As New Font(baseFont, 11, Font.BOLD)
-        Dim font8 As New Font(baseFont, 9, Font.BOLD)
-        Dim fontBold8 As New Font(baseFont, 8, Font.BOLD)
-        Dim fontBold7 As New Font(baseFont, 7, Font.BOLD)
-        Dim fontBold6 As New Font(baseFont, 6, Font.BOLD)
-        Dim font8k As New Font(baseFont, 8, Font.NORMAL)
-        Dim font6k As New Font(baseFont, 6, Font.NORMAL)
-        Dim font5k As New Font(baseFont, 5, Font.NORMAL)
+        Dim fontSari As New Font(baseFont, 13, iTextSharp.text.Font.BOLD)
+        Dim fontSari11 As New Font(baseFont, 11, iTextSharp.text.Font.BOLD)
+        Dim font8 As New Font(baseFont, 9, iTextSharp.text.Font.BOLD)
+        Dim fontBold8 As New Font(baseFont, 8, iTextSharp.text.Font.BOLD)
+        Dim fontBold7 As New Font(baseFont, 7, iTextSharp.text.Font.BOLD)
+        Dim fontBold6 As New Font(baseFont, 6, iTextSharp.text.Font.BOLD)
+        Dim font8k As New Font(baseFont, 8, iTextSharp.text.Font.NORMAL)
+        Dim font6k As New Font(baseFont, 6, iTextSharp.text.Font.NORMAL)
+        Dim font5k As New Font(baseFont, 5, iTextSharp.text.Font.NORMAL)
 
         Dim satirsay As Integer
         Dim kolonsay As Integer

@@ -293,7 +293,7 @@ Partial Public Class Frm11PuantajHesapla
         Dim cb As PdfContentByte = Nothing
         Dim page As PdfImportedPage = Nothing
         Dim rotation As Integer = 0
-        Dim FontArial As Font = FontFactory.GetFont("Helvetica", 12, Font.BOLD, BaseColor.BLUE)
+        Dim FontArial As Font = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.BOLD, BaseColor.BLUE)
 
         Dim sayac As Integer = 0
         Dim varmi As Boolean
@@ -323,11 +323,11 @@ Partial Public Class Frm11PuantajHesapla
         pdfDoc = New Document(PageSize.A4.Rotate(), 20.0F, 20.0F, 20.0F, 20.0F)
         pdfyazar = PdfWriter.GetInstance(pdfDoc, New FileStream(xDosyaAdi, FileMode.OpenOrCreate))
         arial = BaseFont.CreateFont("C:\windows\fonts\arial.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
-        font0 = New Font(arial, 18, Font.BOLD)
-        font1 = New Font(arial, 8, Font.BOLD)
-        font2 = New Font(arial, 7, Font.BOLD)
-        font3 = New Font(arial, 7, Font.NORMAL)
-        font4 = New Font(arial, 6, Font.NORMAL)
+        font0 = New Font(arial, 18, iTextSharp.text.Font.BOLD)
+        font1 = New Font(arial, 8, iTextSharp.text.Font.BOLD)
+        font2 = New Font(arial, 7, iTextSharp.text.Font.BOLD)
+        font3 = New Font(arial, 7, iTextSharp.text.Font.NORMAL)
+        font4 = New Font(arial, 6, iTextSharp.text.Font.NORMAL)
 
         With pdfDoc
             .AddCreationDate()
@@ -422,13 +422,13 @@ DEMO:   Exit Sub
     Private Sub PDF_üst_baslikDefter(ByVal xSayfaSayısı As Integer)
         Dim FontTahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
-        Dim ilkbaslikFont As Font = New Font(FontTahoma, 11, Font.BOLD)
-        Dim fontByaz As Font = New Font(FontTahoma, 9, Font.BOLD)
-        Dim BaslikStil As Font = New Font(FontTahoma, 6, Font.BOLD)
-        Dim FontAltbaslik As Font = New Font(FontTahoma, 5, Font.NORMAL)
-        Dim ByazKucStil As Font = New Font(FontTahoma, 4, Font.BOLD)
-        Dim Font10stil As Font = New Font(FontTahoma, 6, Font.NORMAL)
-        Dim HücreYazıStili As Font = New Font(FontTahoma, 7, Font.NORMAL)
+        Dim ilkbaslikFont As Font = New Font(FontTahoma, 11, iTextSharp.text.Font.BOLD)
+        Dim fontByaz As Font = New Font(FontTahoma, 9, iTextSharp.text.Font.BOLD)
+        Dim BaslikStil As Font = New Font(FontTahoma, 6, iTextSharp.text.Font.BOLD)
+        Dim FontAltbaslik As Font = New Font(FontTahoma, 5, iTextSharp.text.Font.NORMAL)
+        Dim ByazKucStil As Font = New Font(FontTahoma, 4, iTextSharp.text.Font.BOLD)
+        Dim Font10stil As Font = New Font(FontTahoma, 6, iTextSharp.text.Font.NORMAL)
+        Dim HücreYazıStili As Font = New Font(FontTahoma, 7, iTextSharp.text.Font.NORMAL)
         Dim arkaplanRengi As BaseColor = New BaseColor(Color.LightBlue)
 
         Dim ToplamTabloSatırSayısı As Integer = GridDefter.Rows.Count

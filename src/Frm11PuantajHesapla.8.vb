@@ -329,6 +329,7 @@ L2:
         ' The table name is the year and month joined by an underscore, one table per month.
         AktifTabloAdı = PuantajYılı & "_" & PuantajAyı
         Cursor = Cursors.WaitCursor
+        PuantajTablosuKontrol()
         ' Removes the stored rows of every teacher in the grid before inserting, so saving the
         ' same month again replaces rows rather than duplicating them.
         VeriSil()
@@ -369,6 +370,22 @@ L2:
         MsgBox(AktifTabloAdı & " puantajı KAYDEDİLDİ.", vbInformation, "BİLGİ")
         Exit Sub
 hata:   Realhata(Err.Number, Err.Description)
+    End Sub
+    ''' <summary>
+    ''' Creates the month table in the timesheet file when it is missing, and any missing field:
+    ''' sıra, tcno, adsoyad, görevi, kod, ekderstürü, Aciklama, then one field per day column
+    ''' (header and day name, e.g. 0103Cum), as TablolarınKontrolü does for the main database.
+    ''' </summary>
+    Public Sub PuantajTablosuKontrol()
+        If Not TabloKontrol(connA, AktifTabloAdı) Then connA.Execute("Create TABLE " & AktifTabloAdı & " (sıra Text)")
+        For Each Alan As String In {"tcno", "adsoyad", "görevi", "kod", "ekderstürü", "Aciklama"}
+            KolonKontrolEt_Ekle(connA, AktifTabloAdı, Alan)
+        Next
+        With GridPuantaj
+            For C = 6 To .ColumnCount - 4
+                KolonKontrolEt_Ekle(connA, AktifTabloAdı, .Columns(C).HeaderText & .Rows(0).Cells(C).Value & "")
+            Next
+        End With
     End Sub
     Public Sub VeriSil()
         With GridPuantaj

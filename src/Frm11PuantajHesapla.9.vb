@@ -244,6 +244,21 @@ hata:
         DGV.Sort(New RowComparer(SortOrder.Ascending))
 
     End Sub
+    ''' <summary>
+    ''' Orders two grid rows by the text of their first cell, ascending or descending.
+    ''' </summary>
+    Private Class RowComparer
+        Implements System.Collections.IComparer
+        Private ReadOnly Yön As Integer = 1
+
+        Public Sub New(ByVal sıralama As SortOrder)
+            If sıralama = SortOrder.Descending Then Yön = -1
+        End Sub
+
+        Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
+            Return Yön * String.Compare(CType(x, DataGridViewRow).Cells(0).Value & "", CType(y, DataGridViewRow).Cells(0).Value & "")
+        End Function
+    End Class
     Sub AylıkPuantajToplamGenel2()
         Dim ADIx As String = ""
         Dim RowSnc As Integer = 0
@@ -408,7 +423,7 @@ hata:
         Dim ImportedPage As PdfImportedPage = Nothing
         Dim XPageRotation As Integer = 0
 
-        Dim FontBoldBaşlık As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 12, Font.BOLD, BaseColor.BLUE)
+        Dim FontBoldBaşlık As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.BOLD, BaseColor.BLUE)
 
         Dim i As Integer = 0
 
