@@ -39,4 +39,8 @@ Public Class AnaFrm2
     Private Sub BtnMüdYrd_Click(sender As Object, e As EventArgs) Handles BtnMüdYrd.Click
         Frm44NöbMüdYrd2.Show()
     End Sub
+
+    Private Sub BtnNöbetYeri2_Click(sender As Object, e As EventArgs) Handles BtnNöbetYeri2.Click
+        Frm44NöbetYeriBelirleme2.Show()
+    End Sub
 End Class

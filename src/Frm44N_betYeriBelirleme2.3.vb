@@ -517,7 +517,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
     Private Sub BtnYukariPAZ_Click(sender As Object, e As EventArgs) Handles BtnYukariPAZ.Click
         Call YukariDöndür(9)
     End Sub
-    Private Sub Frm44NöbetYeriBelirleme2_Resize(sender As Object, e As EventArgs)
+    Private Sub Frm44NöbetYeriBelirleme2_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim pW As Integer = Me.Width
         Dim pH As Integer = Me.Height
         ' The group box takes 4/11.4 of the form width; for example, a 1140-pixel form gives 400.

@@ -283,11 +283,11 @@ RaporAdıVarmı:
         ' correctly. This local hides the class field of the same name.
         Dim tahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
-        Dim arial16bold As Font = New Font(tahoma, 16, Font.BOLD)
-        Dim arial14bold As Font = New Font(tahoma, 14, Font.BOLD)
-        Dim arial10normal As Font = New Font(tahoma, 10, Font.NORMAL)
-        Dim arial10bold As Font = New Font(tahoma, 10, Font.BOLD)
-        Dim arial8normal As Font = New Font(tahoma, boyut, Font.NORMAL)
+        Dim arial16bold As Font = New Font(tahoma, 16, iTextSharp.text.Font.BOLD)
+        Dim arial14bold As Font = New Font(tahoma, 14, iTextSharp.text.Font.BOLD)
+        Dim arial10normal As Font = New Font(tahoma, 10, iTextSharp.text.Font.NORMAL)
+        Dim arial10bold As Font = New Font(tahoma, 10, iTextSharp.text.Font.BOLD)
+        Dim arial8normal As Font = New Font(tahoma, boyut, iTextSharp.text.Font.NORMAL)
 
         Dim OkulAdısoyadı As String = ""
         Dim Sıra As Integer = 1

@@ -9,7 +9,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
     Friend WithEvents DataGridViewTextBoxColumn26 As DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn27 As DataGridViewTextBoxColumn
 
-    Private Sub Frm44NöbetYeriBelirleme2_Load(sender As Object, e As EventArgs)
+    Private Sub Frm44NöbetYeriBelirleme2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = AnaFrm2.Icon
         Dim WForm, HForm As Integer
         WForm = Me.Width
