@@ -274,7 +274,11 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                 SonSatır = .Rows.Count - 1
                 boşluk = 1
 
-                ' Held aside because the walk below overwrites the last row first.
+                ' The wrapped name comes from the last row that is neither LightCoral nor x/X.
+                Do While SonSatır > 1 And (.Rows(SonSatır).Cells(Sütun).Style.BackColor = Color.LightCoral Or .Rows(SonSatır).Cells(Sütun).Value = "x" Or .Rows(SonSatır).Cells(Sütun).Value = "X")
+                    SonSatır -= 1
+                Loop
+                ' Held aside because the walk below overwrites that row first.
                 atanacak = .Rows(SonSatır).Cells(Sütun).Value
                 While (SonSatır - boşluk > 0)
                     If SonSatır <= 0 Then Exit While
@@ -322,12 +326,11 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                 NbtGünü = .Columns(Sütun).HeaderText
                 SonSatır = 1
                 boşluk = 1
-                ' Skips leading LightCoral rows so the wrapped name comes from the first row that
-                ' is not LightCoral; leading x rows are not skipped. The loop has no upper bound,
-                ' so it relies on at least one row of the column not being LightCoral.
+                ' Skips leading LightCoral and x/X rows so the wrapped name comes from the first
+                ' row that is neither; it stops at the last row.
                 Do
                     atanacak = .Rows(SonSatır).Cells(Sütun).Value
-                    If .Rows(SonSatır).Cells(Sütun).Style.BackColor = Color.LightCoral Then
+                    If SonSatır < .Rows.Count - 1 And (.Rows(SonSatır).Cells(Sütun).Style.BackColor = Color.LightCoral Or .Rows(SonSatır).Cells(Sütun).Value = "x" Or .Rows(SonSatır).Cells(Sütun).Value = "X") Then
                         SonSatır += 1
                     Else
                         Exit Do
@@ -381,6 +384,9 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             SonSatır = .Rows.Count - 1
             boşluk = 1
 
+            Do While SonSatır > 1 And (.Rows(SonSatır).Cells(Sütun).Style.BackColor = Color.LightCoral Or .Rows(SonSatır).Cells(Sütun).Value = "x" Or .Rows(SonSatır).Cells(Sütun).Value = "X")
+                SonSatır -= 1
+            Loop
             atanacak = .Rows(SonSatır).Cells(Sütun).Value
             While (SonSatır - boşluk > 0)
                 If SonSatır <= 0 Then Exit While
@@ -426,11 +432,10 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             NbtGünü = .Columns(Sütun).HeaderText
             SonSatır = 1
             boşluk = 1
-            ' Same unbounded skip as in BtnYukari_Click: at least one row of the column must not
-            ' be LightCoral.
+            ' Same skip as in BtnYukari_Click.
             Do
                 atanacak = .Rows(SonSatır).Cells(Sütun).Value
-                If .Rows(SonSatır).Cells(Sütun).Style.BackColor = Color.LightCoral Then
+                If SonSatır < .Rows.Count - 1 And (.Rows(SonSatır).Cells(Sütun).Style.BackColor = Color.LightCoral Or .Rows(SonSatır).Cells(Sütun).Value = "x" Or .Rows(SonSatır).Cells(Sütun).Value = "X") Then
                     SonSatır += 1
                 Else
                     Exit Do
@@ -582,7 +587,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                         NbtGünü = .Columns(s).HeaderText
                         NbtYerKodu = .Rows(satır).Cells(1).Value
                         NbtYeri = .Rows(satır).Cells(2).Value
-                        NbtDrum = "DÖNERLİ"
+                        NbtDrum = If(.Rows(satır).Cells(s).Style.BackColor = Color.LightCoral, "SABİT", "DÖNERLİ")
                         Exit Sub
                     End If
                 Next

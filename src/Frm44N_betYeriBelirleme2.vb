@@ -89,11 +89,11 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                     YeniKolon = New DataGridViewTextBoxColumn With {.HeaderText = "MY" & CStr(sira), .FillWeight = 60, .ReadOnly = True}
                     .Columns.Add(YeniKolon)
                     For j = 0 To .Rows.Count - 1
-                        For i = 2 To .ColumnCount - 1
+                        For i = sira + 1 To .ColumnCount - 1
                             If .Rows(j).Cells(i).Value & "" = "" Then
-                                ' Only empty cells from column 2 on are filled, so each record
-                                ' fills just the column added for it. The field is read by the
-                                ' weekday name in cell 1.
+                                ' Only the column just added (index sira + 1) is filled, so each
+                                ' record fills its own column. The field is read by the weekday
+                                ' name in cell 1.
                                 .Rows(j).Cells(i).Value = rs.Fields(.Rows(j).Cells(1).Value).Value
                             End If
                         Next
