@@ -44,6 +44,10 @@ Public Class AnaFrm2
         Frm44NöbMüdYrd2.Show()
     End Sub
 
+    Private Sub BtnNöbetYeri2_Click(sender As Object, e As EventArgs) Handles BtnNöbetYeri2.Click
+        Frm44NöbetYeriBelirleme2.Show()
+    End Sub
+
     Private Sub BtnBordro_Click(sender As Object, e As EventArgs) Handles BtnBordro.Click
         Frm551Bordro.Show()
     End Sub
