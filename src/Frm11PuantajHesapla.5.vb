@@ -385,7 +385,7 @@ SatirTamam:
                     Exit Do            'PAZARTESİ GÜNÜNDEN İTİBAREN HESAPLA! CMT VE PAZ GÜNLERİ HESAPLANMAZ.
                 End If
 
-                GünDurumu = .Rows(0).Cells(gn).Value
+                GünDurumu = .Rows(2).Cells(gn).Value
 
                 If GünDurumu = "YT" Or GünDurumu = "ŞT" Then GoTo SatirEkle2
 
