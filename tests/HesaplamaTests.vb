@@ -32,7 +32,7 @@ Public Class HesaplamaTests
         Next
         dönem.Close()
         Ekle("GörevParametreleri", "personel", "ÖĞRETMEN", "maaş", "15")
-        Ekle("GörevParametreleri", "personel", "MÜDÜR YARDIMCISI", "maaş", "6", "yönetimpdr", "7", "yönetimpdrAT", "5")
+        Ekle("GörevParametreleri", "personel", "MÜDÜR YARDIMCISI", "maaş", "6", "yönetimpdr", "7", "yönetimpdrAT", "5", "yönetimpdrYT", "4")
         Ekle("GörevParametreleri", "personel", "ALAN / BÖLÜM ŞEFİ", "maaş", "15", "yönetimpdr", "6")
         Program("111", "500", "6,6,6,6,6", "rehberlikvar", "VAR", "rehberlikgün", "SALI")
         Ekle("sevkraporizin", "tcno", "111", "yıl", "2024", "ayno", "4", "16", "R")
@@ -136,7 +136,7 @@ Public Class HesaplamaTests
     End Sub
 
     ''' <summary>
-    ''' FATMA, MÜDÜR YARDIMCISI: maaş 6, yönetimpdr 7, yönetimpdrAT 5, Mon-Thu 2 (8), duty ÇARŞAMBA.
+    ''' FATMA, MÜDÜR YARDIMCISI: maaş 6, yönetimpdr 7, yönetimpdrAT 5 (YT 4), Mon-Thu 2 (8), duty ÇARŞAMBA.
     ''' Management 7 a week round Mon, Fri, Wed, Tue, Thu: Mon 2, Tue 1, Wed 1, Thu 1, Fri 2 (503); in the AT
     ''' week 5, one a day, to 510. Over 6: 2 (Mon, then Fri has no lessons so Wed) to 501. Duty Wed 3.
     ''' 503 = 7 x 3 + Mon 29 2 + Tue 30 1 = 24, 510 = 5, 501 = 2 x 3 + Mon 29 1 = 7, 517 = 3 x 3 = 9; 45.
@@ -191,6 +191,34 @@ Public Class HesaplamaTests
             Assert.Equal({62, 0, 0, 0, 0}, f.GridPersonel.Rows.Cast(Of DataGridViewRow).Select(Function(r) Val(r.Cells(8).Value)))
             Assert.Equal({"501=45", "505=8", "506=9"}, Toplamlar(f, "111"))
             Assert.Empty(Toplamlar(f, "222"))
+        Finally
+            Bitir()
+        End Try
+    End Sub
+    ''' <summary>
+    ''' FATMA's duty day (Wed): on leave 3.4 with izinlidersler keeping the duty, 3; on leave 17.4 without, none;
+    ''' a YG half day 24.4 with ygnbt2, 2. Tue 30.4 is YT: the week's management hours are yönetimpdrYT 4,
+    ''' Mon 1, Fri 1, Wed 1, Tue 1, but none is written on the YT day. HASAN's week 22-28 is covered by an
+    ''' in-month change (ayicidegisiklik): 6 a day, duty SALI, so 15 over 15 = 3 a day and duty on Tue 23.4.
+    ''' </summary>
+    <Fact>
+    Public Sub NöbetİzinYarımGünVeYTKurallarıAyİçiDeğişiklikHaftası()
+        Dim f = Aç()
+        Try
+            Ekle("sevkraporizin", "tcno", "444", "yıl", "2024", "ayno", "4", "3", "R", "17", "R")
+            Ekle("izinlidersler", "tcno", "444", "tarih", "03.04.2024", "nöbetdurumu", "EVET")
+            ptjModul.conn.Execute("delete from tatiller")
+            Ekle("tatiller", "yıl", "2024", "ayno", "4", "8", "AT", "9", "AT", "10", "AT", "11", "AT", "12", "AT", "24", "YG", "ygnbt2", "ok", "30", "YT")
+            Dim değişiklik As New List(Of Object) From {"tcno", "555", "yıl", "2024", "ay", "NİSAN", "kod", "500", "nöbetgünü", "SALI"}
+            For i = 1 To 7
+                değişiklik.AddRange({"tarih" & i, (21 + i) & ".04.2024"})
+            Next
+            değişiklik.AddRange({"Pzt", "6", "Sal", "6", "Çrş", "6", "Prş", "6", "Cum", "6"})
+            Ekle("ayicidegisiklik", değişiklik.ToArray())
+            Hesapla(f, "444", "555")
+            Assert.Equal({"3", "", "2"}, {"0304", "1704", "2404"}.Select(Function(d) Gün(f, "444", "517", d)))
+            Assert.Equal({"1", ""}, {Gün(f, "444", "503", "2904"), Gün(f, "444", "503", "3004")})
+            Assert.Equal({"1", "3", "3", "3", ""}, {Gün(f, "555", "501", "1504"), Gün(f, "555", "501", "2204"), Gün(f, "555", "517", "2304"), Gün(f, "555", "517", "1804"), Gün(f, "555", "517", "2504")})
         Finally
             Bitir()
         End Try
