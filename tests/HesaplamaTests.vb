@@ -164,8 +164,8 @@ Public Class HesaplamaTests
 
     ''' <summary>
     ''' AYŞE (62, above), MEHMET (ÖĞRETMEN, 5 a day: 10 over 15 = 2 a day, DDHP 25 = 2; 501 = 10 x 3 + 4 = 34,
-    ''' 506 = 7) with a kesinti of 4 hours of 501 (the first days: Mon 1.4 and Tue 1.4 lose their 2 each):
-    ''' 501 = 30, 37 in all; ALİ (81, above). The stop button pressed at the start stops after AYŞE.
+    ''' 506 = 7) with a kesinti of 4 hours of 501 (the first days: Mon 1.4 and Tue 2.4 lose their 2 each):
+    ''' 501 = 30, 37 in all; ALİ (81, above). The stop button pressed at the start of a second run stops after AYŞE, who again gets her whole month.
     ''' </summary>
     <Fact>
     Public Sub BirdenÇokÖğretmenHerBiriKendiAyıKesintiVeDurdurma()
