@@ -32,6 +32,10 @@ Public Class AnaFrm2
         BaglantıKapat()
     End Sub
 
+    Private Sub BtnPuantaj_Click(sender As Object, e As EventArgs) Handles BtnPuantaj.Click
+        Frm11PuantajHesapla.Show()
+    End Sub
+
     Private Sub BtnNöbetYeri_Click(sender As Object, e As EventArgs) Handles BtnNöbetYeri.Click
         Frm44NöbetYeriBelirleme.Show()
     End Sub
@@ -42,5 +46,9 @@ Public Class AnaFrm2
 
     Private Sub BtnNöbetYeri2_Click(sender As Object, e As EventArgs) Handles BtnNöbetYeri2.Click
         Frm44NöbetYeriBelirleme2.Show()
+    End Sub
+
+    Private Sub BtnBordro_Click(sender As Object, e As EventArgs) Handles BtnBordro.Click
+        Frm551Bordro.Show()
     End Sub
 End Class
