@@ -473,13 +473,11 @@ TekrarDene:
         c17 = New PdfPCell(New Phrase("Kurum: ", font8))
         c17.VerticalAlignment = 5
         c17.Border = 0
-        c17.Rowspan = 3
         table.AddCell(c17)
 
         c17 = New PdfPCell(New Phrase(il & " / " & ilçe & " / " & OkulAdı, font8b))
         c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
         c17.Border = 0
-        c17.Rowspan = 3
         table.AddCell(c17)
 
         If raporum.IsOpen = False Then raporum.Open()
