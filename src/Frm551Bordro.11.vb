@@ -27,8 +27,8 @@ Partial Public Class Frm551Bordro
             ' credit side.
             SosyalGüvenlikToplam = SosyalGüvenlikToplam + CDbl(GridHakedisler.Rows(2).Cells(1).Value) + CDbl(GridHakedisler.Rows(4).Cells(1).Value)
             SaglıkSigprtaToplam = SaglıkSigprtaToplam + CDbl(GridHakedisler.Rows(3).Cells(1).Value)
-            GelirVergisiToplam = GelirVergisiToplam + CDbl(GridKesintiler.Rows(6).Cells(1).Value)
-            DamgaVergisiToplam = DamgaVergisiToplam + CDbl(GridKesintiler.Rows(7).Cells(1).Value)
+            GelirVergisiToplam = GelirVergisiToplam + CDbl(GridKesintiler.Rows(7).Cells(1).Value)
+            DamgaVergisiToplam = DamgaVergisiToplam + CDbl(GridKesintiler.Rows(8).Cells(1).Value)
             kısavadeliToplam = kısavadeliToplam + CDbl(GridKesintiler.Rows(2).Cells(1).Value)
             MalüllükİşçiToplam = MalüllükİşçiToplam + CDbl(GridKesintiler.Rows(3).Cells(1).Value)
             MalüllükİşverenToplam = MalüllükİşverenToplam + CDbl(GridHakedisler.Rows(2).Cells(1).Value)

@@ -234,8 +234,8 @@ Partial Public Class Frm551Bordro
                     If K = 3 Then SoloPIRIM6 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
                     If K = 4 Then SoloPIRIM7 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
                     If K = 5 Then SoloNETPIRIM += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 6 Then SoloGelir += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 7 Then SoloDAMGA += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 7 Then SoloGelir += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 8 Then SoloDAMGA += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
                     If K = 8 Then SoloNETODENEN += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
 
                 Next
