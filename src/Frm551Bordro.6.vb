@@ -202,8 +202,8 @@ Partial Public Class Frm551Bordro
         PdfTable2.SetWidths(SnclGen)
 
 
-        ' These spans add up to 4+4+6+4+9+3 = 30, so they fill a single row only while Sütunsayısı
-        ' is 30.
+        ' These spans add up to 4+4+8+4+10+2 = 32: the teacher columns, the four Ekders rows, Hakediş
+        ' rows 0-7 and 8-11, the Kesinti rows, then NET ÖDENEN and İMZA.
         CellTex1 = New PdfPCell(New Phrase("PERSONEL", ustbaslik6))
         CellTex1.VerticalAlignment = 5
         CellTex1.HorizontalAlignment = 1 '0-Left,1-Centre,2-Right
@@ -224,7 +224,7 @@ Partial Public Class Frm551Bordro
         CellTex1.VerticalAlignment = 5
         CellTex1.HorizontalAlignment = 1 '0-Left,1-Centre,2-Right
         CellTex1.BorderWidth = 0.2
-        CellTex1.Colspan = 6
+        CellTex1.Colspan = 8
         CellTex1.BackgroundColor = iTextSharp.text.BaseColor.YELLOW
 
         PdfTable2.AddCell(CellTex1)
@@ -241,7 +241,7 @@ Partial Public Class Frm551Bordro
         CellTex1.VerticalAlignment = 5
         CellTex1.HorizontalAlignment = 1 '0-Left,1-Centre,2-Right
         CellTex1.BorderWidth = 0.2
-        CellTex1.Colspan = 9
+        CellTex1.Colspan = 10
         CellTex1.BackgroundColor = iTextSharp.text.BaseColor.YELLOW
         PdfTable2.AddCell(CellTex1)
 
@@ -249,7 +249,7 @@ Partial Public Class Frm551Bordro
         CellTex1.VerticalAlignment = 5
         CellTex1.HorizontalAlignment = 1 '0-Left,1-Centre,2-Right
         CellTex1.BorderWidth = 0.2
-        CellTex1.Colspan = 3
+        CellTex1.Colspan = 2
         CellTex1.BackgroundColor = iTextSharp.text.BaseColor.YELLOW
         PdfTable2.AddCell(CellTex1)
         doc.Add(PdfTable2)
