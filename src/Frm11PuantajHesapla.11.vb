@@ -336,7 +336,8 @@ Partial Public Class Frm11PuantajHesapla
             pagesize = reader1.GetPageSizeWithRotation(1)
             ' The stamped copy goes to a separate file because the stamper reads pth while
             ' writing. pth is deleted only after the stamper is closed.
-            stamper = New PdfStamper(reader1, New System.IO.FileStream(DemoUyarıPdf, System.IO.FileMode.Create))
+            Dim demoAkışı As New System.IO.FileStream(DemoUyarıPdf, System.IO.FileMode.Create)
+            stamper = New PdfStamper(reader1, demoAkışı)
             Dim x, y1 As Single
 
             ' Without the watermark image, the report is deleted and only a warning is shown.
@@ -372,6 +373,7 @@ Partial Public Class Frm11PuantajHesapla
 
                 Next
                 stamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 reader.Close()
 
                 If System.IO.File.Exists(pth) Then

@@ -372,7 +372,8 @@ Partial Public Class Frm11PuantajHesapla
             okuyucu = New PdfReader(xDosyaAdi)
 
             rct = okuyucu.GetPageSizeWithRotation(1)
-            stamper = New PdfStamper(okuyucu, New FileStream(masterfile, FileMode.Create))
+            Dim demoAkışı As New FileStream(masterfile, FileMode.Create)
+            stamper = New PdfStamper(okuyucu, demoAkışı)
 
             varmi = IO.File.Exists(jpg)
             ' Without the image file the report is refused: the intermediate file is deleted and
@@ -404,6 +405,7 @@ Partial Public Class Frm11PuantajHesapla
 
             Next
             stamper.Close()
+            demoAkışı.Close() ' this iTextSharp port leaves the output stream open
             reader.Close()
 
             ' Only the stamped copy is kept and opened. The intermediate file is removed.

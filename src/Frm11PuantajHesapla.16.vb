@@ -317,7 +317,8 @@ Partial Public Class Frm11PuantajHesapla
                         ' The size is taken with rotation, so the landscape A5 page counts as 595
                         ' x 420 points rather than 420 x 595.
                         pageSize = pdfReader.GetPageSizeWithRotation(1)
-                        pdfStamper = New iTextSharp.text.pdf.PdfStamper(pdfReader, New FileStream(SaveTo, FileMode.Create))
+                        Dim demoAkışı As New FileStream(SaveTo, FileMode.Create)
+                        pdfStamper = New iTextSharp.text.pdf.PdfStamper(pdfReader, demoAkışı)
                         Dim x, y As Single
 
                         DosyaSilmeKontrolü = System.IO.File.Exists(ImgYolu)
@@ -353,6 +354,7 @@ Partial Public Class Frm11PuantajHesapla
                         Next
 
                         pdfStamper.Close()
+                        demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                         pdfReader.Close()
 
                         DosyaSilmeKontrolü = System.IO.File.Exists(yenidosyaAdı)

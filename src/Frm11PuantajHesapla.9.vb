@@ -515,7 +515,8 @@ hata:
             reader = New PdfReader(PDF_YolDosyaAdi)
 
             sayfaBoyutu = reader.GetPageSizeWithRotation(1)
-            stamper = New PdfStamper(reader, New FileStream(pdfOpath, FileMode.Create))
+            Dim demoAkışı As New FileStream(pdfOpath, FileMode.Create)
+            stamper = New PdfStamper(reader, demoAkışı)
             PdfBasilacakYazici = File.Exists(jpegPath)
             ' Without img.jpg the report is refused and the intermediate file is deleted.
             If PdfBasilacakYazici = False Then
@@ -550,6 +551,7 @@ hata:
                     cb.AddImage(img)
                 Next
                 stamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 OkunanPdf.Close()
                 ' Only the stamped copy is kept and opened, and the intermediate file is deleted.
                 If File.Exists(PDF_YolDosyaAdi) = True Then
