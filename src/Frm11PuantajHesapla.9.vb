@@ -270,13 +270,15 @@ hata:
             ' Starting at row 2 means rows 0 and 1 never open or join a block.
             For j = 2 To .Rows.Count - 1
                 ' A "500" row opens a teacher's block. Later rows with the same tcno are summed
-                ' into it until the next "500" row, and rows with another tcno are not totalled.
+                ' into it until the next "500" row or the next tcno.
                 If .Rows.Item(j).Cells(4).Value = "500" Then
                     ADIx = .Rows.Item(j).Cells(1).Value
                     RowSnc = j
                     RowPls = j + 1
                     Genel = 0
                 Else
+                    ' A saved month has no "500" rows: a teacher's block starts at the first code row.
+                    If ADIx <> Convert.ToString(.Rows.Item(j).Cells(1).Value) Then ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) : RowPls = j : Genel = 0
                     If ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) Then
                         RowSnc = 0
                         For h = 0 To .ColumnCount - 1
