@@ -270,13 +270,15 @@ hata:
             ' Starting at row 2 means rows 0 and 1 never open or join a block.
             For j = 2 To .Rows.Count - 1
                 ' A "500" row opens a teacher's block. Later rows with the same tcno are summed
-                ' into it until the next "500" row, and rows with another tcno are not totalled.
+                ' into it until the next "500" row or the next tcno.
                 If .Rows.Item(j).Cells(4).Value = "500" Then
                     ADIx = .Rows.Item(j).Cells(1).Value
                     RowSnc = j
                     RowPls = j + 1
                     Genel = 0
                 Else
+                    ' A saved month has no "500" rows: a teacher's block starts at the first code row.
+                    If ADIx <> Convert.ToString(.Rows.Item(j).Cells(1).Value) Then ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) : RowPls = j : Genel = 0
                     If ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) Then
                         RowSnc = 0
                         For h = 0 To .ColumnCount - 1
@@ -515,7 +517,8 @@ hata:
             reader = New PdfReader(PDF_YolDosyaAdi)
 
             sayfaBoyutu = reader.GetPageSizeWithRotation(1)
-            stamper = New PdfStamper(reader, New FileStream(pdfOpath, FileMode.Create))
+            Dim demoAkışı As New FileStream(pdfOpath, FileMode.Create)
+            stamper = New PdfStamper(reader, demoAkışı)
             PdfBasilacakYazici = File.Exists(jpegPath)
             ' Without img.jpg the report is refused and the intermediate file is deleted.
             If PdfBasilacakYazici = False Then
@@ -550,6 +553,7 @@ hata:
                     cb.AddImage(img)
                 Next
                 stamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 OkunanPdf.Close()
                 ' Only the stamped copy is kept and opened, and the intermediate file is deleted.
                 If File.Exists(PDF_YolDosyaAdi) = True Then
