@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Text.RegularExpressions
 
 ''' <summary>
@@ -9,8 +8,6 @@ Imports System.Text.RegularExpressions
 ''' report is stamped into puantajdemorapor.pdf; its text is read with pdftotext.
 ''' </summary>
 Public Class BordroRaporTests
-
-    Private ReadOnly Rapor As String = Path.Combine(Application.StartupPath, "puantajdemorapor.pdf")
 
     Private Function Hazırla(kodlar As Boolean) As String
         Dim yol = YeniDosya("rapor"), dönem = YeniDosya("subat")
@@ -43,30 +40,12 @@ Public Class BordroRaporTests
     End Function
 
     Private Function Aç(Optional kodlar As Boolean = True) As Frm551Bordro
-        Başlat(Hazırla(kodlar)).BtnBordro.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm551Bordro
+        Return EkranıAç(Of Frm551Bordro)(Başlat(Hazırla(kodlar)).BtnBordro)
     End Function
 
-    Private Sub Bitir()
-        For Each fr In Application.OpenForms.OfType(Of Frm551Bordro)().ToList()
-            fr.Close()
-        Next
-        Kapat()
-    End Sub
-
-    ''' <summary>Clicks a report button and returns the stamped PDF's text (pdftotext with the given mode).</summary>
+    ''' <summary>Clicks a report button and returns the stamped PDF's text (pdftotext with the given mode), runs of spaces made one.</summary>
     Private Function Yazdır(düğme As Button, Optional kip As String = "-layout") As String
-        File.Delete(Rapor)
-        Try
-            düğme.PerformClick()
-        Catch ex As System.ComponentModel.Win32Exception
-            ' Mono cannot hand the written PDF to a viewer (README).
-        End Try
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", kip & " """ & Rapor & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim metin = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return Regex.Replace(metin, "[ \t]+", " ")
+        Return Regex.Replace(If(DemoRaporuYazdır(düğme, kip), ""), "[ \t]+", " ")
     End Function
 
     <Fact>
@@ -88,7 +67,7 @@ Public Class BordroRaporTests
             ' 42 hours, 5000 gross in words
             Assert.Contains("toplam-Kırkİki-saatekdersokutulmuşve-BeşBin-tahakkuk", metin)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -101,7 +80,7 @@ Public Class BordroRaporTests
             Assert.Matches("2 222 BURAK DEMİR .*TR120006200000000000222222 1\.273,86", metin)
             Assert.Matches("TOPLAM 3\.812,05", metin)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -120,7 +99,7 @@ Public Class BordroRaporTests
             Assert.Matches("DAMGA VERGİSİ: 37,95", metin)
             Assert.Matches("NET ÖDENECEK TUTAR: 2\.212,95", metin)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -143,7 +122,7 @@ Public Class BordroRaporTests
             Assert.Matches("TOPLAM 6\.025,00 6\.025,00", metin)
             Assert.Matches("6\.025,00 2\.212,95 3\.812,05 3\.812,05", metin)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -154,14 +133,15 @@ Public Class BordroRaporTests
             Assert.Equal({"UYARI"}, Uyarılar(Sub() Yazdır(b.BtnNakit)).ToArray())
             ' The dialog offers the twelve labels the payment order looks up; values typed are saved on KAYDET.
             Dim görülen As New List(Of String)
-            Diyalogda(b, Sub(d)
-                             görülen.AddRange(d.GridKodlar.Rows.Cast(Of DataGridViewRow).Select(Function(s) Convert.ToString(s.Cells(0).Value)))
-                             d.GridVeriler.Rows(0).Cells(1).Value = "06999"
-                             d.GridVeriler.Rows(9).Cells(1).Value = "SGK-123"
-                             d.GridKodlar.Rows(4).Cells("hesap").Value = "360"
-                             d.GridKodlar.Rows(4).Cells("E2").Value = "4"
-                             d.BtnKaydet.PerformClick()
-                         End Sub)
+            Pencerede(Of Frm553NakitParametre)(Sub() b.BtnNakitBilgiler.PerformClick(),
+                                               Sub(d)
+                                                   görülen.AddRange(d.GridKodlar.Rows.Cast(Of DataGridViewRow).Select(Function(s) Convert.ToString(s.Cells(0).Value)))
+                                                   d.GridVeriler.Rows(0).Cells(1).Value = "06999"
+                                                   d.GridVeriler.Rows(9).Cells(1).Value = "SGK-123"
+                                                   d.GridKodlar.Rows(4).Cells("hesap").Value = "360"
+                                                   d.GridKodlar.Rows(4).Cells("E2").Value = "4"
+                                                   d.BtnKaydet.PerformClick()
+                                               End Sub)
             Assert.Equal(12, görülen.Count)
             Assert.Equal({"Gelir Vergisi", "Damga Vergisi"}, görülen.Skip(3).Take(2).ToArray())
             Assert.Equal({"06999"}, Değerler("zz_nakit_veriler", "muhbirimkodu").ToArray())
@@ -173,29 +153,16 @@ Public Class BordroRaporTests
             Assert.Matches("360 4 37,95 Damga Vergisi", metin)
             ' Opened again, the dialog shows what was saved; KAPAT leaves the tables as they are.
             Dim okunan As String = Nothing
-            Diyalogda(b, Sub(d)
-                             okunan = d.GridVeriler.Rows(0).Cells(1).Value & "|" & d.GridKodlar.Rows(4).Cells("E2").Value
-                             d.GridVeriler.Rows(0).Cells(1).Value = "11111"
-                             d.BtnKapat.PerformClick()
-                         End Sub)
+            Pencerede(Of Frm553NakitParametre)(Sub() b.BtnNakitBilgiler.PerformClick(),
+                                               Sub(d)
+                                                   okunan = d.GridVeriler.Rows(0).Cells(1).Value & "|" & d.GridKodlar.Rows(4).Cells("E2").Value
+                                                   d.GridVeriler.Rows(0).Cells(1).Value = "11111"
+                                                   d.BtnKapat.PerformClick()
+                                               End Sub)
             Assert.Equal("06999|4", okunan)
             Assert.Equal({"06999"}, Değerler("zz_nakit_veriler", "muhbirimkodu").ToArray())
         Finally
-            Bitir()
+            Kapat()
         End Try
-    End Sub
-
-    ''' <summary>Clicks ÖDEME EMRİ VERİLERİ and runs the action on the open dialog.</summary>
-    Private Sub Diyalogda(b As Frm551Bordro, iş As Action(Of Frm553NakitParametre))
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.OfType(Of Frm553NakitParametre)().FirstOrDefault()
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               iş(d)
-                           End Sub
-        t.Start()
-        b.BtnNakitBilgiler.PerformClick()
-        t.Dispose()
     End Sub
 End Class

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Ücretli bordrosu (Frm551Bordro) opened from the main form on the rates of the notes' worked example:
 ''' katsayı 1, gösterge 100 / 150, SGK 2 / 5 / 7,5 / 9 / 11 and 1 (retired), damga 0,759 %, exemption
@@ -45,17 +43,8 @@ Public Class BordroTests
     End Function
 
     Private Function Aç(yol As String) As Frm551Bordro
-        Başlat(yol).BtnBordro.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm551Bordro
+        Return EkranıAç(Of Frm551Bordro)(Başlat(yol).BtnBordro)
     End Function
-
-    Private Sub Bitir()
-        For Each fr In Application.OpenForms.OfType(Of Frm551Bordro)().ToList()
-            fr.Close()
-        Next
-        Kapat()
-    End Sub
 
     Private Function Sütun(g As DataGridView, c As Integer) As String()
         Dim d As New List(Of String)
@@ -65,17 +54,8 @@ Public Class BordroTests
         Return d.ToArray()
     End Function
 
-    ''' <summary>A user's click on a cell: the cell becomes current, then CellClick is raised.</summary>
-    Private Sub Tıkla(g As DataGridView, satır As Integer)
-        g.CurrentCell = g.Rows(satır).Cells(1)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(1, satır)})
-    End Sub
-
     Private Function Matrah(tcno As String, ay As String) As String
-        Dim r As New ADODB.Recordset
-        r.Open("Select * from zz_kümülatif where tcno='" & tcno & "'", ptjModul.conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        Matrah = r.Fields(ay).Value & ""
-        r.Close()
+        Return Kayıtlar("Select * from zz_kümülatif where tcno='" & tcno & "'", ay).First()
     End Function
 
     <Fact>
@@ -96,7 +76,7 @@ Public Class BordroTests
             Assert.Equal("2.363,39", b.TxtNET.Text)
             Assert.Equal("2924", Matrah("111", "2"))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -115,7 +95,7 @@ Public Class BordroTests
             Assert.Equal({"CEMİL KAYA"}, Sütun(b.GridÖgretmenler, 2))
             Assert.Equal({"333"}, Sütun(b.GridÖgretmenler, 1))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -124,27 +104,27 @@ Public Class BordroTests
         Dim b = Aç(Hazırla())
         Try
             ' BURAK: (10 + 6)×100 = 1600; base 1376, tax (1600−1000)×15% = 90; damga 12,14
-            Tıkla(b.GridÖgretmenler, 1)
+            Tıkla(b.GridÖgretmenler, 1, 1)
             Assert.Equal({"16", "0", "0", "0"}, Sütun(b.GridEkders, 1))
             Assert.Equal({"176,00", "120,00", "32,00", "144,00", "80,00", "0", "552,00", "90,00", "12,14", "654,14"}, Sütun(b.GridKesintiler, 1))
             Assert.Equal("1.273,86", b.TxtNET.Text)
             Assert.Equal("1376", Matrah("222", "2"))
             ' ALİ chosen again: the month's base is rewritten, not added, and January stays
-            Tıkla(b.GridÖgretmenler, 0)
-            Tıkla(b.GridÖgretmenler, 0)
+            Tıkla(b.GridÖgretmenler, 0, 1)
+            Tıkla(b.GridÖgretmenler, 0, 1)
             Assert.Equal("2.363,39", b.TxtNET.Text)
             Assert.Equal("2924", Matrah("111", "2"))
             Assert.Equal("109000", Matrah("111", "1"))
             ' CEMİL, retired: 3400 gross; 30 days (3400 \ 100, capped); no SGK 11 / 2; 24,5 % = 833 and
             ' 7,5 % = 255 taken; base 3400−306−170−255 = 2669 over 2669 (March's 99999 not counted); tax 360
             b.ComboStatü.SelectedIndex = 1
-            Tıkla(b.GridÖgretmenler, 0)
+            Tıkla(b.GridÖgretmenler, 0, 1)
             Assert.Equal({"3.400,00", "30", "0", "0", "0", "255,00", "833,00", "3.655,00", "2.669,00", "2669", "1.000,00", "0,00"}, Sütun(b.GridHakedisler, 1))
             Assert.Equal({"0", "255,00", "0", "0", "0", "833,00", "1.088,00", "360,00", "25,81", "1.473,81"}, Sütun(b.GridKesintiler, 1))
             Assert.Equal("2.181,19", b.TxtNET.Text)
             Assert.Equal("2669", Matrah("333", "2"))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -157,11 +137,11 @@ Public Class BordroTests
                            New String() {"229000", "719,48"},         ' crosses 230000: 1000×20% + 1924×27%
                            New String() {"240000", "648,00"}}         ' above: 2400×27%
                 ptjModul.conn.Execute("update zz_kümülatif set ""1""='" & d(0) & "' where tcno='111'")
-                Tıkla(b.GridÖgretmenler, 0)
+                Tıkla(b.GridÖgretmenler, 0, 1)
                 Assert.Equal(d(1), b.GridKesintiler.Rows(7).Cells(1).Value)
             Next
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -175,7 +155,7 @@ Public Class BordroTests
             Assert.Equal("20,81", b.GridKesintiler.Rows(8).Cells(1).Value)
             Assert.Equal("2.418,39", b.TxtNET.Text)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 End Class

@@ -23,14 +23,10 @@ Public Class HesaplamaTests
             Ekle("ücrettürleri", "tür_kodu", CStr(kod), "ekders_türü", If(kod = 517, "NÖBET GÖREVİ", "TÜR " & kod), "ekders_türü_kısa", "T" & kod)
         Next
         Ekle("tatiller", "yıl", "2024", "ayno", "4", "8", "AT", "9", "AT", "10", "AT", "11", "AT", "12", "AT")
-        Dim dönem As New ADODB.Connection
-        dönem.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dönemDosyası)
-        dönem.Execute("Create TABLE aktifpersonel (sıra Text, personeltcno Text, personelad Text, personelgörev Text)")
+        DönemPersoneliYaz(dönemDosyası, Personel)
         For Each p In Personel
             Ekle("Ögretmenler", "sıra", p(0), "tcno", p(1), "adısoyadı", p(2), "görevi", p(3), "kadro", "KADROLU", "hesaplama", "NORMAL", "baslamatarihi", "01.09.2010")
-            dönem.Execute("insert into aktifpersonel values ('" & p(0) & "','" & p(1) & "','" & p(2) & "','" & p(3) & "')")
         Next
-        dönem.Close()
         Ekle("GörevParametreleri", "personel", "ÖĞRETMEN", "maaş", "15")
         Ekle("GörevParametreleri", "personel", "MÜDÜR YARDIMCISI", "maaş", "6", "yönetimpdr", "7", "yönetimpdrAT", "5", "yönetimpdrYT", "4")
         Ekle("GörevParametreleri", "personel", "ALAN / BÖLÜM ŞEFİ", "maaş", "15", "yönetimpdr", "6")
@@ -43,9 +39,7 @@ Public Class HesaplamaTests
         Program("444", "500", "2,2,2,2", "nöbetgünü", "ÇARŞAMBA")
         Program("555", "500", "4,4,4,4,4", "nöbetgünü", "PERŞEMBE")
         Kapat()
-        Başlat(yol).BtnPuantaj.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm11PuantajHesapla
+        Return EkranıAç(Of Frm11PuantajHesapla)(Başlat(yol).BtnPuantaj)
     End Function
 
     ''' <summary>A ProgramBilgileri record: hours Pzt..Paz as a comma list, then field/value pairs.</summary>
@@ -58,12 +52,6 @@ Public Class HesaplamaTests
         Next
         değerler.AddRange(alanlar)
         Ekle("ProgramBilgileri", değerler.ToArray())
-    End Sub
-
-    Private Sub Bitir()
-        EKDERS_PUANTAJ.My.MyProject.Forms.Frm11PuantajHesapla.Close()
-        Application.DoEvents()
-        Kapat()
     End Sub
 
     ''' <summary>Ticks only the given staff (by tcno) and clicks HESAPLA, closing its closing message.</summary>
@@ -84,9 +72,7 @@ Public Class HesaplamaTests
 
     ''' <summary>A teacher's hours of one code on one day (column header ddMM after the run).</summary>
     Private Function Gün(f As Frm11PuantajHesapla, tcno As String, kod As String, ddMM As String) As String
-        Dim g = f.GridPuantaj
-        Dim r = g.Rows.Cast(Of DataGridViewRow).First(Function(x) x.Cells(1).Value & "" = tcno And x.Cells(4).Value & "" = kod)
-        Return r.Cells(Sütun(g, ddMM)).Value & ""
+        Return PuantajSatırı(f, tcno, kod).Cells(Sütun(f.GridPuantaj, ddMM)).Value & ""
     End Function
 
     ''' <summary>
@@ -111,7 +97,7 @@ Public Class HesaplamaTests
             Assert.Equal({"2", ""}, {Gün(f, "111", "505", "1504"), Gün(f, "111", "505", "1604")})
             Assert.Equal(62, Val(f.GridPersonel.Rows(0).Cells(8).Value))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -131,7 +117,7 @@ Public Class HesaplamaTests
             Assert.Equal({"2", "1", "2", "4"}, {Gün(f, "333", "540", "0104"), Gün(f, "333", "540", "0304"), Gün(f, "333", "539", "1304"), Gün(f, "333", "515", "1304")})
             Assert.Equal(81, Val(f.GridPersonel.Rows(2).Cells(8).Value))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -158,7 +144,7 @@ Public Class HesaplamaTests
             Assert.Equal({"", ""}, {Gün(f, "555", "501", "0804"), Gün(f, "555", "503", "0804")})
             Assert.Equal({45, 69}, {Val(f.GridPersonel.Rows(3).Cells(8).Value), Val(f.GridPersonel.Rows(4).Cells(8).Value)})
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -192,7 +178,7 @@ Public Class HesaplamaTests
             Assert.Equal({"501=45", "505=8", "506=9"}, Toplamlar(f, "111"))
             Assert.Empty(Toplamlar(f, "222"))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
     ''' <summary>
@@ -220,7 +206,7 @@ Public Class HesaplamaTests
             Assert.Equal({"1", ""}, {Gün(f, "444", "503", "2904"), Gün(f, "444", "503", "3004")})
             Assert.Equal({"1", "3", "3", "3", ""}, {Gün(f, "555", "501", "1504"), Gün(f, "555", "501", "2204"), Gün(f, "555", "517", "2304"), Gün(f, "555", "517", "1804"), Gün(f, "555", "517", "2504")})
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 End Class

@@ -27,35 +27,16 @@ Public Class NöbetYeriTests
     End Function
 
     Private Function NöbetYeriAç(f As AnaFrm2) As Frm44NöbetYeriBelirleme
-        f.BtnNöbetYeri.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm44NöbetYeriBelirleme
+        Return EkranıAç(Of Frm44NöbetYeriBelirleme)(f.BtnNöbetYeri)
     End Function
 
     Private Function MüdYrdAç(f As AnaFrm2) As Frm44NöbMüdYrd2
-        f.BtnMüdYrd.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm44NöbMüdYrd2
+        Return EkranıAç(Of Frm44NöbMüdYrd2)(f.BtnMüdYrd)
     End Function
-
-    Private Sub Bitir(form As Form)
-        If form IsNot Nothing Then form.Close()
-        Application.DoEvents()
-        Kapat()
-    End Sub
 
     ' nöbetgünü|nöbetyeri|nöbetdurumu|nöbetyerkodu of the teacher's saved rows.
     Private Function Kayıt(tcno As String) As List(Of String)
-        Dim r As New ADODB.Recordset, liste As New List(Of String)
-        r.Open("Select * from ProgramBilgileri", ptjModul.conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        Do While Not r.EOF
-            If r.Fields("tcno").Value & "" = tcno Then
-                liste.Add(String.Join("|", {"nöbetgünü", "nöbetyeri", "nöbetdurumu", "nöbetyerkodu"}.Select(Function(a) r.Fields(a).Value & "")))
-            End If
-            r.MoveNext()
-        Loop
-        r.Close()
-        Return liste
+        Return Kayıtlar("Select * from ProgramBilgileri where tcno='" & tcno & "'", "nöbetgünü", "nöbetyeri", "nöbetdurumu", "nöbetyerkodu")
     End Function
 
     Private Function Hücre(grid As DataGridView, kod As String, gün As String) As DataGridViewCell
@@ -64,10 +45,9 @@ Public Class NöbetYeriTests
 
     <Fact>
     Public Sub NöbetYeri_Açılış_ÖğretmenlerYuvalarVeKayıtlıNöbetlerGelir()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim n = NöbetYeriAç(f)
-            frm = n
             Dim ö = n.GridÖgretmenler
             Assert.Equal({"AHMET YILMAZ", "AYŞE KAYA", "MEHMET DEMİR", "FATMA ÇELİK", "ZEYNEP ARSLAN"},
                          ö.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value & ""))
@@ -87,16 +67,15 @@ Public Class NöbetYeriTests
             Assert.Equal(2, y.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Count(Function(c) c.ColumnIndex > 2 AndAlso c.Value & "" <> "" AndAlso c.Value & "" <> "X"))
             Assert.StartsWith("1. ", n.Label1.Text)
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub NöbetYeri_ÇiftTıklama_ÖğretmeniTaşırSilerVeKaydeder()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim n = NöbetYeriAç(f)
-            frm = n
             Dim y = n.GridNöbetYerleri
             Tıkla(n.GridÖgretmenler, 0, 2)                          ' AHMET YILMAZ, at 11 on Monday
             ÇiftTıkla(y, Satır(y, 1, "12"), Sütun(y, "PAZARTESİ"))  ' moved to the second slot
@@ -109,16 +88,15 @@ Public Class NöbetYeriTests
             Assert.Equal("Nöbet tutmuyor", n.GridÖgretmenler.Rows(0).Cells(3).Value)
             Assert.Equal({"Nöbet tutmuyor|||"}, Kayıt("111"))
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub NöbetYeri_KaydıOlmayanÖğretmenYerleşinceProgramBilgileriSatırıAçılır()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim n = NöbetYeriAç(f)
-            frm = n
             Dim y = n.GridNöbetYerleri
             Tıkla(n.GridÖgretmenler, 2, 2)                          ' MEHMET DEMİR, no row
             ÇiftTıkla(y, Satır(y, 1, "11"), Sütun(y, "CUMA"))
@@ -129,16 +107,15 @@ Public Class NöbetYeriTests
             Assert.Equal({"500", "YOK", "YOK"}, {r.Fields("kod").Value, r.Fields("rehberlikvar").Value, r.Fields("kulüpvar").Value})
             r.Close()
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub NöbetYeri_KapalıYuvaUyarıylaReddedilir()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim n = NöbetYeriAç(f)
-            frm = n
             Dim y = n.GridNöbetYerleri
             Tıkla(n.GridÖgretmenler, 2, 2)                          ' MEHMET DEMİR
             Dim kutular = Uyarılar(Sub() ÇiftTıkla(y, Satır(y, 1, "12"), Sütun(y, "SALI")))
@@ -147,16 +124,15 @@ Public Class NöbetYeriTests
             Assert.Equal("", n.GridÖgretmenler.Rows(2).Cells(4).Value & "")
             Assert.Equal({"Nöbet tutmuyor|||"}, Kayıt("333"))
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub NöbetYeri_SağTıklamaTıklananHücredekiÖğretmeniSabitlerVeSerbestBırakır()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim n = NöbetYeriAç(f)
-            frm = n
             Dim y = n.GridNöbetYerleri
             y.CurrentCell = Hücre(y, "21", "SALI")                   ' AYŞE KAYA is current
             SağTıkla(y, Satır(y, 1, "11"), Sütun(y, "PAZARTESİ"))    ' right click on AHMET YILMAZ
@@ -177,16 +153,15 @@ Public Class NöbetYeriTests
             Assert.Equal({"SALI|2) KORİDOR|DÖNERLİ|21"}, Kayıt("222"))
             Assert.Equal("DÖNERLİ", n.GridÖgretmenler.Rows(1).Cells(5).Value)
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub NöbetYeri_SeçilenÖğretmeninKoduGörünürTaşınanSabitinEskiHücresiSabitGörünmez()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim n = NöbetYeriAç(f)
-            frm = n
             Dim y = n.GridNöbetYerleri
             Tıkla(n.GridÖgretmenler, 1, 2)                          ' AYŞE KAYA, pinned at 21 on Tuesday
             Assert.Equal("21", n.LBLsecilenYerKodu.Text)
@@ -198,17 +173,16 @@ Public Class NöbetYeriTests
             Assert.True(n.SabitleToolStripMenuItem.Available)
             n.ContextMenuStrip1.Close()
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub MüdYrd_Açılış_YardımcılarGünlerineYerleşirKayıtlıTabloÜsteGelir()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Ekle("NöbetYerleriMüdYrd", "sıra", "2", "nöbetci", "2. NÖBETCİ MÜDÜR YARDIMCISI", "CUMA", "ALİ ŞAHİN")
             Dim m = MüdYrdAç(f)
-            frm = m
             Assert.Equal({"ALİ ŞAHİN|ÇARŞAMBA", "ZEYNEP ARSLAN|PERŞEMBE"},
                          m.GridMüdYrd.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value & "|" & r.Cells(3).Value))
             Dim t = m.GridNöbetTablo
@@ -216,16 +190,15 @@ Public Class NöbetYeriTests
             Assert.Equal({"ALİ ŞAHİN", "ZEYNEP ARSLAN"}, {t.Rows(0).Cells(Sütun(t, "ÇARŞAMBA")).Value, t.Rows(0).Cells(Sütun(t, "PERŞEMBE")).Value})
             Assert.Equal({"", "", "", "", "ALİ ŞAHİN", "", ""}, Enumerable.Range(2, 7).Select(Function(c) t.Rows(1).Cells(c).Value & ""))
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub MüdYrd_ÇiftTıklama_YardımcıyıGüneKoyarSilerVeTabloyuKaydeder()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim m = MüdYrdAç(f)
-            frm = m
             Dim t = m.GridNöbetTablo
             Tıkla(m.GridMüdYrd, 1, 2)                               ' ZEYNEP ARSLAN
             ÇiftTıkla(t, 1, Sütun(t, "PAZARTESİ"))
@@ -238,16 +211,15 @@ Public Class NöbetYeriTests
             Assert.Equal({"", ""}, Değerler("NöbetYerleriMüdYrd", "ÇARŞAMBA"))
             Assert.Equal({"1. NÖBETCİ MÜDÜR YARDIMCISI", "2. NÖBETCİ MÜDÜR YARDIMCISI"}, Değerler("NöbetYerleriMüdYrd", "nöbetci"))
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub MüdYrd_AynıGüneİkinciKezKonamaz()
-        Dim f = Hazırla(), frm As Form = Nothing
+        Dim f = Hazırla()
         Try
             Dim m = MüdYrdAç(f)
-            frm = m
             Dim t = m.GridNöbetTablo
             Tıkla(m.GridMüdYrd, 0, 2)                               ' ALİ ŞAHİN, already on Wednesday
             Dim kutular = Uyarılar(Sub() ÇiftTıkla(t, 1, Sütun(t, "ÇARŞAMBA")))
@@ -255,7 +227,7 @@ Public Class NöbetYeriTests
             Assert.Equal("", t.Rows(1).Cells(Sütun(t, "ÇARŞAMBA")).Value & "")
             Assert.Empty(Değerler("NöbetYerleriMüdYrd", "nöbetci"))
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 End Class

@@ -1,6 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
-Imports EKDERS_PUANTAJ
 
 ''' <summary>
 ''' The weekly duty roster (Frm44NöbetYeriBelirleme2), opened from the main form's button on a
@@ -30,16 +28,8 @@ Public Class NöbetÇizelgesiTests
         Ekle("NöbetYerleriMüdYrd", "sıra", "1", "nöbetci", "1. NÖBETCİ MÜDÜR YARDIMCISI", "PAZARTESİ", "KEMAL ÖZ", "SALI", "SELİN AK", "ÇARŞAMBA", "KEMAL ÖZ", "PERŞEMBE", "SELİN AK", "CUMA", "")
         Ekle("NöbetYerleriMüdYrd", "sıra", "2", "nöbetci", "2. NÖBETCİ MÜDÜR YARDIMCISI", "PAZARTESİ", "SELİN AK", "SALI", "KEMAL ÖZ", "ÇARŞAMBA", "SELİN AK", "PERŞEMBE", "KEMAL ÖZ", "CUMA", "SELİN AK")
         Ekle("NöbetYerleriMüdYrd", "sıra", "3", "nöbetci", "3. NÖBETCİ MÜDÜR YARDIMCISI", "PAZARTESİ", "TARIK EN", "SALI", "TARIK EN", "ÇARŞAMBA", "TARIK EN", "PERŞEMBE", "TARIK EN", "CUMA", "TARIK EN")
-        ana.BtnNöbetYeri2.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm44NöbetYeriBelirleme2
+        Return EkranıAç(Of Frm44NöbetYeriBelirleme2)(ana.BtnNöbetYeri2)
     End Function
-
-    Private Sub Bitir()
-        Dim açık = Application.OpenForms.OfType(Of Frm44NöbetYeriBelirleme2).FirstOrDefault()
-        If açık IsNot Nothing Then açık.Close()
-        Kapat()
-    End Sub
 
     ''' <summary>Chooses 04.03.2024 (a Monday) to 17.03.2024: two weeks.</summary>
     Private Sub TarihSeç(f As Frm44NöbetYeriBelirleme2)
@@ -51,47 +41,6 @@ Public Class NöbetÇizelgesiTests
     ''' <summary>The day cells (columns 3-9) of a slot row.</summary>
     Private Function Satır(f As Frm44NöbetYeriBelirleme2, r As Integer) As String()
         Return Enumerable.Range(3, 7).Select(Function(c) CStr(f.GridNöbetYerleri.Rows(r).Cells(c).Value & "")).ToArray()
-    End Function
-
-    ''' <summary>Raises a grid event as the mouse would: OnCellClick, OnCellDoubleClick or, right button, OnCellMouseClick.</summary>
-    Private Sub Tıkla(grid As DataGridView, satır As Integer, sütun As Integer, Optional olay As String = "OnCellClick")
-        Dim e As EventArgs = New DataGridViewCellEventArgs(sütun, satır)
-        If olay = "OnCellMouseClick" Then
-            e = New DataGridViewCellMouseEventArgs(sütun, satır, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
-        Else
-            grid.CurrentCell = grid.Rows(satır).Cells(sütun)
-        End If
-        GetType(DataGridView).GetMethod(olay, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {e})
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Runs işlem and presses the button of the message box it opens; returns the box's caption.</summary>
-    Private Function Yanıtla(işlem As Action, Optional düğme As String = "OK") As String
-        Dim başlık As String = Nothing
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim kutu = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.GetType.Name = "MessageBoxForm")
-                               If kutu Is Nothing Then Exit Sub
-                               t.Stop()
-                               başlık = kutu.Text
-                               kutu.Controls.OfType(Of Button).First(Function(b) b.Text = düğme).PerformClick()
-                           End Sub
-        t.Start()
-        işlem()
-        t.Stop()
-        Return başlık
-    End Function
-
-    ''' <summary>Rows of a query, fields joined with "|".</summary>
-    Private Function Kayıtlar(sorgu As String, ParamArray alanlar() As String) As List(Of String)
-        Dim r As New ADODB.Recordset, liste As New List(Of String)
-        r.Open(sorgu, ptjModul.conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        Do While Not r.EOF
-            liste.Add(String.Join("|", alanlar.Select(Function(a) r.Fields(a).Value & "")))
-            r.MoveNext()
-        Loop
-        r.Close()
-        Return liste
     End Function
 
     Private Function Sütun(f As Frm44NöbetYeriBelirleme2, c As Integer) As String()
@@ -128,7 +77,7 @@ Public Class NöbetÇizelgesiTests
             Assert.Equal("17.03.2024", f.GridNöbetYerleri.Rows(0).Cells(9).Value)
             Assert.Equal({"", "HASAN ŞAHİN", "", "", "", "X", "X"}, Satır(f, 1))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -143,32 +92,32 @@ Public Class NöbetÇizelgesiTests
             Assert.Equal({"FATMA ÇELİK", "", "", "", "", "X", "X"}, Satır(f, 3))
 
             Tıkla(f.GridÖgretmenler, 5, 2)
-            Tıkla(f.GridNöbetYerleri, 1, 7, "OnCellDoubleClick")
+            ÇiftTıkla(f.GridNöbetYerleri, 1, 7)
             Assert.Equal("ZEYNEP ARSLAN", f.GridNöbetYerleri.Rows(1).Cells(7).Value)
             Assert.Equal({"CUMA", "1) BAHÇE", "DÖNERLİ", "11"}, Enumerable.Range(3, 4).Select(Function(c) CStr(f.GridÖgretmenler.Rows(5).Cells(c).Value)))
-            Tıkla(f.GridNöbetYerleri, 2, 7, "OnCellDoubleClick")
+            ÇiftTıkla(f.GridNöbetYerleri, 2, 7)
             Assert.Equal({"ZEYNEP ARSLAN", ""}, {2, 1}.Select(Function(r) CStr(f.GridNöbetYerleri.Rows(r).Cells(7).Value)))
-            Assert.Equal("UYARI", Yanıtla(Sub() Tıkla(f.GridNöbetYerleri, 4, 3, "OnCellDoubleClick")))
+            Assert.Equal("UYARI", Yanıtla(Sub() ÇiftTıkla(f.GridNöbetYerleri, 4, 3)))
             Assert.Equal("X", f.GridNöbetYerleri.Rows(4).Cells(3).Value)
-            Tıkla(f.GridNöbetYerleri, 2, 7, "OnCellDoubleClick")
+            ÇiftTıkla(f.GridNöbetYerleri, 2, 7)
             Assert.Equal("", f.GridNöbetYerleri.Rows(2).Cells(7).Value)
             Assert.Equal("", f.GridÖgretmenler.Rows(5).Cells(3).Value)
 
-            Tıkla(f.GridNöbetYerleri, 1, 3, "OnCellMouseClick")
+            SağTıkla(f.GridNöbetYerleri, 1, 3)
             Assert.True(f.SabitleToolStripMenuItem.Visible)
             Assert.False(f.SabitiKaldirToolStripMenuItem.Visible)
             f.SabitleToolStripMenuItem.PerformClick()
             Assert.Equal(Color.LightCoral, f.GridNöbetYerleri.Rows(1).Cells(3).Style.BackColor)
             Assert.Equal("SABİT", f.GridÖgretmenler.Rows(0).Cells(5).Value)
             Assert.Contains("04.03.2024|11|ALİ YILMAZ", Kayıtlar("Select * from NöbetYeritarih", "tarih", "yerkodu", "nöbetci"))
-            Tıkla(f.GridNöbetYerleri, 1, 3, "OnCellMouseClick")
+            SağTıkla(f.GridNöbetYerleri, 1, 3)
             Assert.True(f.SabitiKaldirToolStripMenuItem.Visible)
             f.SabitiKaldirToolStripMenuItem.PerformClick()
             f.MenuÖgrt.Close()
             Assert.NotEqual(Color.LightCoral, f.GridNöbetYerleri.Rows(1).Cells(3).Style.BackColor)
             Assert.Equal("DÖNERLİ", f.GridÖgretmenler.Rows(0).Cells(5).Value)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -186,7 +135,7 @@ Public Class NöbetÇizelgesiTests
             Assert.Equal({"ALİ YILMAZ", "AYŞE KAYA", "FATMA ÇELİK", "X"}, Sütun(f, 3))
             Assert.Equal({"ALİ YILMAZ", "MEHMET DEMİR", "", "HASAN ŞAHİN", "", "X", "X"}, Satır(f, 1))
 
-            Tıkla(f.GridNöbetYerleri, 2, 3, "OnCellMouseClick")
+            SağTıkla(f.GridNöbetYerleri, 2, 3)
             f.SabitleToolStripMenuItem.PerformClick()
             f.MenuÖgrt.Close()
             f.BtnAsagiPZT.PerformClick()
@@ -195,7 +144,7 @@ Public Class NöbetÇizelgesiTests
             f.BtnYukariPZT.PerformClick()
             Assert.Equal({"ALİ YILMAZ", "AYŞE KAYA", "FATMA ÇELİK", "X"}, Sütun(f, 3))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -227,11 +176,11 @@ Public Class NöbetÇizelgesiTests
             f.RBTNhafta2.PerformClick()
             Application.DoEvents()
             Assert.Equal("ALİ YILMAZ", f.GridNöbetYerleri.Rows(1).Cells(3).Value)
-            Assert.Equal("SİLME ONAYI", Yanıtla(Sub() f.BtnSilÖgrt.PerformClick(), "Yes"))
+            Assert.Equal("SİLME ONAYI", Yanıtla(Sub() f.BtnSilÖgrt.PerformClick(), DialogResult.Yes))
             Assert.Equal({"", "", "", "", "", "X", "X"}, Satır(f, 1))
             Assert.Equal({"04.03.2024", "05.03.2024", "07.03.2024"}, Kayıtlar(sorgu, "tarih").Distinct().OrderBy(Function(k) k))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -249,9 +198,9 @@ Public Class NöbetÇizelgesiTests
             Assert.Equal({"SELİN AK", "TARIK EN"}, {4, 11}.Select(nöbetçi))
             Assert.Equal({"", ""}, {5, 12}.Select(nöbetçi))
 
-            Tıkla(f.GridNöbetciMüdYrd, 5, 3, "OnCellMouseClick")
+            SağTıkla(f.GridNöbetciMüdYrd, 5, 3)
             f.MenuDegistir.DropDownItems.Cast(Of ToolStripItem).First(Function(m) m.Text = "TARIK EN").PerformClick()
-            Tıkla(f.GridNöbetciMüdYrd, 0, 3, "OnCellMouseClick")
+            SağTıkla(f.GridNöbetciMüdYrd, 0, 3)
             f.MenuSil.PerformClick()
             f.MenuMüdYrd.Close()
             Assert.Equal({"", "TARIK EN"}, {0, 5}.Select(nöbetçi))
@@ -266,11 +215,11 @@ Public Class NöbetÇizelgesiTests
             Assert.DoesNotContain(kayıtlı, Function(k) k.StartsWith("04.03.2024"))
 
             f.TabControl1.SelectedTab = f.TabPage2
-            Assert.Equal("SİLME ONAYI", Yanıtla(Sub() f.BtnSilMüdYrd.PerformClick(), "Yes"))
+            Assert.Equal("SİLME ONAYI", Yanıtla(Sub() f.BtnSilMüdYrd.PerformClick(), DialogResult.Yes))
             Assert.Empty(Kayıtlar(sorgu, "tarih"))
             Assert.Equal("", nöbetçi(5))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -280,7 +229,7 @@ Public Class NöbetÇizelgesiTests
         Try
             TarihSeç(f)
             f.BtnNöbetYerlestir.PerformClick()
-            Tıkla(f.GridNöbetYerleri, 1, 3, "OnCellMouseClick")
+            SağTıkla(f.GridNöbetYerleri, 1, 3)
             f.SabitleToolStripMenuItem.PerformClick()
             f.MenuÖgrt.Close()
             f.BtnEkdersAktar.PerformClick()
@@ -292,7 +241,7 @@ Public Class NöbetÇizelgesiTests
             Assert.Equal(6, kayıtlı.Count)
             Assert.Equal("SABİT", f.GridÖgretmenler.Rows(0).Cells(5).Value)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 End Class

@@ -35,9 +35,7 @@ Public Class NöbetÇıktıTests
         For Each m In {({0, "MEHMET YILDIZ"}), ({1, "ZEYNEP ARSLAN"}), ({5, "ZEYNEP ARSLAN"}), ({8, "MEHMET YILDIZ"})}
             Ekle("NöbetYeritarih", "tarih", T(m(0)), "gün", GünAdıAlUzun(T(m(0))), "yerkodu", "MY", "yeradı", "NÖBETÇİ MÜDÜR YARDIMCISI", "nöbetci", m(1))
         Next
-        f.BtnNöbetYeri2.PerformClick()
-        Application.DoEvents()
-        Dim frm = EKDERS_PUANTAJ.My.MyProject.Forms.Frm44NöbetYeriBelirleme2
+        Dim frm = EkranıAç(Of Frm44NöbetYeriBelirleme2)(f.BtnNöbetYeri2)
         ' The range as a user picks it: this week's Monday to the Sunday of the last week.
         frm.DTsonTarih.Value = Pzt.AddDays(7 * haftaSayısı - 1)
         frm.DTbaşTarih.Value = Pzt
@@ -45,38 +43,12 @@ Public Class NöbetÇıktıTests
         Return frm
     End Function
 
-    Private Sub Bitir(frm As Form)
-        If frm IsNot Nothing Then frm.Close()
-        Application.DoEvents()
-        Kapat()
-    End Sub
-
     ' Clicks a print button; a timer acts on the options dialog it opens (sets options, presses a
     ' button). Returns the text of the written demo PDF, pages split by form feeds, or Nothing.
-    Private Function Yazdır(düğme As Button, Optional dialog As Action(Of Form) = Nothing) As String
-        Dim dosya = Path.Combine(Application.StartupPath, "puantajdemorapor.pdf")
-        File.Delete(dosya)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
-                               If d Is Nothing Then Exit Sub
-                               t.Stop()
-                               dialog(d)
-                           End Sub
-        If dialog IsNot Nothing Then t.Start()
-        Try
-            düğme.PerformClick()
-        Catch ex As System.ComponentModel.Win32Exception
-            ' Opening the finished PDF fails under Mono after the file is written.
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        If Not File.Exists(dosya) Then Return Nothing
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & dosya & """ -") With {
-                              .UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = System.Text.Encoding.UTF8})
-        Dim metin = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
+    Private Function Yazdır(düğme As Button, Optional seçenekler As Action(Of Form) = Nothing) As String
+        If seçenekler Is Nothing Then Return DemoRaporuYazdır(düğme)
+        Dim metin As String = Nothing
+        Pencerede(Sub() metin = DemoRaporuYazdır(düğme), seçenekler)
         Return metin
     End Function
 
@@ -90,10 +62,8 @@ Public Class NöbetÇıktıTests
 
     <Fact>
     Public Sub TekTablo_HaftaİçiTablosuÖğretmenlerMüdürYardımcılarıBaşlıkVeAçıklamalarla()
-        Dim frm As Form = Nothing
         Try
             Dim n = Aç()
-            frm = n
             Dim metin = Yazdır(n.BtnYazdirTekTablo, Tektablo(True))
             Assert.NotNull(metin)
             For Each s In {"NÖBETÇİ ÖĞRETMENLER TABLOSU", "ANKARA / ÇANKAYA / ATATÜRK LİSESİ", "PAZARTESİ", "CUMA", "ALİ VELİ", "AYŞE DEMİR", "CAN ŞAHİN",
@@ -107,16 +77,14 @@ Public Class NöbetÇıktıTests
             Assert.DoesNotContain("(" & T(5) & ")", metin)
             Assert.Equal(1, Regex.Matches(metin, "AYŞE DEMİR").Count)
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub TekTablo_HaftaSonuSeçilinceHaftaSonuSütunlarıVar_İptalYazdırmaz()
-        Dim frm As Form = Nothing
         Try
             Dim n = Aç()
-            frm = n
             Dim metin = Yazdır(n.BtnYazdirTekTablo, Tektablo(False))
             Assert.Matches("PAZAR\b", metin)
             For Each s In {"CUMARTESİ", "FATMA GÜNEŞ", "(" & T(5) & ")"}
@@ -124,7 +92,7 @@ Public Class NöbetÇıktıTests
             Next
             Assert.Null(Yazdır(n.BtnYazdirTekTablo, Tektablo(False, "İPTAL")))
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
@@ -132,14 +100,12 @@ Public Class NöbetÇıktıTests
     ' the clean file removed; licensed: the clean nöbettablosu file is kept as it is.
     <Fact>
     Public Sub TekTablo_DemoDamgalıKopya_LisanslıTemizDosya()
-        Dim frm As Form = Nothing, demo = Path.Combine(Application.StartupPath, "puantajdemorapor.pdf")
         Dim temiz = Path.Combine(Application.StartupPath, "nöbettablosu0.pdf")
         Try
             Dim n = Aç()
-            frm = n
             File.Delete(temiz)
             Assert.NotNull(Yazdır(n.BtnYazdirTekTablo, Tektablo(True)))
-            Assert.Contains("/Subtype/Image", File.ReadAllText(demo, System.Text.Encoding.GetEncoding(28591)))
+            Assert.Contains("/Subtype/Image", File.ReadAllText(DemoRaporu, System.Text.Encoding.GetEncoding(28591)))
             Assert.False(File.Exists(temiz))
             ptjModul.DemoBoolean = True
             Assert.Null(Yazdır(n.BtnYazdirTekTablo, Tektablo(True)))
@@ -147,16 +113,14 @@ Public Class NöbetÇıktıTests
         Finally
             ptjModul.DemoBoolean = False
             File.Delete(temiz)
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub TümHaftalar_HerHaftanınÇizelgesiVeMüdürYardımcılarıTekPdfte()
-        Dim frm As Form = Nothing
         Try
             Dim n = Aç(2)
-            frm = n
             Assert.True(n.RBTNhafta2.Enabled)
             Dim metin = Yazdır(n.BtnYazdırTümHaftalar)
             Assert.NotNull(metin)
@@ -174,16 +138,14 @@ Public Class NöbetÇıktıTests
             Assert.DoesNotContain("ZEYNEP ARSLAN", hafta2)
             Assert.Contains("1) Nöbet 08.00 de başlar.", hafta2)
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub NöbetDefteri_HerTarihBirSayfa_HaftaSonuAtlanır_SayfaNoVerilendenBaşlar()
-        Dim frm As Form = Nothing
         Try
             Dim n = Aç()
-            frm = n
             Dim metin = Yazdır(n.BtnYazdirNöbetDefteri,
                                Sub(d)
                                    Dim s = DirectCast(d, Frm44NöbetDefteriSeçenekleri)
@@ -201,16 +163,14 @@ Public Class NöbetÇıktıTests
             Assert.Contains("CAN ŞAHİN", sayfalar(1)) : Assert.Contains("ZEYNEP ARSLAN", sayfalar(1))
             Assert.DoesNotContain("FATMA GÜNEŞ", metin)
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 
     <Fact>
     Public Sub İmzaSirküsü_HerÖğretmenHaftadakiNöbetTarihiGünüVeYeriyle()
-        Dim frm As Form = Nothing
         Try
             Dim n = Aç()
-            frm = n
             Dim metin = Yazdır(n.BtnYazİmzaSirküsü)
             Assert.Contains("İMZA SİRKÜSÜ", metin)
             Assert.Contains("ATATÜRK LİSESİ", metin)
@@ -222,7 +182,7 @@ Public Class NöbetÇıktıTests
             Assert.DoesNotContain("HASAN KAYA", metin)
             Assert.Equal(8, n.GridNöbetSirkü.Rows.Count)
         Finally
-            Bitir(frm)
+            Kapat()
         End Try
     End Sub
 End Class

@@ -25,82 +25,22 @@ Public Class PuantajTests
                         ({"2", "22222222222", "MEHMET KAYA", "ÖĞRETMEN", "SÖZLEŞMELİ", "NORMAL", "11.03.2024"}),
                         ({"3", "33333333333", "ALİ DEMİR", "ÜCRETLİ ÖĞRETMEN", "ÜCRETLİ", "NORMAL", "01.09.2023"}),
                         ({"4", "44444444444", "FATMA ŞAHİN", "MÜDÜR YARDIMCISI", "GÖREVLENDİRME", "%25 FAZLA", "01.09.2015"})}
-        Dim dönem As New ADODB.Connection
-        dönem.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DönemDosyası)
-        dönem.Execute("Create TABLE aktifpersonel (sıra Text, personeltcno Text, personelad Text, personelgörev Text)")
+        DönemPersoneliYaz(DönemDosyası, personel)
         For Each p In personel
             Ekle("Ögretmenler", "sıra", p(0), "tcno", p(1), "adısoyadı", p(2), "görevi", p(3), "kadro", p(4), "hesaplama", p(5), "baslamatarihi", p(6))
-            Dim r As New ADODB.Recordset
-            r.Open("Select * from aktifpersonel", dönem, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            r.AddNew()
-            r.Fields("sıra").Value = p(0) : r.Fields("personeltcno").Value = p(1) : r.Fields("personelad").Value = p(2) : r.Fields("personelgörev").Value = p(3)
-            r.Update()
-            r.Close()
         Next
-        dönem.Close()
         Ekle("ProgramBilgileri", "tcno", "11111111111", "kod", "500", "Pzt", "6", "Sal", "6", "Çrş", "6", "Prş", "6", "Cum", "6")
         Ekle("ProgramBilgileri", "tcno", "33333333333", "kod", "500", "Pzt", "2", "Sal", "2", "Çrş", "2", "Prş", "2", "Cum", "2")
         Ekle("GörevParametreleri", "personel", "ÖĞRETMEN", "maaş", "15")
         Kapat()
-        Dim ana = Başlat(yol)
-        ana.BtnPuantaj.PerformClick()
-        Application.DoEvents()
-        Return EKDERS_PUANTAJ.My.MyProject.Forms.Frm11PuantajHesapla
+        Return EkranıAç(Of Frm11PuantajHesapla)(Başlat(yol).BtnPuantaj)
     End Function
-
-    Private Sub Bitir()
-        EKDERS_PUANTAJ.My.MyProject.Forms.Frm11PuantajHesapla.Close()
-        Application.DoEvents()
-        Kapat()
-    End Sub
-
-    ''' <summary>The next form that opens (a message box or a dialog) gets the given handling.</summary>
-    Private Sub SonrakiPencere(işlem As Action(Of Form))
-        Dim önce = Application.OpenForms.Cast(Of Form).ToList()
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim yeni = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) Not önce.Contains(x) AndAlso x.Visible)
-                               If yeni Is Nothing Then Exit Sub
-                               t.Stop()
-                               işlem(yeni)
-                           End Sub
-        t.Start()
-    End Sub
-
-    Private Sub Yanıtla(sonuç As DialogResult)
-        SonrakiPencere(Sub(m) m.DialogResult = sonuç)
-    End Sub
 
     ''' <summary>Runs the calculation from the personnel tab, answering its closing message.</summary>
     Private Sub Hesapla(f As Frm11PuantajHesapla)
-        Yanıtla(DialogResult.OK)
-        f.BtnHesapla.PerformClick()
+        Yanıtla(Sub() f.BtnHesapla.PerformClick())
         Application.DoEvents()
     End Sub
-
-    Private Sub Tıkla(grid As DataGridView, sütun As Integer, satır As Integer)
-        Dim m = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        m.Invoke(grid, {New DataGridViewCellEventArgs(sütun, satır)})
-    End Sub
-
-    Private Sub SağTıkla(grid As DataGridView, sütun As Integer, satır As Integer)
-        Dim m = GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        m.Invoke(grid, {New DataGridViewCellMouseEventArgs(sütun, satır, 2, 2, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))})
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Types a value into a cell the way the user does: edit, text, leave the cell.</summary>
-    Private Sub Yaz(grid As DataGridView, sütun As Integer, satır As Integer, değer As String)
-        grid.CurrentCell = grid.Rows(satır).Cells(sütun)
-        grid.BeginEdit(True)
-        grid.EditingControl.Text = değer
-        grid.EndEdit()
-        Application.DoEvents()
-    End Sub
-
-    Private Function Satır(f As Frm11PuantajHesapla, tcno As String, kod As String) As DataGridViewRow
-        Return f.GridPuantaj.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value & "" = tcno And r.Cells(4).Value & "" = kod)
-    End Function
 
     <Fact>
     Public Sub AçılışPersoneliTarihleriKadroRenkleriyleListelerSeçimVeTarihSeçicilerSatırlaraYazar()
@@ -122,7 +62,7 @@ Public Class PuantajTests
                 f.CBoxTümü.Checked = False
                 Assert.All(.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.False(CBool(r.Cells(1).Value)))
                 Assert.False(f.BtnHesapla.Enabled)
-                Tıkla(f.GridPersonel, 1, 2)
+                Tıkla(f.GridPersonel, 2, 1)
                 Assert.True(CBool(.Rows(2).Cells(1).Value))
                 Assert.Equal("Seçilen: 1", f.LBLPersonelSeçilen.Text)
                 Assert.True(f.BtnHesapla.Enabled)
@@ -130,7 +70,7 @@ Public Class PuantajTests
                 Assert.Equal("Seçilen: 4", f.LBLPersonelSeçilen.Text)
 
                 ' per-person pickers write the clicked row, a date off the period in red
-                Tıkla(f.GridPersonel, 3, 2)
+                Tıkla(f.GridPersonel, 2, 3)
                 f.DTsonTarih.Value = New Date(2024, 3, 20)
                 Assert.Equal("20.03.2024", .Rows(2).Cells(6).Value)
                 Assert.Equal(Color.Red, .Rows(2).Cells(6).Style.ForeColor)
@@ -143,7 +83,7 @@ Public Class PuantajTests
                 Assert.Equal(Color.Black, .Rows(2).Cells(6).Style.ForeColor)
             End With
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -154,52 +94,47 @@ Public Class PuantajTests
             Hesapla(f)
             Dim g = f.GridPuantaj
             Dim ilkGün = 6
-            Dim s501 = Satır(f, "11111111111", "501")
+            Dim s501 = PuantajSatırı(f, "11111111111", "501")
             Dim eski = Val(s501.Cells(g.ColumnCount - 3).Value)
             Dim genel = Val(g.Rows(s501.Index).Cells(g.ColumnCount - 2).Value)
             Dim önceki = Val(s501.Cells(ilkGün).Value)
-            Yaz(g, ilkGün, s501.Index, CStr(önceki + 4))
+            HücreyeYaz(g, s501.Index, ilkGün, CStr(önceki + 4))
             Assert.Equal(eski + 4, Val(s501.Cells(g.ColumnCount - 3).Value))
             Assert.Equal(genel + 4, Val(s501.Cells(g.ColumnCount - 2).Value))
 
             ' SATIR EKLE: the dialog's chosen pay type is inserted above the clicked row
             Dim sayı = g.Rows.Count
-            SağTıkla(g, ilkGün, s501.Index)
+            SağTıkla(g, s501.Index, ilkGün)
             f.ContextMenuStrip1.Close()
-            SonrakiPencere(Sub(d)
-                               Dim e = CType(d, Frm11PuantajSatırekle)
-                               e.GridTürler.CurrentCell = e.GridTürler.Rows(1).Cells(0)
-                               e.BtnOK.PerformClick()
-                           End Sub)
-            f.SATIREKLEToolStripMenuItem.PerformClick()
+            Pencerede(Of Frm11PuantajSatırekle)(Sub() f.SATIREKLEToolStripMenuItem.PerformClick(),
+                                                Sub(e)
+                                                    e.GridTürler.CurrentCell = e.GridTürler.Rows(1).Cells(0)
+                                                    e.BtnOK.PerformClick()
+                                                End Sub)
             Assert.Equal(sayı + 1, g.Rows.Count)
             Dim eklenen = g.Rows(s501.Index - 1)
             Assert.Equal({"11111111111", "AYŞE YILMAZ", "502", "GECE"}, {eklenen.Cells(1).Value & "", eklenen.Cells(2).Value & "", eklenen.Cells(4).Value & "", eklenen.Cells(5).Value & ""})
             ' İPTAL adds nothing
-            SonrakiPencere(Sub(d) CType(d, Frm11PuantajSatırekle).BtnKapat.PerformClick())
-            f.SATIREKLEToolStripMenuItem.PerformClick()
+            Pencerede(Of Frm11PuantajSatırekle)(Sub() f.SATIREKLEToolStripMenuItem.PerformClick(), Sub(e) e.BtnKapat.PerformClick())
             Assert.Equal(sayı + 1, g.Rows.Count)
 
             ' SATIR SİL refuses a 500 row
-            Dim s500 = Satır(f, "11111111111", "500")
-            SağTıkla(g, ilkGün, s500.Index)
+            Dim s500 = PuantajSatırı(f, "11111111111", "500")
+            SağTıkla(g, s500.Index, ilkGün)
             f.ContextMenuStrip1.Close()
-            Yanıtla(DialogResult.OK)
-            f.SATIRSİLToolStripMenuItem.PerformClick()
+            Yanıtla(Sub() f.SATIRSİLToolStripMenuItem.PerformClick())
             Assert.Equal(sayı + 1, g.Rows.Count)
             ' No keeps the row, Yes deletes it and re-totals
-            Dim s501b = Satır(f, "33333333333", "501")
-            SağTıkla(g, ilkGün, s501b.Index)
+            Dim s501b = PuantajSatırı(f, "33333333333", "501")
+            SağTıkla(g, s501b.Index, ilkGün)
             f.ContextMenuStrip1.Close()
-            Yanıtla(DialogResult.No)
-            f.SATIRSİLToolStripMenuItem.PerformClick()
+            Yanıtla(Sub() f.SATIRSİLToolStripMenuItem.PerformClick(), DialogResult.No)
             Assert.Equal(sayı + 1, g.Rows.Count)
-            Yanıtla(DialogResult.Yes)
-            f.SATIRSİLToolStripMenuItem.PerformClick()
+            Yanıtla(Sub() f.SATIRSİLToolStripMenuItem.PerformClick(), DialogResult.Yes)
             Assert.Equal(sayı, g.Rows.Count)
             Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells(1).Value & "" = "33333333333" And r.Cells(4).Value & "" = "501")
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -209,12 +144,11 @@ Public Class PuantajTests
         Try
             Hesapla(f)
             Dim g = f.GridPuantaj
-            Dim s501 = Satır(f, "11111111111", "501")
-            Yaz(g, 6, s501.Index, "9")
+            Dim s501 = PuantajSatırı(f, "11111111111", "501")
+            HücreyeYaz(g, s501.Index, 6, "9")
             Dim beklenen = g.Rows.Cast(Of DataGridViewRow).Skip(2).Where(Function(r) r.Cells(4).Value & "" <> "500").
                 Select(Function(r) String.Join("|", Enumerable.Range(0, g.ColumnCount - 3).Select(Function(c) r.Cells(c).Value & ""))).ToList()
-            Yanıtla(DialogResult.OK)
-            f.Button5.PerformClick()
+            Yanıtla(Sub() f.Button5.PerformClick())
 
             Dim dönem As New ADODB.Connection
             dönem.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DönemDosyası)
@@ -228,19 +162,17 @@ Public Class PuantajTests
             Assert.DoesNotContain("500", kodlar)
             Assert.Equal("9", Değerler("2024_MART", "0103Cum", dönem)(0))
             ' saving again replaces the rows
-            Yanıtla(DialogResult.OK)
-            f.Button5.PerformClick()
+            Yanıtla(Sub() f.Button5.PerformClick())
             Assert.Equal(kodlar.Count, Değerler("2024_MART", "kod", dönem).Count)
             dönem.Close()
 
-            Yanıtla(DialogResult.OK)
-            f.Button6.PerformClick()
+            Yanıtla(Sub() f.Button6.PerformClick())
             Dim okunan = g.Rows.Cast(Of DataGridViewRow).Skip(2).
                 Select(Function(r) String.Join("|", Enumerable.Range(0, g.ColumnCount - 3).Select(Function(c) r.Cells(c).Value & ""))).ToList()
             Assert.Equal(beklenen, okunan)
             Assert.True(f.Button5.Enabled)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 End Class

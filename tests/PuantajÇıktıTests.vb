@@ -22,31 +22,18 @@ Public Class PuantajÇıktıTests
         Dim personel = {({"1", "11111111111", "AYŞE YILMAZ", "ÖĞRETMEN"}),
                         ({"2", "33333333333", "ALİ DEMİR", "ÜCRETLİ ÖĞRETMEN"}),
                         ({"3", "44444444444", "FATMA ŞAHİN", "MÜDÜR YARDIMCISI"})}
-        Dim dönem As New ADODB.Connection
-        dönem.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dönemDosyası)
-        dönem.Execute("Create TABLE aktifpersonel (sıra Text, personeltcno Text, personelad Text, personelgörev Text)")
+        DönemPersoneliYaz(dönemDosyası, personel)
         For Each p In personel
             Ekle("Ögretmenler", "sıra", p(0), "tcno", p(1), "adısoyadı", p(2), "görevi", p(3), "kadro", "KADROLU", "hesaplama", "NORMAL", "baslamatarihi", "01.09.2010")
-            dönem.Execute("Insert into aktifpersonel values ('" & p(0) & "','" & p(1) & "','" & p(2) & "','" & p(3) & "')")
         Next
-        dönem.Close()
         Ekle("ProgramBilgileri", "tcno", "11111111111", "kod", "500", "Pzt", "6", "Sal", "6", "Çrş", "6", "Prş", "6", "Cum", "6")
         Ekle("ProgramBilgileri", "tcno", "33333333333", "kod", "500", "Pzt", "2", "Sal", "2", "Çrş", "2", "Prş", "2", "Cum", "2")
         Ekle("GörevParametreleri", "personel", "ÖĞRETMEN", "maaş", "15")
         Kapat()
-        Dim ana = Başlat(yol)
-        ana.BtnPuantaj.PerformClick()
-        Application.DoEvents()
-        Dim f = EKDERS_PUANTAJ.My.MyProject.Forms.Frm11PuantajHesapla
+        Dim f = EkranıAç(Of Frm11PuantajHesapla)(Başlat(yol).BtnPuantaj)
         Uyarılar(Sub() f.BtnHesapla.PerformClick())
         Return f
     End Function
-
-    Private Sub Bitir()
-        EKDERS_PUANTAJ.My.MyProject.Forms.Frm11PuantajHesapla.Close()
-        Application.DoEvents()
-        Kapat()
-    End Sub
 
     ''' <summary>A file next to the program, removed first so that only a new one is found.</summary>
     Private Function ÇıktıDosyası(ad As String) As String
@@ -54,52 +41,6 @@ Public Class PuantajÇıktıTests
         If File.Exists(yol) Then File.Delete(yol)
         Return yol
     End Function
-
-    ''' <summary>Clicks a button; the platform cannot open the written document, which ends the click.</summary>
-    Private Sub Bas(düğme As Button)
-        Try
-            düğme.PerformClick()
-        Catch ex As System.ComponentModel.Win32Exception
-        End Try
-        Application.DoEvents()
-    End Sub
-
-    Private Function PdfMetni(yol As String) As String
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & yol & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim metin = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return metin
-    End Function
-
-    ''' <summary>
-    ''' Runs the action while a timer answers the folder dialog with the given folder (through the
-    ''' dialog form's owner, Mono's FolderBrowserDialog) and closes each message box; returns their captions.
-    ''' </summary>
-    Private Function KlasörSeçerek(klasör As String, iş As Action) As List(Of String)
-        Dim başlıklar As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                   Dim sahibi = m.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                                   If sahibi IsNot Nothing AndAlso TypeOf sahibi.GetValue(m) Is FolderBrowserDialog Then
-                                       CType(sahibi.GetValue(m), FolderBrowserDialog).SelectedPath = klasör
-                                       m.DialogResult = DialogResult.OK
-                                   Else
-                                       başlıklar.Add(m.Text)
-                                       m.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            iş()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        Return başlıklar
-    End Function
-
 
     Private Function YeniKlasör() As String
         Dim klasör = Path.Combine(Path.GetTempPath(), "ekders-tests", "ogretmen-" & Guid.NewGuid().ToString("N"))
@@ -115,18 +56,16 @@ Public Class PuantajÇıktıTests
     Public Sub PuantajPdfiÖğretmenleriKodlarıGünleriToplamlarıVeİmzalarıDemoDamgasıylaYazar()
         Dim f = Aç()
         Try
-            Dim demo = ÇıktıDosyası("puantajdemorapor.pdf")
-            Bas(f.BtnYazdirPuantaj)
-            Dim metin = PdfMetni(demo)
+            Dim metin = DemoRaporuYazdır(f.BtnYazdirPuantaj)
             For Each parça In {"EKDERS PUANTAJ ÇİZELGESİ", "DENEME LİSESİ", "MART / 2024", "AYŞE YILMAZ", "ALİ DEMİR", "HAF.DS / DVMSIZ", "GÜNDÜZ", "TÜR 506",
                                "toplam " & GenelToplam(f) & " saat", "DÜZENLEYEN", "ZEYNEP ARSLAN", "Müdür Yardımcısı", "KEMAL ÖZTÜRK", "Sayfa 1 / 1"}
                 Assert.Contains(parça, metin)
             Next
             Assert.Equal(107, GenelToplam(f))
             Assert.Matches("GÜNDÜZ +3 +8 +7 +3 +2 .* 57 *\n.* 67", metin)
-            Assert.Contains("/Image", File.ReadAllText(demo, Text.Encoding.GetEncoding(28591)))
+            Assert.Contains("/Image", File.ReadAllText(DemoRaporu, Text.Encoding.GetEncoding(28591)))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -139,11 +78,9 @@ Public Class PuantajÇıktıTests
             Dim g = f.GridPuantaj
             Dim s501 = g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value & "" = "11111111111")
             Assert.Equal({"57", "67"}, {s501.Cells(g.ColumnCount - 3).Value & "", s501.Cells(g.ColumnCount - 2).Value & ""})
-            Dim demo = ÇıktıDosyası("puantajdemorapor.pdf")
-            Bas(f.BtnYazdirPuantaj)
-            Assert.Contains("toplam 107 saat", PdfMetni(demo))
+            Assert.Contains("toplam 107 saat", DemoRaporuYazdır(f.BtnYazdirPuantaj))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -151,9 +88,7 @@ Public Class PuantajÇıktıTests
     Public Sub İcmalPdfiHerKodSatırınıSıraNumarasıVeToplamıylaYazar()
         Dim f = Aç()
         Try
-            Dim demo = ÇıktıDosyası("puantajdemorapor.pdf")
-            Bas(f.Button1)
-            Dim metin = PdfMetni(demo)
+            Dim metin = DemoRaporuYazdır(f.Button1)
             For Each parça In {"EKDERS İCMALİ", "Başlangıç Tarihi:", "01.03.2024", "Bitiş Tarihi: 31.03.2024", "KEMAL ÖZTÜRK"}
                 Assert.Contains(parça, metin)
             Next
@@ -162,7 +97,7 @@ Public Class PuantajÇıktıTests
             Assert.Matches("\n +2 +11111111111 +AYŞE YILMAZ +ÖĞRETMEN +TÜR 506 .* 10\n", metin)
             Assert.Matches("\n +3 +33333333333 +ALİ DEMİR .* 40\n", metin)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -172,7 +107,7 @@ Public Class PuantajÇıktıTests
         Dim klasör = YeniKlasör()
         ptjModul.DemoBoolean = True
         Try
-            Assert.Equal({"BİLGİ"}, KlasörSeçerek(klasör, Sub() f.BtnPDFögretmen.PerformClick()))
+            Assert.Equal({"BİLGİ"}, Uyarılar(Sub() f.BtnPDFögretmen.PerformClick(), klasör))
             Assert.Equal({"1-AYŞE YILMAZ.pdf", "2-ALİ DEMİR.pdf"}, Directory.GetFiles(klasör).Select(Function(d) Path.GetFileName(d)).OrderBy(Function(d) d))
             Dim metin = PdfMetni(Path.Combine(klasör, "1-AYŞE YILMAZ.pdf"))
             For Each parça In {"EKDERS BİLGİLERİ", "DENEME LİSESİ", "MART / 2024", "AYŞE YILMAZ", "EKDERS TÜRÜ"}
@@ -182,7 +117,7 @@ Public Class PuantajÇıktıTests
             Assert.DoesNotContain("ALİ DEMİR", metin)
         Finally
             ptjModul.DemoBoolean = False
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -192,15 +127,15 @@ Public Class PuantajÇıktıTests
         Dim klasör = YeniKlasör()
         Try
             ' a report before: the stamped file is written again in the same session
-            ÇıktıDosyası("puantajdemorapor.pdf")
-            Bas(f.Button1)
-            Assert.Equal({"BİLGİ"}, KlasörSeçerek(klasör, Sub() f.BtnPDFögretmen.PerformClick()))
+            File.Delete(DemoRaporu)
+            DüğmeyeBas(f.Button1)
+            Assert.Equal({"BİLGİ"}, Uyarılar(Sub() f.BtnPDFögretmen.PerformClick(), klasör))
             Assert.Empty(Directory.GetFiles(klasör))
-            Dim metin = PdfMetni(Path.Combine(Application.StartupPath, "puantajdemorapor.pdf"))
+            Dim metin = PdfMetni(DemoRaporu)
             Assert.Contains("ALİ DEMİR", metin)
             Assert.DoesNotContain("AYŞE YILMAZ", metin)
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -225,7 +160,7 @@ Public Class PuantajÇıktıTests
             Assert.Equal({"11111111111", "101", "4", "", "", "9"}, satırlar(1).Take(6))
             Assert.Equal({"33333333333", "101", "2"}, satırlar(2).Take(3))
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 
@@ -251,15 +186,10 @@ Public Class PuantajÇıktıTests
             Assert.True(f.BtnDefterPDFaktar.Enabled)
 
             ' editing a cell re-totals its row
-            g.CurrentCell = ayşe.Cells(gün(4) + 1)
-            g.BeginEdit(True)
-            g.EditingControl.Text = "2"
-            g.EndEdit()
+            HücreyeYaz(g, ayşe.Index, gün(4) + 1, "2")
             Assert.Equal({"122", "8"}, {ayşe.Cells(n - 7).Value & "", ayşe.Cells(n - 6).Value & ""})
 
-            Dim demo = ÇıktıDosyası("puantajdemorapor.pdf")
-            Bas(f.BtnDefterPDFaktar)
-            Dim metin = PdfMetni(demo)
+            Dim metin = DemoRaporuYazdır(f.BtnDefterPDFaktar)
             For Each parça In {"2024 YILI MART AYINDA ÖĞRETMEN - MEMUR DEVAM / DEVAMSIZLIK DEFTERİ", "01.03", "31.03", "YT", "AYŞE YILMAZ", "FATMA ŞAHİN", "ZEYNEP ARSLAN", "KEMAL ÖZTÜRK"}
                 Assert.Contains(parça, metin)
             Next
@@ -281,7 +211,7 @@ Public Class PuantajÇıktıTests
             Assert.Equal({"R", "6"}, {satır(gün(12)), satır(gün(12) + 1)})
             Assert.Equal({"122", "8"}, {satır(n - 7), satır(n - 6)})
         Finally
-            Bitir()
+            Kapat()
         End Try
     End Sub
 End Class
