@@ -165,14 +165,13 @@ Public Class HesaplamaTests
             Dim g = f.GridPuantaj
             Assert.Equal("1 GÜN İZİNLİ", g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value & "" = "222" And r.Cells(4).Value & "" = "501").Cells(g.ColumnCount - 1).Value)
 
-            ' the same three again, stop pressed as the run starts: the first one is done, none after him
+            ' the same three again, stop pressed while the first one is taken up: he is done, none after him
             f.TabControl1.SelectedIndex = 0
-            Dim dur As New Timer With {.Interval = 1}
-            AddHandler dur.Tick, Sub()
-                                     dur.Stop()
-                                     f.Button4.PerformClick()
-                                 End Sub
-            dur.Start()
+            Dim dur As EventHandler = Sub()
+                                          RemoveHandler f.GridPersonel.CurrentCellChanged, dur
+                                          f.Button4.PerformClick()
+                                      End Sub
+            AddHandler f.GridPersonel.CurrentCellChanged, dur
             Uyarılar(Sub() f.BtnHesapla.PerformClick())
             Assert.Equal({62, 0, 0, 0, 0}, f.GridPersonel.Rows.Cast(Of DataGridViewRow).Select(Function(r) Val(r.Cells(8).Value)))
             Assert.Equal({"501=45", "505=8", "506=9"}, Toplamlar(f, "111"))
