@@ -328,7 +328,8 @@ TekrarDene:
                 ' The position is worked out from page 1 and used on every page, which holds while
                 ' all pages share the same size.
                 Sayfa = NormalPdfFile.GetPageSizeWithRotation(1)
-                stamper = New PdfStamper(NormalPdfFile, New FileStream(RaporAdıDemo, FileMode.Create))
+                Dim demoAkışı As New FileStream(RaporAdıDemo, FileMode.Create)
+                stamper = New PdfStamper(NormalPdfFile, demoAkışı)
 
                 Dim DosyaVarMI = File.Exists(EkMetinDosyaAdresi)
                 If DosyaVarMI = False Then
@@ -360,6 +361,7 @@ TekrarDene:
                 ' The stamper is closed before the reader, and both before the unstamped source is
                 ' deleted. Only the stamped copy is left and opened.
                 stamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 NormalPdfFile.Close()
 
 
@@ -578,7 +580,8 @@ TekrarDene:
             Dim RaporAdıDemo As String = Application.StartupPath & "\puantajdemorapor.pdf"
             NormalPdfFile = New PdfReader(RaporAdı)
             Sayfa = NormalPdfFile.GetPageSizeWithRotation(1)
-            stamper = New PdfStamper(NormalPdfFile, New FileStream(RaporAdıDemo, FileMode.Create))
+            Dim demoAkışı As New FileStream(RaporAdıDemo, FileMode.Create)
+            stamper = New PdfStamper(NormalPdfFile, demoAkışı)
 
             Dim DosyaVarMI = File.Exists(EkMetinDosyaAdresi)
             If DosyaVarMI = False Then
@@ -603,6 +606,7 @@ TekrarDene:
                 cb.AddImage(image)
             Next
             stamper.Close()
+            demoAkışı.Close() ' this iTextSharp port leaves the output stream open
             NormalPdfFile.Close()
 
             EVET = File.Exists(RaporAdı)

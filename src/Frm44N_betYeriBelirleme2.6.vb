@@ -621,7 +621,8 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             ' The size of page 1 is used for every page. That holds because all pages are written
             ' as A4 above.
             sayfaÖlçüsü = okuyucu.GetPageSizeWithRotation(1)
-            birleştirici = New iTextSharp.text.pdf.PdfStamper(okuyucu, New IO.FileStream(İkincilResimYolu, IO.FileMode.Create))
+            Dim demoAkışı As New IO.FileStream(İkincilResimYolu, IO.FileMode.Create)
+            birleştirici = New iTextSharp.text.pdf.PdfStamper(okuyucu, demoAkışı)
             ' Without img.jpg no stamped file is produced, the generated logbook is deleted and
             ' nothing is opened.
             If IO.File.Exists(ResimYolu) = False Then
@@ -660,6 +661,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             ' The stamper is closed before its reader, because closing it writes the output file.
             ' Only then is the second file complete enough to open.
             birleştirici.Close()
+            demoAkışı.Close() ' this iTextSharp port leaves the output stream open
             okuyucu.Close()
             ' The first file can be deleted only after the reader has released it. From here on
             ' only the stamped copy remains.

@@ -417,7 +417,8 @@ RaporAdıVarmı:
             rect = reader.GetPageSizeWithRotation(1)
             ' The stamped copy goes to a separate file because the source cannot be overwritten
             ' while the reader is reading it.
-            stamper = New PdfStamper(reader, New FileStream(rYolu, FileMode.Create))
+            Dim demoAkışı As New FileStream(rYolu, FileMode.Create)
+            stamper = New PdfStamper(reader, demoAkışı)
 
             VarmıYokmu = File.Exists(logoPath)
 
@@ -450,6 +451,7 @@ RaporAdıVarmı:
             ' The stamper is closed before the reader, and the source is deleted only after both
             ' are closed, because the reader holds the file open.
             stamper.Close()
+            demoAkışı.Close() ' this iTextSharp port leaves the output stream open
             reader.Close()
             VarmıYokmu = File.Exists(RaporAdı)
             If VarmıYokmu = True Then

@@ -1014,7 +1014,8 @@ Partial Public Class Frm551Bordro
             ' Page 1's size, with rotation applied, is used to centre the image on every page.
             rect = pdfReader.GetPageSizeWithRotation(1)
 
-            pdfStamper = New PdfStamper(pdfReader, New FileStream(newFile, FileMode.Create))
+            Dim demoAkışı As New FileStream(newFile, FileMode.Create)
+            pdfStamper = New PdfStamper(pdfReader, demoAkışı)
 
             Bul = File.Exists(fileName)
             If Bul = False Then
@@ -1051,6 +1052,7 @@ Partial Public Class Frm551Bordro
                 ' The stamper must close before the reader and before the file is opened, or
                 ' newFile is incomplete. Dosya is deleted only after the reader has released it.
                 pdfStamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 pdfReader.Close()
                 Bul = File.Exists(Dosya)
                 If Bul = True Then

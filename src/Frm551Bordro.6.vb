@@ -605,7 +605,8 @@ Partial Public Class Frm551Bordro
 
             ' The stamped output goes to a different file, because the reader still holds the
             ' source open.
-            stamper = New PdfStamper(reader, New FileStream(tamyol2, FileMode.Create))
+            Dim demoAkışı As New FileStream(tamyol2, FileMode.Create)
+            stamper = New PdfStamper(reader, demoAkışı)
 
             varmı = System.IO.File.Exists(imgPath)
             If varmı = False Then
@@ -643,6 +644,7 @@ Partial Public Class Frm551Bordro
                 ' The stamper must be closed before the reader, because it writes the output from
                 ' the reader's pages.
                 stamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 reader.Close()
                 ' The intermediate file is removed only after the reader releases it, which leaves
                 ' the stamped copy as the one that gets opened.

@@ -292,7 +292,8 @@ Partial Public Class Frm551Bordro
 
             ' The stamped copy always goes to this one fixed name and overwrites any earlier copy.
             ' The numbered file is then deleted, so only the stamped copy is opened.
-            stamp = New PdfStamper(reader, New FileStream(instruCodeDir, FileMode.Create))
+            Dim demoAkışı As New FileStream(instruCodeDir, FileMode.Create)
+            stamp = New PdfStamper(reader, demoAkışı)
 
             ' If the image is missing, a message is shown, the unstamped file is deleted and
             ' nothing is opened.
@@ -326,6 +327,7 @@ Partial Public Class Frm551Bordro
 
                 ' Close the stamper and reader
                 stamp.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 reader.Close()
                 If System.IO.File.Exists(fullFAdi) = True Then
                     System.IO.File.Delete(fullFAdi)

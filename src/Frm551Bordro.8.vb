@@ -549,7 +549,8 @@ Partial Public Class Frm551Bordro
 
             ' This fixed name is overwritten on each run. If the file is held open elsewhere,
             ' creating the FileStream throws.
-            pdfStamper = New PdfStamper(pdfReader, New FileStream(mPath1, FileMode.Create))
+            Dim demoAkışı As New FileStream(mPath1, FileMode.Create)
+            pdfStamper = New PdfStamper(pdfReader, demoAkışı)
 
 
             ' Without img.jpg, only a warning is shown and the intermediate file is deleted, so no
@@ -588,6 +589,7 @@ Partial Public Class Frm551Bordro
 
 
                 pdfStamper.Close()
+                demoAkışı.Close() ' this iTextSharp port leaves the output stream open
                 pdfReader.Close()
 
                 ' Only the unstamped intermediate file is removed; the stamped copy at mPath1 is

@@ -66,6 +66,8 @@ Public Class BordroRaporTests
             Next
             ' 42 hours, 5000 gross in words
             Assert.Contains("toplam-Kırkİki-saatekdersokutulmuşve-BeşBin-tahakkuk", metin)
+            ' written again in the same session
+            Assert.Equal(metin, Regex.Replace(Yazdır(b.BtnYazdırBordro, "-raw"), "\s", ""))
         Finally
             Kapat()
         End Try
@@ -79,6 +81,7 @@ Public Class BordroRaporTests
             Assert.Matches("1 111 ALİ YILMAZ .*TR330006100519786457841326 2\.538,19", metin)
             Assert.Matches("2 222 BURAK DEMİR .*TR120006200000000000222222 1\.273,86", metin)
             Assert.Matches("TOPLAM 3\.812,05", metin)
+            Assert.Equal(metin, Yazdır(b.BtnBankaList))
         Finally
             Kapat()
         End Try
@@ -98,6 +101,7 @@ Public Class BordroRaporTests
             Assert.Matches("GELİR VERGİSİ: 450,00", metin)
             Assert.Matches("DAMGA VERGİSİ: 37,95", metin)
             Assert.Matches("NET ÖDENECEK TUTAR: 2\.212,95", metin)
+            Assert.Equal(metin, Yazdır(b.BtnSGK))
         Finally
             Kapat()
         End Try
@@ -121,6 +125,7 @@ Public Class BordroRaporTests
             Assert.Matches("3\.812,05 PERSONEL GİDERLERİ", metin)
             Assert.Matches("TOPLAM 6\.025,00 6\.025,00", metin)
             Assert.Matches("6\.025,00 2\.212,95 3\.812,05 3\.812,05", metin)
+            Assert.Equal(metin, Yazdır(b.BtnNakit))
         Finally
             Kapat()
         End Try

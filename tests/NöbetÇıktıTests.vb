@@ -76,6 +76,8 @@ Public Class NöbetÇıktıTests
             Assert.DoesNotContain("FATMA GÜNEŞ", metin)
             Assert.DoesNotContain("(" & T(5) & ")", metin)
             Assert.Equal(1, Regex.Matches(metin, "AYŞE DEMİR").Count)
+            ' written again in the same session
+            Assert.Equal(metin, Yazdır(n.BtnYazdirTekTablo, Tektablo(True)))
         Finally
             Kapat()
         End Try
@@ -137,6 +139,7 @@ Public Class NöbetÇıktıTests
             Next
             Assert.DoesNotContain("ZEYNEP ARSLAN", hafta2)
             Assert.Contains("1) Nöbet 08.00 de başlar.", hafta2)
+            Assert.Equal(metin, Yazdır(n.BtnYazdırTümHaftalar))
         Finally
             Kapat()
         End Try
@@ -146,12 +149,12 @@ Public Class NöbetÇıktıTests
     Public Sub NöbetDefteri_HerTarihBirSayfa_HaftaSonuAtlanır_SayfaNoVerilendenBaşlar()
         Try
             Dim n = Aç()
-            Dim metin = Yazdır(n.BtnYazdirNöbetDefteri,
-                               Sub(d)
-                                   Dim s = DirectCast(d, Frm44NöbetDefteriSeçenekleri)
-                                   s.TxtSayfaNo.Text = "12"
-                                   s.BtnOK.PerformClick()
-                               End Sub)
+            Dim seçenekler = Sub(d As Form)
+                                 Dim s = DirectCast(d, Frm44NöbetDefteriSeçenekleri)
+                                 s.TxtSayfaNo.Text = "12"
+                                 s.BtnOK.PerformClick()
+                             End Sub
+            Dim metin = Yazdır(n.BtnYazdirNöbetDefteri, seçenekler)
             Dim sayfalar = metin.Split(ChrW(12)).Where(Function(s) s.Trim() <> "").ToList()
             Assert.Equal(5, sayfalar.Count)
             For i = 0 To 4
@@ -162,6 +165,7 @@ Public Class NöbetÇıktıTests
             Assert.Contains("ALİ VELİ", sayfalar(0)) : Assert.Contains("AYŞE DEMİR", sayfalar(0)) : Assert.Contains("MEHMET YILDIZ", sayfalar(0))
             Assert.Contains("CAN ŞAHİN", sayfalar(1)) : Assert.Contains("ZEYNEP ARSLAN", sayfalar(1))
             Assert.DoesNotContain("FATMA GÜNEŞ", metin)
+            Assert.Equal(metin, Yazdır(n.BtnYazdirNöbetDefteri, seçenekler))
         Finally
             Kapat()
         End Try
@@ -181,6 +185,7 @@ Public Class NöbetÇıktıTests
             Assert.Equal(2, Regex.Matches(metin, "NÖBETÇİ MÜDÜR YARDIMCISI").Count)
             Assert.DoesNotContain("HASAN KAYA", metin)
             Assert.Equal(8, n.GridNöbetSirkü.Rows.Count)
+            Assert.Equal(metin, Yazdır(n.BtnYazİmzaSirküsü))
         Finally
             Kapat()
         End Try

@@ -205,11 +205,14 @@ Public Module Ortam
         Return metin
     End Function
 
-    ''' <summary>Clicks a report button with the demo copy removed first; returns the text of the copy it writes, or Nothing.</summary>
+    ''' <summary>
+    ''' Clicks a report button with the demo copy emptied first, in place, as the next report meets it (so a
+    ''' handle that a report left open fails here); returns the text of the copy it writes, or Nothing.
+    ''' </summary>
     Public Function DemoRaporuYazdır(düğme As Button, Optional kip As String = "-layout") As String
-        File.Delete(DemoRaporu)
+        File.WriteAllBytes(DemoRaporu, {})
         DüğmeyeBas(düğme)
-        If Not File.Exists(DemoRaporu) Then Return Nothing
+        If New FileInfo(DemoRaporu).Length = 0 Then Return Nothing
         Return PdfMetni(DemoRaporu, kip)
     End Function
 
