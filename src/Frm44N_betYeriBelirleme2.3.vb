@@ -546,8 +546,8 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                 Dim sorgu As String = "Select * from ProgramBilgileri where tcno='" & Replace(xAD, "'", "''") & "'"
                 rs0.Open(sorgu, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 ' An empty result inserts a row keyed by tcno. Otherwise only the four duty fields
-                ' of the existing row change. Empty values from a teacher missing in the roster
-                ' are written too, clearing an earlier stored duty.
+                ' of every existing row of the teacher change. Empty values from a teacher missing
+                ' in the roster are written too, clearing an earlier stored duty.
                 If rs0.EOF And rs0.BOF Then
                     rs0.AddNew()
                     rs0.Fields("tcno").Value = xAD
@@ -555,14 +555,17 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                     rs0.Fields("nöbetyeri").Value = NbtYeri
                     rs0.Fields("nöbetdurumu").Value = NbtDrum
                     rs0.Fields("nöbetyerkodu").Value = NbtYerKodu
+                    rs0.Update()
                 Else
-                    rs0.Fields("nöbetgünü").Value = NbtGünü
-                    rs0.Fields("nöbetyeri").Value = NbtYeri
-                    rs0.Fields("nöbetdurumu").Value = NbtDrum
-                    rs0.Fields("nöbetyerkodu").Value = NbtYerKodu
-
+                    Do While rs0.EOF <> True
+                        rs0.Fields("nöbetgünü").Value = NbtGünü
+                        rs0.Fields("nöbetyeri").Value = NbtYeri
+                        rs0.Fields("nöbetdurumu").Value = NbtDrum
+                        rs0.Fields("nöbetyerkodu").Value = NbtYerKodu
+                        rs0.Update()
+                        rs0.MoveNext()
+                    Loop
                 End If
-                rs0.Update()
                 rs0.Close()
                 RS0 = Nothing
             Next

@@ -232,13 +232,15 @@ Public Class NöbetÇizelgesiTests
             SağTıkla(f.GridNöbetYerleri, 1, 3)
             f.SabitleToolStripMenuItem.PerformClick()
             f.MenuÖgrt.Close()
+            ' ALİ's second row (another pay code) is written as well
+            Ekle("ProgramBilgileri", "tcno", "101", "kod", "500", "nöbetgünü", "CUMA", "nöbetyeri", "2) KORİDOR", "nöbetdurumu", "DÖNERLİ", "nöbetyerkodu", "21")
             f.BtnEkdersAktar.PerformClick()
             Dim kayıtlı = Kayıtlar("Select * from ProgramBilgileri", "tcno", "nöbetgünü", "nöbetyeri", "nöbetdurumu", "nöbetyerkodu")
-            Assert.Contains("101|PAZARTESİ|1) BAHÇE|SABİT|11", kayıtlı)
+            Assert.Equal(2, kayıtlı.Where(Function(k) k = "101|PAZARTESİ|1) BAHÇE|SABİT|11").Count())
             Assert.Contains("102|PAZARTESİ|1) BAHÇE|DÖNERLİ|12", kayıtlı)
             Assert.Contains("104|PAZARTESİ|2) KORİDOR|DÖNERLİ|21", kayıtlı)
             Assert.Contains("106||||", kayıtlı)
-            Assert.Equal(6, kayıtlı.Count)
+            Assert.Equal(7, kayıtlı.Count)
             Assert.Equal("SABİT", f.GridÖgretmenler.Rows(0).Cells(5).Value)
         Finally
             Kapat()
