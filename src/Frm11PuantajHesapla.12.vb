@@ -408,7 +408,7 @@ atla:
 
             rs1 = New ADODB.Recordset
             Dim sorgu0 As String = "Select * from sevkraporizin where yıl=? and ayno=? and tcno=?"
-            rs1.Open(SorguKomutu(sorgu0, YılNo, AyNo, prsTCNO), , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
+            rs1.Open(SorguKomutu(sorgu0, dYılNo, dAyNo, prsTCNO), , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
             ' Every matching record is visited and sostr is overwritten each time, so the last
             ' record's value is returned.
             If rs1.EOF And rs1.BOF Then

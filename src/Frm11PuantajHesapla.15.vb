@@ -320,20 +320,21 @@ Partial Public Class Frm11PuantajHesapla
                 End If
             Next
 
-            ' The loop stops at Rows.Count - 2 so that row i + 1 exists.
-            For i = 2 To .Rows.Count - 2
-                If .Rows(i).Cells(4).Value = "500" Then
+            ' A "500" row opens a teacher's block. A saved month has no "500" rows: a teacher's
+            ' block starts at his first code row.
+            For i = 2 To .Rows.Count - 1
+                If .Rows(i).Cells(4).Value = "500" Or .Rows(i).Cells(1).Value & "" <> .Rows(i - 1).Cells(1).Value & "" Then
                     pTCNO = .Rows(i).Cells(1).Value
-
+                    Dim satır As Integer = If(.Rows(i).Cells(4).Value = "500", i + 1, i)
                     x = 0
                     ' Every later row with the same TC number is counted, even rows below another
                     ' teacher's block.
-                    For j = i + 1 To .Rows.Count - 1
+                    For j = satır To .Rows.Count - 1
                         If .Rows(j).Cells(1).Value = pTCNO Then
                             x = x + Val((.Rows(j).Cells(.ColumnCount - 3).Value))
-                            ' The running sum is written to the row directly below the "500" row.
-                            ' After the loop it holds the full total for that TC number.
-                            .Rows(i + 1).Cells(.ColumnCount - 2).Value = x
+                            ' The running sum is written to the row directly below the "500" row,
+                            ' or to the block's first row. After the loop it holds the full total.
+                            .Rows(satır).Cells(.ColumnCount - 2).Value = x
                         End If
                     Next
 

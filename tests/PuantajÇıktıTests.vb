@@ -6,12 +6,12 @@ Imports System.IO
 ''' </summary>
 Public Class PuantajÇıktıTests
 
-    ''' <summary>Main database with a period of three staff; returns the open screen.</summary>
-    Private Function Aç() As Frm11PuantajHesapla
+    ''' <summary>Main database with a period of three staff (March 2024, or the given dates); returns the open screen.</summary>
+    Private Function Aç(Optional baş As String = "01.03.2024", Optional bit As String = "31.03.2024") As Frm11PuantajHesapla
         Dim yol = YeniDosya("cikti")
         Dim dönemDosyası = YeniDosya("cikti-donem")
         Başlat(yol)
-        Ekle("aktifpuantaj", "yıl", "2024", "ay", "MART", "baştarih", "01.03.2024", "bittarih", "31.03.2024", "dosyaadi", "2024_MART", "dosyayolu", dönemDosyası)
+        Ekle("aktifpuantaj", "yıl", "2024", "ay", "MART", "baştarih", baş, "bittarih", bit, "dosyaadi", "2024_MART", "dosyayolu", dönemDosyası)
         Ekle("Sabitler", "okuladı", "DENEME LİSESİ", "puantajhesaplama", "NORMAL", "DüzenAdSoyad", "ZEYNEP ARSLAN", "düzenünvan", "Müdür Yardımcısı", "OnayAdSoyad", "KEMAL ÖZTÜRK")
         For kod = 501 To 538
             Dim ad = If(kod = 501, "GÜNDÜZ", If(kod = 502, "GECE", "TÜR " & kod))
@@ -19,6 +19,7 @@ Public Class PuantajÇıktıTests
         Next
         Ekle("tatiller", "yıl", "2024", "ayno", "3", "8", "YT")
         Ekle("sevkraporizin", "tcno", "11111111111", "yıl", "2024", "ayno", "3", "12", "R")
+        Ekle("sevkraporizin", "tcno", "11111111111", "yıl", "2024", "ayno", "2", "26", "İ")
         Dim personel = {({"1", "11111111111", "AYŞE YILMAZ", "ÖĞRETMEN"}),
                         ({"2", "33333333333", "ALİ DEMİR", "ÜCRETLİ ÖĞRETMEN"}),
                         ({"3", "44444444444", "FATMA ŞAHİN", "MÜDÜR YARDIMCISI"})}
@@ -79,6 +80,16 @@ Public Class PuantajÇıktıTests
             Dim s501 = g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value & "" = "11111111111")
             Assert.Equal({"57", "67"}, {s501.Cells(g.ColumnCount - 3).Value & "", s501.Cells(g.ColumnCount - 2).Value & ""})
             Assert.Contains("toplam 107 saat", DemoRaporuYazdır(f.BtnYazdirPuantaj))
+            ' an edit, then SATIR SİL of the teacher's first row: his block's first row keeps GENEL TOPLAM
+            HücreyeYaz(g, s501.Index, 6, CStr(Val(s501.Cells(6).Value) + 2))
+            Assert.Equal({"59", "69"}, {s501.Cells(g.ColumnCount - 3).Value & "", s501.Cells(g.ColumnCount - 2).Value & ""})
+            Assert.Contains("toplam 109 saat", DemoRaporuYazdır(f.BtnYazdirPuantaj))
+            SağTıkla(g, s501.Index, 6)
+            f.ContextMenuStrip1.Close()
+            Yanıtla(Sub() f.SATIRSİLToolStripMenuItem.PerformClick(), DialogResult.Yes)
+            Dim sonraki = g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value & "" = "11111111111")
+            Assert.Equal("10", sonraki.Cells(g.ColumnCount - 2).Value & "")
+            Assert.Contains("toplam 50 saat", DemoRaporuYazdır(f.BtnYazdirPuantaj))
         Finally
             Kapat()
         End Try
@@ -210,6 +221,15 @@ Public Class PuantajÇıktıTests
             Assert.Equal({"1", "AYŞE YILMAZ", "ÖĞRETMEN", "15", "15", "30", "6"}, satır.Take(7))
             Assert.Equal({"R", "6"}, {satır(gün(12)), satır(gün(12) + 1)})
             Assert.Equal({"122", "8"}, {satır(n - 7), satır(n - 6)})
+
+            ' a period over two months: each day's leave is read from its own month's record
+            Kapat()
+            f = Aç("22.02.2024", "21.03.2024")
+            f.TabControl1.SelectedTab = f.TabPage4
+            f.BtnDefterOlustur.PerformClick()
+            Dim tarih = Function(t As Date) 6 + 2 * (t - New Date(2024, 2, 22)).Days
+            ayşe = f.GridDefter.Rows(3)
+            Assert.Equal({"İ", "6", "R", "6"}, {tarih(#2/26/2024#), tarih(#2/26/2024#) + 1, tarih(#3/12/2024#), tarih(#3/12/2024#) + 1}.Select(Function(c) ayşe.Cells(c).Value & ""))
         Finally
             Kapat()
         End Try
