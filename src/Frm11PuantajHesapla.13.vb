@@ -528,6 +528,7 @@ DEMO:   Exit Sub
                 ' above, or the table rows shift.
                 For j As Integer = 6 To .ColumnCount - 8
                     Yazi = .Rows(q).Cells(j).Value & ""
+                    If q = 2 And Yazi = "" Then Yazi = " " ' this iTextSharp port drops the text above a wholly empty row
                     TabloDegeri = .Rows(0).Cells(j).Value & ""
 
                     Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi.ToString(), ByazKucStil))

@@ -222,6 +222,14 @@ Public Class PuantajÇıktıTests
             Assert.Equal({"R", "6"}, {satır(gün(12)), satır(gün(12) + 1)})
             Assert.Equal({"122", "8"}, {satır(n - 7), satır(n - 6)})
 
+            ' a month with no holiday note still prints the heading's dates and weekday names
+            ptjModul.conn.Execute("delete from tatiller")
+            f.BtnDefterOlustur.PerformClick()
+            metin = DemoRaporuYazdır(f.BtnDefterPDFaktar)
+            For Each parça In Enumerable.Range(1, 31).Select(Function(d) d.ToString("00") & ".03").Concat({"Pzt", "Sal", "Çrş", "Prş", "Cum", "Cmt", "Paz"})
+                Assert.Contains(parça, metin)
+            Next
+
             ' a period over two months: each day's leave is read from its own month's record
             Kapat()
             f = Aç("22.02.2024", "21.03.2024")
