@@ -945,7 +945,7 @@ L0:
         KolonKontrolEt_Ekle(conn, TabloAdı, "tip")
 
         For i As Integer = 1 To 31
-            If Len(i) = 1 Then
+            If Len(CStr(i)) = 1 Then
                 Call KolonKontrolEt_Ekle(conn, TabloAdı, "0" & i)
             Else
                 Call KolonKontrolEt_Ekle(conn, TabloAdı, CStr(i))

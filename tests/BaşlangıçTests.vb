@@ -17,6 +17,15 @@ Public Class BaşlangıçTests
                            "zz_vergidilimleri", "zz_istisna", "zz_edücreti", "zz_kümülatif", "zz_nakit_veriler", "zz_nakit_kodlar"}
                 Assert.Contains(t, tablolar)
             Next
+            Dim kolonlar As New List(Of String)
+            r = New ADODB.Recordset
+            r.Open("select * from ProgramDisi", ptjModul.conn)
+            For i = 0 To r.Fields.Count - 1
+                kolonlar.Add(r.Fields(i).Name)
+            Next
+            Assert.Contains("01", kolonlar)
+            Assert.Contains("31", kolonlar)
+            Assert.DoesNotContain("1", kolonlar)
             Assert.Equal({"ÜCRETLİ ÖĞRETMEN", "UZMAN", "USTA ÖĞRETİCİ", "USTA ÖĞRETİCİ - EMEKLİ", "ÜCRETLİ ÖĞRETMEN - EMEKLİ"},
                          Değerler("GörevParametreleri", "personel"))
             Assert.Equal("DEMO", f.LBLdemo.Text)
