@@ -296,8 +296,8 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                 Else
                                     .Rows(SonSatır).Cells(Sütun).Value = .Rows(SonSatır - boşluk).Cells(Sütun).Value
                                     .Rows(SonSatır - boşluk).Cells(Sütun).Value = ""
+                                    SonSatır -= boşluk
                                     boşluk = 1
-                                    SonSatır -= 1
                                     ' DoEvents lets the grid repaint between moves. It also
                                     ' handles other pending clicks while the column is half
                                     ' rotated.
@@ -353,8 +353,8 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                 Else
                                     .Rows(SonSatır).Cells(Sütun).Value = .Rows(SonSatır + boşluk).Cells(Sütun).Value
                                     .Rows(SonSatır + boşluk).Cells(Sütun).Value = ""
+                                    SonSatır += boşluk
                                     boşluk = 1
-                                    SonSatır += 1
                                     Application.DoEvents()
                                 End If
                             End If
@@ -404,8 +404,8 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                             Else
                                 .Rows(SonSatır).Cells(Sütun).Value = .Rows(SonSatır - boşluk).Cells(Sütun).Value
                                 .Rows(SonSatır - boşluk).Cells(Sütun).Value = ""
+                                SonSatır -= boşluk
                                 boşluk = 1
-                                SonSatır -= 1
                                 Application.DoEvents()
                             End If
                         End If
@@ -458,8 +458,8 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                             Else
                                 .Rows(SonSatır).Cells(Sütun).Value = .Rows(SonSatır + boşluk).Cells(Sütun).Value
                                 .Rows(SonSatır + boşluk).Cells(Sütun).Value = ""
+                                SonSatır += boşluk
                                 boşluk = 1
-                                SonSatır += 1
                                 Application.DoEvents()
                             End If
                         End If

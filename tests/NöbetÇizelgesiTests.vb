@@ -44,7 +44,7 @@ Public Class NöbetÇizelgesiTests
     End Function
 
     Private Function Sütun(f As Frm44NöbetYeriBelirleme2, c As Integer) As String()
-        Return {1, 2, 3, 4}.Select(Function(r) CStr(f.GridNöbetYerleri.Rows(r).Cells(c).Value & "")).ToArray()
+        Return Enumerable.Range(1, f.GridNöbetYerleri.Rows.Count - 1).Select(Function(r) CStr(f.GridNöbetYerleri.Rows(r).Cells(c).Value & "")).ToArray()
     End Function
 
     <Fact>
@@ -143,6 +143,29 @@ Public Class NöbetÇizelgesiTests
             Assert.Equal({"MEHMET DEMİR", "", "", ""}, Sütun(f, 4))
             f.BtnYukariPZT.PerformClick()
             Assert.Equal({"ALİ YILMAZ", "AYŞE KAYA", "FATMA ÇELİK", "X"}, Sütun(f, 3))
+
+            ' A fifth slot, open on Monday and Thursday, lies past the closed KANTİN and Thursday BAHÇE slots.
+            f.Close()
+            Ekle("NöbetYerleri", "sıra", "4", "yeradı", "SPOR", "PAZARTESİ", "1", "SALI", "0", "ÇARŞAMBA", "0", "PERŞEMBE", "1", "CUMA", "0", "CUMARTESİ", "0", "PAZAR", "0")
+            f = EkranıAç(Of Frm44NöbetYeriBelirleme2)(Application.OpenForms.OfType(Of AnaFrm2).First().BtnNöbetYeri2)
+            TarihSeç(f)
+            f.BtnNöbetYerlestir.PerformClick()
+            Tıkla(f.GridÖgretmenler, 5, 2)
+            ÇiftTıkla(f.GridNöbetYerleri, 3, 6)
+            For Each c In {3, 6}
+                SağTıkla(f.GridNöbetYerleri, 3, c)
+                f.SabitleToolStripMenuItem.PerformClick()
+                f.MenuÖgrt.Close()
+            Next
+            f.BtnYukariPER.PerformClick()
+            Assert.Equal({"", "X", "ZEYNEP ARSLAN", "", "HASAN ŞAHİN"}, Sütun(f, 6))
+            f.BtnYukari.PerformClick()
+            Assert.Equal({"", "X", "ZEYNEP ARSLAN", "HASAN ŞAHİN", ""}, Sütun(f, 6))
+            Assert.Equal({"AYŞE KAYA", "", "FATMA ÇELİK", "X", "ALİ YILMAZ"}, Sütun(f, 3))
+            f.BtnAsagiPZT.PerformClick()
+            Assert.Equal({"ALİ YILMAZ", "AYŞE KAYA", "FATMA ÇELİK", "X", ""}, Sütun(f, 3))
+            f.BtnAsagi.PerformClick()
+            Assert.Equal({"", "ALİ YILMAZ", "FATMA ÇELİK", "X", "AYŞE KAYA"}, Sütun(f, 3))
         Finally
             Kapat()
         End Try
