@@ -64,7 +64,7 @@ Dongu0:
         ' Walks one day at a time and closes a week on a Sunday (GünNo 7) or on the end date.
         ' Example: a range from a Wednesday to the next Tuesday gives two weeks, Wed–Sun and
         ' Mon–Tue.
-        If xXtarih2 = DTsonTarih.Value Then GoTo Dongu1
+        If xXtarih2 = DTsonTarih.Value.Date Then GoTo Dongu1
         If GünNo = 1 Then xtarih3 = xXtarih2
         If GünNo <> 7 Then GoTo Dongu2
 Dongu1:

@@ -71,6 +71,10 @@ Public Class NöbetÇizelgesiTests
             Assert.False(f.RBTNhafta3.Enabled)
             Assert.Equal("11.03.2024" & vbCrLf & "17.03.2024", f.LBLhafta2.Text)
             Assert.Equal(14, f.GridNöbetciMüdYrd.Rows.Count)
+            ' An end date that carries a time of day still closes the last, partial week.
+            f.DTsonTarih.Value = New Date(2024, 3, 13, 14, 30, 0)
+            Assert.Equal("11.03.2024" & vbCrLf & "13.03.2024", f.LBLhafta2.Text)
+            f.DTsonTarih.Value = New Date(2024, 3, 17)
             f.RBTNhafta2.PerformClick()
             Application.DoEvents()
             Assert.Equal("11.03.2024", f.GridNöbetYerleri.Rows(0).Cells(3).Value)
