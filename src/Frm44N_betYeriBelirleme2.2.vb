@@ -430,7 +430,7 @@ Dongu0:      'xGridGünAdları
                 NbtYeri = .Rows(.CurrentCell.RowIndex).Cells(2).Value
                 '----------------------------------
                 ÖgretmenNöbetDegistir(NbtÖgrt, NbtGünü, NbtYeri, NbtDrum, NbtYerKodu)
-            ElseIf .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "X" Then
+            ElseIf .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "X" Or .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "x" Then
                 MsgBox("Kapalı bölge. Nöbet yerleri bölümünden nöbet yerinin nöbetçi sayısını arttırın.", MsgBoxStyle.Critical, "UYARI")
             Else
 

@@ -298,17 +298,16 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                     .Rows(SonSatır - boşluk).Cells(Sütun).Value = ""
                                     SonSatır -= boşluk
                                     boşluk = 1
-                                    ' DoEvents lets the grid repaint between moves. It also
-                                    ' handles other pending clicks while the column is half
-                                    ' rotated.
-                                    Application.DoEvents()
+                                    ' Refresh repaints the grid between moves without handling
+                                    ' other pending clicks while the column is half rotated.
+                                    .Refresh()
                                 End If
                             End If
                         End If
                     End If
                 End While
                 .Rows(SonSatır).Cells(Sütun).Value = atanacak
-                Application.DoEvents()
+                .Refresh()
             Next
         End With
     End Sub
@@ -355,14 +354,14 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                     .Rows(SonSatır + boşluk).Cells(Sütun).Value = ""
                                     SonSatır += boşluk
                                     boşluk = 1
-                                    Application.DoEvents()
+                                    .Refresh()
                                 End If
                             End If
                         End If
                     End If
                 End While
                 .Rows(SonSatır).Cells(Sütun).Value = atanacak
-                Application.DoEvents()
+                .Refresh()
             Next
         End With
     End Sub
@@ -406,14 +405,14 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                 .Rows(SonSatır - boşluk).Cells(Sütun).Value = ""
                                 SonSatır -= boşluk
                                 boşluk = 1
-                                Application.DoEvents()
+                                .Refresh()
                             End If
                         End If
                     End If
                 End If
             End While
             .Rows(SonSatır).Cells(Sütun).Value = atanacak
-            Application.DoEvents()
+            .Refresh()
         End With
     End Sub
 
@@ -460,14 +459,14 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                 .Rows(SonSatır + boşluk).Cells(Sütun).Value = ""
                                 SonSatır += boşluk
                                 boşluk = 1
-                                Application.DoEvents()
+                                .Refresh()
                             End If
                         End If
                     End If
                 End If
             End While
             .Rows(SonSatır).Cells(Sütun).Value = atanacak
-            Application.DoEvents()
+            .Refresh()
         End With
     End Sub
 
@@ -609,6 +608,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             TekNöbetTablosuMüdYrdAl()
             YazdirTekTablo(frm.SatırYüksekligi, frm.FontSize, frm.HaftaSonuGöster)
         End If
+        frm.Dispose()
 
     End Sub
 

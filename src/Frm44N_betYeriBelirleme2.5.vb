@@ -322,6 +322,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             GridTarihVeriAl()
             YazdırNöbetDefteri(frmNöbetDefteri.SayfaNo, frmNöbetDefteri.HSgöster, frmNöbetDefteri.NBTGöster)
         End If
+        frmNöbetDefteri.Dispose()
     End Sub
     Public Sub GridTarihVeriAl()
         With GridTarihler

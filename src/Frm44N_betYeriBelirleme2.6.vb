@@ -379,7 +379,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                 C1.BorderWidth = 0.2
                 Tablo04.AddCell(C1)
                 For k = 1 To 8
-                    For j = 1 To 14
+                    For j = 1 To Kolon
                         Yazı = ""
                         C1 = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazı.ToString, fntMinikArialBold))
                         C1.HorizontalAlignment = iTextSharp.text.pdf.PdfPCell.ALIGN_CENTER
