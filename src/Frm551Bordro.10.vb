@@ -1021,6 +1021,8 @@ Partial Public Class Frm551Bordro
             If Bul = False Then
                 ' When img.jpg is absent, nothing is opened and the built file is deleted.
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close() ' the stamper is left unclosed, as closing it would write an unstamped copy
+                pdfReader.Close()
                 File.Delete(Dosya)
             Else
 

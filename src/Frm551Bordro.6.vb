@@ -611,6 +611,8 @@ Partial Public Class Frm551Bordro
             varmı = System.IO.File.Exists(imgPath)
             If varmı = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close() ' the stamper is left unclosed, as closing it would write an unstamped copy
+                reader.Close()
                 System.IO.File.Delete(tamyol)
             Else
 

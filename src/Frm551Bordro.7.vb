@@ -299,6 +299,8 @@ Partial Public Class Frm551Bordro
             ' nothing is opened.
             If (System.IO.File.Exists(imgPath) = False) Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close() ' the stamper is left unclosed, as closing it would write an unstamped copy
+                reader.Close()
                 System.IO.File.Delete(fullFAdi)
             Else
                 img = iTextSharp.text.Image.GetInstance(imgPath)

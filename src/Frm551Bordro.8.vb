@@ -557,6 +557,8 @@ Partial Public Class Frm551Bordro
             ' PDF is opened.
             If System.IO.File.Exists(ImagePath) = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close() ' the stamper is left unclosed, as closing it would write an unstamped copy
+                pdfReader.Close()
                 System.IO.File.Delete(vdosyaAdi)
             Else
 

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Text.RegularExpressions
 
 ''' <summary>
@@ -48,6 +49,17 @@ Public Class BordroRaporTests
         Return Regex.Replace(If(DemoRaporuYazdır(düğme, kip), ""), "[ \t]+", " ")
     End Function
 
+    ''' <summary>Clicks a report button with img.jpg missing: only the DEMO warning; the next report still writes its copy.</summary>
+    Private Sub ResimsizYazdır(düğme As Button)
+        Dim resim = Path.Combine(Application.StartupPath, "img.jpg")
+        File.Move(resim, resim & ".yok")
+        Try
+            Assert.Equal({"UYARI"}, Uyarılar(Sub() DemoRaporuYazdır(düğme)).ToArray())
+        Finally
+            File.Move(resim & ".yok", resim)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub BordroHerÖğretmeninSaatHakedişKesintiVeNetiniFormdakiGibiYazar()
         Dim b = Aç()
@@ -66,7 +78,8 @@ Public Class BordroRaporTests
             Next
             ' 42 hours, 5000 gross in words
             Assert.Contains("toplam-Kırkİki-saatekdersokutulmuşve-BeşBin-tahakkuk", metin)
-            ' written again in the same session
+            ' written again in the same session, also after a run without img.jpg
+            ResimsizYazdır(b.BtnYazdırBordro)
             Assert.Equal(metin, Regex.Replace(Yazdır(b.BtnYazdırBordro, "-raw"), "\s", ""))
         Finally
             Kapat()
@@ -81,6 +94,7 @@ Public Class BordroRaporTests
             Assert.Matches("1 111 ALİ YILMAZ .*TR330006100519786457841326 2\.538,19", metin)
             Assert.Matches("2 222 BURAK DEMİR .*TR120006200000000000222222 1\.273,86", metin)
             Assert.Matches("TOPLAM 3\.812,05", metin)
+            ResimsizYazdır(b.BtnBankaList)
             Assert.Equal(metin, Yazdır(b.BtnBankaList))
         Finally
             Kapat()
@@ -101,6 +115,7 @@ Public Class BordroRaporTests
             Assert.Matches("GELİR VERGİSİ: 450,00", metin)
             Assert.Matches("DAMGA VERGİSİ: 37,95", metin)
             Assert.Matches("NET ÖDENECEK TUTAR: 2\.212,95", metin)
+            ResimsizYazdır(b.BtnSGK)
             Assert.Equal(metin, Yazdır(b.BtnSGK))
         Finally
             Kapat()
@@ -125,6 +140,7 @@ Public Class BordroRaporTests
             Assert.Matches("3\.812,05 PERSONEL GİDERLERİ", metin)
             Assert.Matches("TOPLAM 6\.025,00 6\.025,00", metin)
             Assert.Matches("6\.025,00 2\.212,95 3\.812,05 3\.812,05", metin)
+            ResimsizYazdır(b.BtnNakit)
             Assert.Equal(metin, Yazdır(b.BtnNakit))
         Finally
             Kapat()
