@@ -133,7 +133,9 @@ Partial Public Class Frm551Bordro
 
     Private Sub GridÖgretmenler_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridÖgretmenler.CellClick
         With GridÖgretmenler
-            ' RowindÖgrt must be set before ÖgretmenSec runs.
+            ' RowindÖgrt must be set before ÖgretmenSec runs. A header click on an empty list
+            ' leaves no current cell, and so no teacher to select.
+            If .CurrentCell Is Nothing Then Exit Sub
             RowindÖgrt = .CurrentCell.RowIndex
             ÖgretmenSec()
         End With
