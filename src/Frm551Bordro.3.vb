@@ -20,24 +20,24 @@ Partial Public Class Frm551Bordro
                 ' Only rows whose rate text is exactly 15, 20 or 27 are kept. Other rates are
                 ' ignored, and if a rate appears twice, the later row wins.
                 If rs.Fields("gelirvergiorani").Value & "" = "15" Then
-                    ' A null field becomes an empty string here, and an empty string cannot
-                    ' convert to Double, so it throws.
+                    ' A null limit or max (an open upper limit, say) reads as an empty string,
+                    ' which cannot convert to Double; that field keeps its earlier value, 0 at first.
                     GvergiOrani15 = rs.Fields("gelirvergiorani").Value & ""
-                    GvergiAlt15 = rs.Fields("gelirvergialtsinir").Value & ""
-                    GvergiÜst15 = rs.Fields("gelirvergiüstsinir").Value & ""
-                    GvergiMax15 = rs.Fields("gelirvergimaxvergi").Value & ""
+                    If rs.Fields("gelirvergialtsinir").Value & "" <> "" Then GvergiAlt15 = rs.Fields("gelirvergialtsinir").Value & ""
+                    If rs.Fields("gelirvergiüstsinir").Value & "" <> "" Then GvergiÜst15 = rs.Fields("gelirvergiüstsinir").Value & ""
+                    If rs.Fields("gelirvergimaxvergi").Value & "" <> "" Then GvergiMax15 = rs.Fields("gelirvergimaxvergi").Value & ""
                 End If
                 If rs.Fields("gelirvergiorani").Value & "" = "20" Then
                     GvergiOrani20 = rs.Fields("gelirvergiorani").Value & ""
-                    GvergiAlt20 = rs.Fields("gelirvergialtsinir").Value & ""
-                    GvergiÜst20 = rs.Fields("gelirvergiüstsinir").Value & ""
-                    GvergiMax20 = rs.Fields("gelirvergimaxvergi").Value & ""
+                    If rs.Fields("gelirvergialtsinir").Value & "" <> "" Then GvergiAlt20 = rs.Fields("gelirvergialtsinir").Value & ""
+                    If rs.Fields("gelirvergiüstsinir").Value & "" <> "" Then GvergiÜst20 = rs.Fields("gelirvergiüstsinir").Value & ""
+                    If rs.Fields("gelirvergimaxvergi").Value & "" <> "" Then GvergiMax20 = rs.Fields("gelirvergimaxvergi").Value & ""
                 End If
                 If rs.Fields("gelirvergiorani").Value & "" = "27" Then
                     GvergiOrani27 = rs.Fields("gelirvergiorani").Value & ""
-                    GvergiAlt27 = rs.Fields("gelirvergialtsinir").Value & ""
-                    GvergiÜst27 = rs.Fields("gelirvergiüstsinir").Value & ""
-                    GvergiMax27 = rs.Fields("gelirvergimaxvergi").Value & ""
+                    If rs.Fields("gelirvergialtsinir").Value & "" <> "" Then GvergiAlt27 = rs.Fields("gelirvergialtsinir").Value & ""
+                    If rs.Fields("gelirvergiüstsinir").Value & "" <> "" Then GvergiÜst27 = rs.Fields("gelirvergiüstsinir").Value & ""
+                    If rs.Fields("gelirvergimaxvergi").Value & "" <> "" Then GvergiMax27 = rs.Fields("gelirvergimaxvergi").Value & ""
                 End If
                 rs.MoveNext()
             End While

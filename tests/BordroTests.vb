@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Ücretli bordrosu (Frm551Bordro) opened from the main form on the rates of the notes' worked example:
 ''' katsayı 1, gösterge 100 / 150, SGK 2 / 5 / 7,5 / 9 / 11 and 1 (retired), damga 0,759 %, exemption
-''' 1000, day wage 100; brackets 15 % to 110000, 20 % to 230000, then 27 %. Month ŞUBAT 2024.
+''' 1000, day wage 100; brackets 15 % to 110000, 20 % to 230000, then 27 % (no upper limit). Month ŞUBAT 2024.
 ''' Hours in the period file: ALİ 20 (501) + 4 (514) + 2 (515), BURAK 10 (501) + 6 (540),
 ''' CEMİL (retired) as ALİ. January bases in zz_kümülatif: ALİ 109000, CEMİL 2669.
 ''' </summary>
@@ -18,7 +18,7 @@ Public Class BordroTests
         Next
         Ekle("zz_vergidilimleri", "gelirvergiorani", "15", "gelirvergialtsinir", "0", "gelirvergiüstsinir", "110000", "gelirvergimaxvergi", "16500")
         Ekle("zz_vergidilimleri", "gelirvergiorani", "20", "gelirvergialtsinir", "110000", "gelirvergiüstsinir", "230000", "gelirvergimaxvergi", "40500")
-        Ekle("zz_vergidilimleri", "gelirvergiorani", "27", "gelirvergialtsinir", "230000", "gelirvergiüstsinir", "580000", "gelirvergimaxvergi", "135000")
+        Ekle("zz_vergidilimleri", "gelirvergiorani", "27", "gelirvergialtsinir", "230000")   ' open upper limit, no max
         For i = 0 To istisnalar.Length - 1 Step 3
             Ekle("zz_istisna", "ayist", istisnalar(i), "gvist", istisnalar(i + 1), "dvist", istisnalar(i + 2))
         Next
