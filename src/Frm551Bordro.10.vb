@@ -613,9 +613,9 @@ Partial Public Class Frm551Bordro
                         End If
                         Gelen = Harfff_
                         ' Zero amounts print blank. The match is against FormatNumber's output
-                        ' under a comma-decimal culture such as Turkish: 0 gives "0,00" and is
-                        ' cleared, while any non-zero amount stays.
-                        If Gelen.ToString = "0,00" Then Gelen = ""
+                        ' for 0 in the current culture ("0,00" in Turkish), while any non-zero
+                        ' amount stays.
+                        If Gelen.ToString = FormatNumber(0) Then Gelen = ""
                         NktHücre = New PdfPCell(New Phrase(Gelen, HucreIcerikStilUfak))
                     End If
                     NktHücre.VerticalAlignment = Element.ALIGN_MIDDLE

@@ -27,7 +27,13 @@ Partial Public Class Frm551Bordro
         ' Single quotes are doubled so a quote in the ID cannot end the SQL string literal.
         sql = "Select * from " & sqlSütun & " where tcno='" & Replace(pTCNO & "", "'", "''") & "'"
 
-        rs.Open(sql, connA, 2, 3)
+        Try
+            rs.Open(sql, connA, 2, 3)
+        Catch
+            ' No month table (say): the period file is released before the error goes on.
+            connA.Close()
+            Throw
+        End Try
 
         Dim ss As String
 

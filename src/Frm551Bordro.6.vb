@@ -11,7 +11,7 @@ Partial Public Class Frm551Bordro
         Dim tamyol As String
         Dim varmı As Boolean
         Dim ToplamDersSaati As Double
-        Dim OgretmenSayisi As Integer
+        Dim OgretmenSayisi As Double
         Dim Sütunsayısı As Integer
         Dim Satirsayısı As Integer
 10:     tamyol = Application.StartupPath & "\" & ismi & dosyano & ".pdf"
@@ -397,9 +397,8 @@ Partial Public Class Frm551Bordro
                     PdfTable4.AddCell(CellTex1)
                 Next
                 ' OgretmenSayisi gets the running total of the four Ekders hour columns across all
-                ' teachers so far, not a head count; after the last teacher it is the grand total.
-                ' Storing the Double in an Integer rounds half to even, so 37.5 hours becomes 38
-                ' and 36.5 becomes 36.
+                ' teachers so far, not a head count; after the last teacher it is the grand total,
+                ' half hours included.
                 OgretmenSayisi = ToplamEkdersGND + ToplamEkdersGEC + ToplamEkdersDYKgnd + ToplamEkdersDYKgec
 
                 For j = 0 To GridHakedisler.Rows.Count - 1
@@ -538,8 +537,8 @@ Partial Public Class Frm551Bordro
         PdfTable6.TotalWidth = doc.PageSize.Width - doc.LeftMargin - doc.RightMargin
         PdfTable6.LockedWidth = True
 
-        ' The hours come from OgretmenSayisi, and the accrued amount comes only from
-        ' ToplamihsasGND, the total of the first Hakediş row, not from the other earnings columns.
+        ' The hours come from OgretmenSayisi, and the accrued amount from ToplamihsasGND, the
+        ' total of Hakediş row 0 (TOPLAM BÜRÜT ÜCRET, the gross of all the Ekders lines).
         CellTex = "Yukarıdaki görevlilerce " & PuantajAyı & "-" & PuantajYılı & " ayında toplam -" & YaziyaCevir(OgretmenSayisi) & "- saat ekders okutulmuş ve -" & ParaCevir(ToplamihsasGND) & "- tahakkuk ettirilmiştir."
         CellTex1 = New PdfPCell(New Phrase(CellTex, ustbaslik8))
         CellTex1.HorizontalAlignment = 0 '(0,1,2) - (Sol,Orta,Sağ)

@@ -357,9 +357,8 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                ' FormatNumber parses this string using the current culture. "12,50" reads as 12.5
-                ' only where the comma is the decimal separator.
-                sgkno = FormatNumber("12,50")
+                ' The rate is a number, so FormatNumber prints 12.5 in the current culture's form.
+                sgkno = FormatNumber(12.5)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
