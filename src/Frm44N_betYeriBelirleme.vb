@@ -283,6 +283,7 @@ Public Class Frm44NöbetYeriBelirleme
 
     Private Sub GridNöbetYerleri_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GridNöbetYerleri.CellClick
         With GridNöbetYerleri
+            If e.RowIndex < 0 Then Exit Sub
             ' Columns 0 to 2 hold the order, code and place, so only the day columns react.
             If .CurrentCell.ColumnIndex > 2 Then
                 If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "X" Then Exit Sub
@@ -303,6 +304,8 @@ Public Class Frm44NöbetYeriBelirleme
 
     Private Sub GridNöbetYerleri_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles GridNöbetYerleri.CellDoubleClick
         With GridNöbetYerleri
+            ' A header double-click comes here too; it would act on the current cell.
+            If e.RowIndex < 0 Then Exit Sub
             If .CurrentCell.ColumnIndex > 2 Then
                 If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "" Then
                     'DEĞİŞTİRİLECEK ÖĞRETMEN SEÇİLİYSE
@@ -430,6 +433,7 @@ Public Class Frm44NöbetYeriBelirleme
     End Sub
     Private Sub GridÖgretmenler_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GridÖgretmenler.CellClick
         With GridÖgretmenler
+            If e.RowIndex < 0 Then Exit Sub
             NbtÖgrt = .Rows(.CurrentCell.RowIndex).Cells(2).Value
             NbtGünü = .Rows(.CurrentCell.RowIndex).Cells(3).Value
             NbtYeri = .Rows(.CurrentCell.RowIndex).Cells(4).Value
@@ -536,7 +540,7 @@ Public Class Frm44NöbetYeriBelirleme
 
     Private Sub SabitleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SabitleToolStripMenuItem.Click
         With GridNöbetYerleri
-            If .CurrentCell.ColumnIndex > 1 Then
+            If .CurrentCell.ColumnIndex > 2 Then
                 If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "X" Then Exit Sub
 
                 If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value <> "" Then
@@ -570,7 +574,7 @@ Public Class Frm44NöbetYeriBelirleme
 
     Private Sub SabitiKaldirToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SabitiKaldirToolStripMenuItem.Click
         With GridNöbetYerleri
-            If .CurrentCell.ColumnIndex > 1 Then
+            If .CurrentCell.ColumnIndex > 2 Then
                 If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value = "X" Then Exit Sub
 
                 If .Rows(.CurrentCell.RowIndex).Cells(.CurrentCell.ColumnIndex).Value <> "" Then
@@ -626,10 +630,10 @@ Public Class Frm44NöbetYeriBelirleme
                         LBLsecilenÖgrt.Text = NbtÖgrt
                         LBLsecilenGün.Text = NbtGünü
                         LBLsecilenYer.Text = NbtYeri
-                        LBLsecilenDurum.Text = NbtDrum
                         LBLsecilenYerKodu.Text = NbtYerKodu
 
                         ÖgretmenSec(NbtÖgrt)
+                        LBLsecilenDurum.Text = NbtDrum
                         ' This lets pending messages, including the repaint of the teacher grid,
                         ' run before the menu opens.
                         Application.DoEvents()

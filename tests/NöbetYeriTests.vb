@@ -134,8 +134,9 @@ Public Class NöbetYeriTests
         Try
             Dim n = NöbetYeriAç(f)
             Dim y = n.GridNöbetYerleri
-            y.CurrentCell = Hücre(y, "21", "SALI")                   ' AYŞE KAYA is current
+            Tıkla(y, Satır(y, 1, "21"), Sütun(y, "SALI"))            ' AYŞE KAYA is current
             SağTıkla(y, Satır(y, 1, "11"), Sütun(y, "PAZARTESİ"))    ' right click on AHMET YILMAZ
+            Assert.Equal("DÖNERLİ", n.LBLsecilenDurum.Text)
             Assert.True(n.SabitleToolStripMenuItem.Available)
             Assert.False(n.SabitiKaldirToolStripMenuItem.Available)
             n.SabitleToolStripMenuItem.PerformClick()
