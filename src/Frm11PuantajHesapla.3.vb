@@ -300,9 +300,9 @@ Partial Public Class Frm11PuantajHesapla
                 Convert.ToString(.Rows(2).Cells(Col).Value) = "AT" Then
                     If Convert.ToString(.Rows(0).Cells(Col).Value) = "Cmt" Or
                     Convert.ToString(.Rows(0).Cells(Col).Value) = "Paz" Then
-                        ' Exit Sub leaves the whole method at the first weekend SD/AT column, so
-                        ' the three calls after the loop do not run in that case.
-                        Exit Sub
+                        ' A weekend SD/AT column gets no extra 3 hours; the other columns and the
+                        ' three calls after the loop still run.
+                        Continue For
                     End If
                     ' Days marked with any of these letters in the 500 row get no extra 3 hours.
                     If Convert.ToString(.Rows(str500).Cells(Col).Value) = "X" Or
@@ -337,9 +337,9 @@ Partial Public Class Frm11PuantajHesapla
                 Convert.ToString(.Rows(2).Cells(Col).Value) = "AT" Then
                     If Convert.ToString(.Rows(0).Cells(Col).Value) = "Cmt" Or
                     Convert.ToString(.Rows(0).Cells(Col).Value) = "Paz" Then
-                        ' Exit Sub leaves the whole method at the first weekend SD/AT column, so
-                        ' the three calls after the loop do not run in that case.
-                        Exit Sub
+                        ' A weekend SD/AT column gets no extra 3 hours; the other columns and the
+                        ' three calls after the loop still run.
+                        Continue For
                     End If
                     If Convert.ToString(.Rows(str500).Cells(Col).Value) = "X" Or
                     Convert.ToString(.Rows(str500).Cells(Col).Value) = "R" Or

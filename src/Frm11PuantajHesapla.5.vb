@@ -107,10 +107,15 @@ SatirDon:
                     FazlaEkders = FazlaEkdersSür
 
                     For S As Integer = 1 To FazlaEkders
+                        Sut = 0
 ' GoTo GunTamamla retries the same hour S on another column without adding anything, while GoTo
 ' GunTamamla3 ends the hour. Only columns 1 to 7 are ever visited, so the excess lands in the
-' grid's first seven day columns.
+' grid's first seven day columns. Sut counts the tries of this hour: past 14 (7 columns, each with
+' either row Str000 can hold) a column is tried again in a state already tried, so no column can
+' take the hour and it ends as at the end of a pass.
 GunTamamla:
+                        Sut += 1
+                        If Sut > 14 Then GoTo GunTamamla3
                         'Hafta sonu ekdersleri YAP seçilmemiş ise!!! Cmt veya Paz gün adı denk gelmişse bir sonraki güne EKLE!!
                         If ptjModul.HaftasonuEkders = "" Or ptjModul.HaftasonuEkders = "no" Then
 

@@ -15,12 +15,12 @@ Partial Public Class Frm11PuantajHesapla
 
             Dim Satir As Integer
             ' Weekday SD and AT columns get 3 hours added unless row str500 carries one of the
-            ' listed codes. Val treats an empty cell as 0.
+            ' listed codes. Val treats an empty cell as 0. Weekend SD and AT columns get none.
             For Satir = 1 To .ColumnCount - 1
                 If Convert.ToString(.Rows(2).Cells(Satir).Value) = "SD" Or
                    Convert.ToString(.Rows(2).Cells(Satir).Value) = "AT" Then
                     If Convert.ToString(.Rows(0).Cells(Satir).Value) = "Cmt" Or
-                       Convert.ToString(.Rows(0).Cells(Satir).Value) = "Paz" Then GoTo YönetimHesapla
+                       Convert.ToString(.Rows(0).Cells(Satir).Value) = "Paz" Then Continue For
                     If Convert.ToString(.Rows(str500).Cells(Satir).Value) = "X" Or
                        Convert.ToString(.Rows(str500).Cells(Satir).Value) = "R" Or
                        Convert.ToString(.Rows(str500).Cells(Satir).Value) = "O" Or
@@ -36,9 +36,6 @@ Partial Public Class Frm11PuantajHesapla
         End With
         AylıkHesaplaEkders()
         HesaplaDersDışıHazırlık()
-' Reached by the GoTo as soon as an SD or AT column falls on Cmt or Paz. That skips the remaining
-' columns, AylıkHesaplaEkders and HesaplaDersDışıHazırlık, so only the management hours are
-' computed.
 YönetimHesapla:
         AylıkHesaplaYönetim()
     End Sub

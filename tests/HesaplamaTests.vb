@@ -185,6 +185,11 @@ Public Class HesaplamaTests
     ''' a YG half day 24.4 with ygnbt2, 2. Tue 30.4 is YT: the week's management hours are yönetimpdrYT 4,
     ''' Mon 1, Fri 1, Wed 1, Tue 1, but none is written on the YT day. HASAN's week 22-28 is covered by an
     ''' in-month change (ayicidegisiklik): 6 a day, duty SALI, so 15 over 15 = 3 a day and duty on Tue 23.4.
+    ''' Here the break is Tue 9 to Sun 14: HASAN's week 8-14 still gets its extra lessons and DDHP although
+    ''' its weekend is AT: over 15 = 5, Mon, then Fri (AT, the hour is lost), Mon... = 3 on Mon 8; DDHP
+    ''' 20 = 2, Mon 1 (Fri is AT). Then MEHMET with Esitücret "no", sick on Mon 8.4: the 5 over 15 of his
+    ''' AT days find no day (the walk from Sun back to the R day and round again ends), and the other
+    ''' weeks fill Fri, then Thu, up to their 5 lessons: 10 over 15 = Fri 5, Thu 5.
     ''' </summary>
     <Fact>
     Public Sub NöbetİzinYarımGünVeYTKurallarıAyİçiDeğişiklikHaftası()
@@ -193,7 +198,7 @@ Public Class HesaplamaTests
             Ekle("sevkraporizin", "tcno", "444", "yıl", "2024", "ayno", "4", "3", "R", "17", "R")
             Ekle("izinlidersler", "tcno", "444", "tarih", "03.04.2024", "nöbetdurumu", "EVET")
             ptjModul.conn.Execute("delete from tatiller")
-            Ekle("tatiller", "yıl", "2024", "ayno", "4", "8", "AT", "9", "AT", "10", "AT", "11", "AT", "12", "AT", "24", "YG", "ygnbt2", "ok", "30", "YT")
+            Ekle("tatiller", "yıl", "2024", "ayno", "4", "9", "AT", "10", "AT", "11", "AT", "12", "AT", "13", "AT", "14", "AT", "24", "YG", "ygnbt2", "ok", "30", "YT")
             Dim değişiklik As New List(Of Object) From {"tcno", "555", "yıl", "2024", "ay", "NİSAN", "kod", "500", "nöbetgünü", "SALI"}
             For i = 1 To 7
                 değişiklik.AddRange({"tarih" & i, (21 + i) & ".04.2024"})
@@ -204,6 +209,14 @@ Public Class HesaplamaTests
             Assert.Equal({"3", "", "2"}, {"0304", "1704", "2404"}.Select(Function(d) Gün(f, "444", "517", d)))
             Assert.Equal({"1", ""}, {Gün(f, "444", "503", "2904"), Gün(f, "444", "503", "3004")})
             Assert.Equal({"1", "3", "3", "3", ""}, {Gün(f, "555", "501", "1504"), Gün(f, "555", "501", "2204"), Gün(f, "555", "517", "2304"), Gün(f, "555", "517", "1804"), Gün(f, "555", "517", "2504")})
+            Assert.Equal({"3", "1", "3"}, {Gün(f, "555", "501", "0804"), Gün(f, "555", "506", "0804"), Gün(f, "555", "510", "0904")})
+
+            ptjModul.conn.Execute("update Sabitler set esitücret='no'")
+            Ekle("sevkraporizin", "tcno", "222", "yıl", "2024", "ayno", "4", "8", "R")
+            f.TabControl1.SelectedIndex = 0
+            f.CBoxTümü.Checked = True
+            Hesapla(f, "222")
+            Assert.Equal({"", "", "", "", "", "", "5", "5"}, {"0804", "0904", "1204", "1504", "1604", "1704", "1804", "1904"}.Select(Function(d) Gün(f, "222", "501", d)))
         Finally
             Kapat()
         End Try
