@@ -158,12 +158,10 @@ Aa:
                                     ' With RehGündüz on, the 2 hours are split: 1 goes to row
                                     ' Str501 and 1 to the target row.
                                     If ptjModul.RehGündüz = "ok" Then
-                                        ' Here Str000 already equals Str525 or Str503, so that row
-                                        ' receives the Str501 value plus 2. Example: Str501 holds
-                                        ' 3 and the target holds 0, so 0 + 3 + 1 = 4, then + 1 =
-                                        ' 5.
+                                        ' On an İİ day with ii110 the day row is Str525 or Str503,
+                                        ' which Str000 already equals, so that row gets 1 + 1.
                                         If .Rows(2).Cells(Sıra).Value.ToString = "İİ" And ptjModul.ii110 = "ok" Then
-                                            If pHESAPLAMA = "%25 FAZLA" Then .Rows(Str525).Cells(Sıra).Value = Val(.Rows(Str525).Cells(Sıra).Value.ToString) + Val(.Rows(Str501).Cells(Sıra).Value.ToString) + 1 Else .Rows(Str503).Cells(Sıra).Value = Val(.Rows(Str503).Cells(Sıra).Value.ToString) + Val(.Rows(Str501).Cells(Sıra).Value.ToString) + 1
+                                            If pHESAPLAMA = "%25 FAZLA" Then .Rows(Str525).Cells(Sıra).Value = Val(.Rows(Str525).Cells(Sıra).Value.ToString) + 1 Else .Rows(Str503).Cells(Sıra).Value = Val(.Rows(Str503).Cells(Sıra).Value.ToString) + 1
                                             .Rows(Str000).Cells(Sıra).Value = Val(.Rows(Str000).Cells(Sıra).Value.ToString) + 1
                                         Else
                                             .Rows(Str501).Cells(Sıra).Value = Val(.Rows(Str501).Cells(Sıra).Value.ToString) + 1
