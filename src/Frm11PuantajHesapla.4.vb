@@ -54,13 +54,12 @@ Partial Public Class Frm11PuantajHesapla
             PKod = .Rows(Str000).Cells(0).Value
             Dim sutun_sıra As Integer = 1
             Dim sayaç As Integer = 0
-            ' ücDestek must not be zero. On an exact multiple the carried leftover is not added
-            ' and is reset to 0. Otherwise it joins the total. Example with ücDestek 5: a total of
-            ' 12 plus 3 carried gives 15, so 3 credits and 0 left. A total of 10 gives 2 credits
-            ' and 0 left, whatever was carried.
+            ' ücDestek must not be zero. The carried leftover joins the total in both branches.
+            ' Example with ücDestek 5: a total of 12 plus 3 carried gives 15, so 3 credits and 0
+            ' left. A total of 10 plus 3 carried gives 2 credits and 3 left.
             If DDHPtoplamıNORMAL Mod ücDestek = 0 Then
-                sayaç = Int(DDHPtoplamıNORMAL / Int(ücDestek))
-                ÜcretliArtıkNOR = DDHPtoplamıNORMAL Mod ücDestek
+                sayaç = Int((DDHPtoplamıNORMAL + ÜcretliArtıkNOR) / Int(ücDestek))
+                ÜcretliArtıkNOR = (DDHPtoplamıNORMAL + ÜcretliArtıkNOR) Mod ücDestek
             Else
                 sayaç = Int((DDHPtoplamıNORMAL + ÜcretliArtıkNOR) / Int(ücDestek))
                 ÜcretliArtıkNOR = (DDHPtoplamıNORMAL + ÜcretliArtıkNOR) Mod ücDestek
@@ -206,11 +205,11 @@ Tekrar:
             PKod = .Rows(Str000).Cells(0).Value
             Dim sutun_sıra As Integer = 1
             Dim sayaç As Integer = 0
-            ' ücDestek must not be zero. An exact multiple drops the carried DYK leftover and
-            ' resets it to 0.
+            ' ücDestek must not be zero. The carried DYK leftover joins the total in both
+            ' branches.
             If DDHPtoplamıDYK Mod ücDestek = 0 Then
-                sayaç = Int(DDHPtoplamıDYK / Int(ücDestek))
-                ÜcretliArtıkDYK = DDHPtoplamıDYK Mod ücDestek
+                sayaç = Int((DDHPtoplamıDYK + ÜcretliArtıkDYK) / Int(ücDestek))
+                ÜcretliArtıkDYK = (DDHPtoplamıDYK + ÜcretliArtıkDYK) Mod ücDestek
             Else
                 sayaç = Int((DDHPtoplamıDYK + ÜcretliArtıkDYK) / Int(ücDestek))
                 ÜcretliArtıkDYK = (DDHPtoplamıDYK + ÜcretliArtıkDYK) Mod ücDestek
