@@ -436,7 +436,7 @@ atla:
             For F As Integer = 1 To .ColumnCount - 1
                 DDHPtoplamı = DDHPtoplamı + Val(.Rows(3).Cells(F).Value)
             Next
-            For I As Integer = 3 To .Rows.Count - 1
+            For I As Integer = 4 To .Rows.Count - 1
                 PKod = .Rows(I).Cells(0).Value
                 Call EkdersTürüHesaplamaDurumu()
                 If EDödeme_ddhpdahil = "EVET" Then
