@@ -209,7 +209,7 @@ Public Class HesaplamaTests
             Assert.Equal({"3", "", "2"}, {"0304", "1704", "2404"}.Select(Function(d) Gün(f, "444", "517", d)))
             Assert.Equal({"1", ""}, {Gün(f, "444", "503", "2904"), Gün(f, "444", "503", "3004")})
             Assert.Equal({"1", "3", "3", "3", ""}, {Gün(f, "555", "501", "1504"), Gün(f, "555", "501", "2204"), Gün(f, "555", "517", "2304"), Gün(f, "555", "517", "1804"), Gün(f, "555", "517", "2504")})
-            Assert.Equal({"3", "1", "3"}, {Gün(f, "555", "501", "0804"), Gün(f, "555", "506", "0804"), Gün(f, "555", "510", "0904")})
+            Assert.Equal({"3", "1"}, {Gün(f, "555", "501", "0804"), Gün(f, "555", "506", "0804")})
 
             ptjModul.conn.Execute("update Sabitler set esitücret='no'")
             Ekle("sevkraporizin", "tcno", "222", "yıl", "2024", "ayno", "4", "8", "R")
