@@ -15,12 +15,12 @@ Partial Public Class Frm11PuantajHesapla
 
             Dim Satir As Integer
             ' Weekday SD and AT columns get 3 hours added unless row str500 carries one of the
-            ' listed codes. Val treats an empty cell as 0.
+            ' listed codes. Val treats an empty cell as 0. Weekend SD and AT columns get none.
             For Satir = 1 To .ColumnCount - 1
                 If Convert.ToString(.Rows(2).Cells(Satir).Value) = "SD" Or
                    Convert.ToString(.Rows(2).Cells(Satir).Value) = "AT" Then
                     If Convert.ToString(.Rows(0).Cells(Satir).Value) = "Cmt" Or
-                       Convert.ToString(.Rows(0).Cells(Satir).Value) = "Paz" Then GoTo YönetimHesapla
+                       Convert.ToString(.Rows(0).Cells(Satir).Value) = "Paz" Then Continue For
                     If Convert.ToString(.Rows(str500).Cells(Satir).Value) = "X" Or
                        Convert.ToString(.Rows(str500).Cells(Satir).Value) = "R" Or
                        Convert.ToString(.Rows(str500).Cells(Satir).Value) = "O" Or
@@ -36,9 +36,6 @@ Partial Public Class Frm11PuantajHesapla
         End With
         AylıkHesaplaEkders()
         HesaplaDersDışıHazırlık()
-' Reached by the GoTo as soon as an SD or AT column falls on Cmt or Paz. That skips the remaining
-' columns, AylıkHesaplaEkders and HesaplaDersDışıHazırlık, so only the management hours are
-' computed.
 YönetimHesapla:
         AylıkHesaplaYönetim()
     End Sub
@@ -161,12 +158,10 @@ Aa:
                                     ' With RehGündüz on, the 2 hours are split: 1 goes to row
                                     ' Str501 and 1 to the target row.
                                     If ptjModul.RehGündüz = "ok" Then
-                                        ' Here Str000 already equals Str525 or Str503, so that row
-                                        ' receives the Str501 value plus 2. Example: Str501 holds
-                                        ' 3 and the target holds 0, so 0 + 3 + 1 = 4, then + 1 =
-                                        ' 5.
+                                        ' On an İİ day with ii110 the day row is Str525 or Str503,
+                                        ' which Str000 already equals, so that row gets 1 + 1.
                                         If .Rows(2).Cells(Sıra).Value.ToString = "İİ" And ptjModul.ii110 = "ok" Then
-                                            If pHESAPLAMA = "%25 FAZLA" Then .Rows(Str525).Cells(Sıra).Value = Val(.Rows(Str525).Cells(Sıra).Value.ToString) + Val(.Rows(Str501).Cells(Sıra).Value.ToString) + 1 Else .Rows(Str503).Cells(Sıra).Value = Val(.Rows(Str503).Cells(Sıra).Value.ToString) + Val(.Rows(Str501).Cells(Sıra).Value.ToString) + 1
+                                            If pHESAPLAMA = "%25 FAZLA" Then .Rows(Str525).Cells(Sıra).Value = Val(.Rows(Str525).Cells(Sıra).Value.ToString) + 1 Else .Rows(Str503).Cells(Sıra).Value = Val(.Rows(Str503).Cells(Sıra).Value.ToString) + 1
                                             .Rows(Str000).Cells(Sıra).Value = Val(.Rows(Str000).Cells(Sıra).Value.ToString) + 1
                                         Else
                                             .Rows(Str501).Cells(Sıra).Value = Val(.Rows(Str501).Cells(Sıra).Value.ToString) + 1
