@@ -321,7 +321,8 @@ L2:
         rs = Nothing
     End Sub
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        ' Any error jumps to hata, which skips the remaining rows and the closing steps.
+        ' Any error jumps to hata, which skips the remaining rows, undoes the deletes and inserts
+        ' of this save and closes what is open.
         On Error GoTo hata
         connA = New ADODB.Connection
         Dim psw As String = ""
@@ -331,7 +332,9 @@ L2:
         Cursor = Cursors.WaitCursor
         PuantajTablosuKontrol()
         ' Removes the stored rows of every teacher in the grid before inserting, so saving the
-        ' same month again replaces rows rather than duplicating them.
+        ' same month again replaces rows rather than duplicating them; the transaction keeps them
+        ' when an insert fails.
+        connA.BeginTrans()
         VeriSil()
         rs = New ADODB.Recordset
         Dim rSTR As String = "Select * from " & AktifTabloAdı
@@ -364,12 +367,19 @@ L2:
         End With
         rs.Close()
         rs = Nothing
+        connA.CommitTrans()
         connA.Close()
         connA = Nothing
         Cursor = Cursors.Default
         MsgBox(AktifTabloAdı & " puantajı KAYDEDİLDİ.", vbInformation, "BİLGİ")
         Exit Sub
-hata:   Realhata(Err.Number, Err.Description)
+hata:   Cursor = Cursors.Default
+        Realhata(Err.Number, Err.Description)
+        On Error GoTo -1
+        On Error Resume Next
+        connA.RollbackTrans()
+        rs.Close()
+        connA.Close()
     End Sub
     ''' <summary>
     ''' Creates the month table in the timesheet file when it is missing, and any missing field:

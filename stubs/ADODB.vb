@@ -54,6 +54,20 @@ Namespace ADODB
             End Using
         End Sub
 
+        ' A transaction over the connection's later work: CommitTrans keeps it, RollbackTrans undoes it.
+        Public Function BeginTrans() As Integer
+            Execute("begin")
+            Return 1
+        End Function
+
+        Public Sub CommitTrans()
+            Execute("commit")
+        End Sub
+
+        Public Sub RollbackTrans()
+            Execute("rollback")
+        End Sub
+
         ' Only adSchemaTables is used: one row per table, its name in TABLE_NAME.
         Public Function OpenSchema(Schema As SchemaEnum) As Recordset
             Dim rs As New Recordset

@@ -164,6 +164,11 @@ Public Class PuantajTests
             ' saving again replaces the rows
             Yanıtla(Sub() f.Button5.PerformClick())
             Assert.Equal(kodlar.Count, Değerler("2024_MART", "kod", dönem).Count)
+            ' a save whose insert the database refuses keeps the stored rows
+            dönem.Execute("create trigger ret before insert on [2024_MART] begin select raise(abort, 'ret'); end")
+            Assert.Equal("HATA UYARISI", Yanıtla(Sub() f.Button5.PerformClick()))
+            Assert.Equal(kodlar.Count, Değerler("2024_MART", "kod", dönem).Count)
+            dönem.Execute("drop trigger ret")
             dönem.Close()
 
             Yanıtla(Sub() f.Button6.PerformClick())
