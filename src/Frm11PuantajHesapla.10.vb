@@ -39,8 +39,6 @@ Başla:
         Try
             Varmi = System.IO.File.Exists(path) 'dosya varsa File.Exists  TRUE yoksa FALS
             If Varmi Then
-                Dim iproc As Process = Process.Start(path)
-                iproc.Kill()
                 File.Delete(path)
             End If
         Catch ex As Exception

@@ -131,9 +131,10 @@ Partial Public Class Frm11PuantajHesapla
         komut.Parameters.Append(komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, pTCNO))
         ptjModul.rs.Open(komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
-        ' When no teacher matches, Kadro and pHESAPLAMA are not reset, so they keep the values
-        ' left by the previous person.
+        ' When no teacher matches, Kadro and pHESAPLAMA are left empty.
         If ptjModul.rs.EOF And ptjModul.rs.EOF Then
+            Kadro = ""
+            pHESAPLAMA = ""
         Else
             ptjModul.rs.MoveFirst()
             Kadro = ptjModul.rs.Fields("kadro").Value & ""
@@ -259,8 +260,6 @@ Partial Public Class Frm11PuantajHesapla
             Try
                 boo = System.IO.File.Exists(pth)
                 If boo = True Then
-                    Dim proc As System.Diagnostics.Process = Process.Start(pth)
-                    proc.Kill()
                     System.IO.File.Delete(pth)
                 End If
             Catch ex As Exception
@@ -345,6 +344,7 @@ Partial Public Class Frm11PuantajHesapla
 
             If boo = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close()
                 boo = System.IO.File.Exists(pth)
                 If boo = True Then System.IO.File.Delete(pth)
 

@@ -14,11 +14,8 @@ again:
         dosyaAdı = Application.StartupPath + "\" + Da + iDosyaAdı.ToString + ".pdf"
         Try
             If (System.IO.File.Exists(dosyaAdı)) Then
-                ' The existing file is opened in its viewer and that process is killed before the
-                ' delete; if the file cannot be removed, the exception sends control back to try
-                ' the next name.
-                Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(dosyaAdı)
-                p.Kill()
+                ' The existing file is deleted; if it cannot be removed, the exception sends
+                ' control back to try the next name.
                 System.IO.File.Delete(dosyaAdı)
             End If
         Catch ex As Exception

@@ -299,15 +299,13 @@ Partial Public Class Frm11PuantajHesapla
         Dim varmi As Boolean
         Dim DosyaAdı As String = "devamsızlık_defteri"
         Dim xDosyaAdi As String
-        ' Looks for an output name that can be used. If checking, opening or deleting an existing
-        ' file throws, the next numbered name is tried.
+        ' Looks for an output name that can be used. If checking or deleting an existing file
+        ' throws, the next numbered name is tried.
         Do
             xDosyaAdi = Application.StartupPath & "\" & DosyaAdı & sayac & ".pdf"
             Try
                 varmi = IO.File.Exists(xDosyaAdi)
                 If varmi = True Then
-                    Dim xProcess = Process.Start(xDosyaAdi)
-                    xProcess.Kill()
                     IO.File.Delete(xDosyaAdi)
                 End If
             Catch ex As Exception
@@ -380,6 +378,7 @@ Partial Public Class Frm11PuantajHesapla
             ' the method exits without opening anything.
             If varmi = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close()
                 varmi = IO.File.Exists(xDosyaAdi)
                 If varmi = True Then IO.File.Delete(xDosyaAdi)
                 GoTo DEMO

@@ -30,17 +30,14 @@ Partial Public Class Frm11PuantajHesapla
         Dim altGenislikler() As Single
         Dim aciklama As String
         Dim yukseklik As Single
-        Dim islem As Process
 
 10:     pdfYolu = Application.StartupPath & "\" & dosyaAdi & sayac & ".pdf"
-        ' When an earlier file with this name exists it is opened, its process killed and the file
-        ' deleted. Any failure in that step jumps back to label 10 with a higher counter, so the
-        ' PDF may be written under a numbered name instead.
+        ' When an earlier file with this name exists it is deleted. Any failure in that step jumps
+        ' back to label 10 with a higher counter, so the PDF may be written under a numbered name
+        ' instead.
         Try
             dosyaVar = File.Exists(pdfYolu)
             If dosyaVar Then
-                islem = Process.Start(pdfYolu)
-                islem.Kill()
                 File.Delete(pdfYolu)
             End If
         Catch ex As Exception
@@ -188,7 +185,7 @@ Partial Public Class Frm11PuantajHesapla
         hucre = New PdfPCell(New Phrase("....../....../20......" & vbCrLf & OnayAdSoyad & vbCrLf & "Okul Müdürü", font8Normal))
         hucre.MinimumHeight = yukseklik
         hucre.HorizontalAlignment = Element.ALIGN_CENTER
-        hucre.VerticalAlignment = Element.ALIGN_CENTER
+        hucre.VerticalAlignment = Element.ALIGN_MIDDLE
         hucre.Border = iTextSharp.text.Rectangle.NO_BORDER
         altTablo.AddCell(hucre)
         belge.Add(altTablo)

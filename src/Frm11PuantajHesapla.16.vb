@@ -33,8 +33,6 @@ Partial Public Class Frm11PuantajHesapla
                     yenidosyaAdı = dosyayolu & "\" & dosyaAdı & ".pdf"
                     'eski pdf varsa sil
                     If File.Exists(yenidosyaAdı) Then
-                        Dim proc As Process = Process.Start(yenidosyaAdı)
-                        proc.Kill()
                         File.Delete(yenidosyaAdı)
                     End If
                 Next
@@ -324,6 +322,7 @@ Partial Public Class Frm11PuantajHesapla
                         DosyaSilmeKontrolü = System.IO.File.Exists(ImgYolu)
                         If DosyaSilmeKontrolü = False Then
                             MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                            demoAkışı.Close()
                             System.IO.File.Delete(yenidosyaAdı)
                             ' Exit Sub leaves the whole export, so teachers after this row get no
                             ' PDF and the final message is not shown.

@@ -103,6 +103,11 @@ Partial Public Class Frm11PuantajHesapla
 hata:
         Realhata(Err.Number, Err.Description)
         Me.Cursor = Cursors.Default
+        On Error GoTo -1
+        On Error Resume Next
+        rs.Close()
+        rs0.Close()
+        connA.Close()
     End Sub
 
     Sub GridVeriAl(kTCNO As String, kKOD As String, kRow As Integer)
@@ -437,9 +442,6 @@ hata:
         Try
             PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
             If PdfBasilacakYazici = True Then
-                Dim Result As System.Diagnostics.Process
-                Result = Process.Start(PDF_YolDosyaAdi)
-                Result.Kill()
                 File.Delete(PDF_YolDosyaAdi)
             End If
         Catch ex As Exception
@@ -523,6 +525,7 @@ hata:
             ' Without img.jpg the report is refused and the intermediate file is deleted.
             If PdfBasilacakYazici = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", vbCritical, "UYARI")
+                demoAkışı.Close()
                 PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
                 If PdfBasilacakYazici = True Then
                     File.Delete(PDF_YolDosyaAdi)

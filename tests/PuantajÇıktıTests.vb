@@ -65,6 +65,17 @@ Public Class PuantajÇıktıTests
             Assert.Equal(107, GenelToplam(f))
             Assert.Matches("GÜNDÜZ +3 +8 +7 +3 +2 .* 57 *\n.* 67", metin)
             Assert.Contains("/Image", File.ReadAllText(DemoRaporu, Text.Encoding.GetEncoding(28591)))
+            ' without the stamp's image each report is refused, and the next report is written
+            Dim resim = Path.Combine(Application.StartupPath, "img.jpg")
+            File.Move(resim, resim & ".yok")
+            Try
+                For Each düğme In {f.BtnYazdirPuantaj, f.Button1}
+                    Assert.Equal({"UYARI"}, Uyarılar(Sub() DüğmeyeBas(düğme)))
+                Next
+            Finally
+                File.Move(resim & ".yok", resim)
+            End Try
+            Assert.Contains("EKDERS PUANTAJ ÇİZELGESİ", DemoRaporuYazdır(f.BtnYazdirPuantaj))
         Finally
             Kapat()
         End Try
@@ -126,6 +137,9 @@ Public Class PuantajÇıktıTests
             Next
             Assert.Matches("GÜNDÜZ +57 +67\s+TÜR 506 +10", metin)
             Assert.DoesNotContain("ALİ DEMİR", metin)
+            ' a second export to the same folder replaces the files
+            Assert.Equal({"BİLGİ"}, Uyarılar(Sub() f.BtnPDFögretmen.PerformClick(), klasör))
+            Assert.Equal(2, Directory.GetFiles(klasör).Length)
         Finally
             ptjModul.DemoBoolean = False
             Kapat()
