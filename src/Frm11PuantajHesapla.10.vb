@@ -39,6 +39,8 @@ Başla:
         Try
             Varmi = System.IO.File.Exists(path) 'dosya varsa File.Exists  TRUE yoksa FALS
             If Varmi Then
+                Dim iproc As Process = Process.Start(path)
+                If iproc IsNot Nothing Then iproc.Kill() : iproc.WaitForExit()
                 File.Delete(path)
             End If
         Catch ex As Exception

@@ -260,6 +260,8 @@ Partial Public Class Frm11PuantajHesapla
             Try
                 boo = System.IO.File.Exists(pth)
                 If boo = True Then
+                    Dim proc As System.Diagnostics.Process = Process.Start(pth)
+                    If proc IsNot Nothing Then proc.Kill() : proc.WaitForExit()
                     System.IO.File.Delete(pth)
                 End If
             Catch ex As Exception

@@ -14,8 +14,11 @@ again:
         dosyaAdı = Application.StartupPath + "\" + Da + iDosyaAdı.ToString + ".pdf"
         Try
             If (System.IO.File.Exists(dosyaAdı)) Then
-                ' The existing file is deleted; if it cannot be removed, the exception sends
-                ' control back to try the next name.
+                ' The existing file is opened in its viewer and a viewer process that is returned
+                ' is killed and waited for before the delete; if the file cannot be removed, the
+                ' exception sends control back to try the next name.
+                Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(dosyaAdı)
+                If p IsNot Nothing Then p.Kill() : p.WaitForExit()
                 System.IO.File.Delete(dosyaAdı)
             End If
         Catch ex As Exception

@@ -299,13 +299,15 @@ Partial Public Class Frm11PuantajHesapla
         Dim varmi As Boolean
         Dim DosyaAdı As String = "devamsızlık_defteri"
         Dim xDosyaAdi As String
-        ' Looks for an output name that can be used. If checking or deleting an existing file
-        ' throws, the next numbered name is tried.
+        ' Looks for an output name that can be used. If checking, opening or deleting an existing
+        ' file throws, the next numbered name is tried.
         Do
             xDosyaAdi = Application.StartupPath & "\" & DosyaAdı & sayac & ".pdf"
             Try
                 varmi = IO.File.Exists(xDosyaAdi)
                 If varmi = True Then
+                    Dim xProcess = Process.Start(xDosyaAdi)
+                    If xProcess IsNot Nothing Then xProcess.Kill() : xProcess.WaitForExit()
                     IO.File.Delete(xDosyaAdi)
                 End If
             Catch ex As Exception

@@ -30,14 +30,17 @@ Partial Public Class Frm11PuantajHesapla
         Dim altGenislikler() As Single
         Dim aciklama As String
         Dim yukseklik As Single
+        Dim islem As Process
 
 10:     pdfYolu = Application.StartupPath & "\" & dosyaAdi & sayac & ".pdf"
-        ' When an earlier file with this name exists it is deleted. Any failure in that step jumps
-        ' back to label 10 with a higher counter, so the PDF may be written under a numbered name
-        ' instead.
+        ' When an earlier file with this name exists it is opened, a returned viewer process is
+        ' killed and waited for, and the file deleted. Any failure in that step jumps back to label
+        ' 10 with a higher counter, so the PDF may be written under a numbered name instead.
         Try
             dosyaVar = File.Exists(pdfYolu)
             If dosyaVar Then
+                islem = Process.Start(pdfYolu)
+                If islem IsNot Nothing Then islem.Kill() : islem.WaitForExit()
                 File.Delete(pdfYolu)
             End If
         Catch ex As Exception

@@ -33,6 +33,8 @@ Partial Public Class Frm11PuantajHesapla
                     yenidosyaAdı = dosyayolu & "\" & dosyaAdı & ".pdf"
                     'eski pdf varsa sil
                     If File.Exists(yenidosyaAdı) Then
+                        Dim proc As Process = Process.Start(yenidosyaAdı)
+                        If proc IsNot Nothing Then proc.Kill() : proc.WaitForExit()
                         File.Delete(yenidosyaAdı)
                     End If
                 Next

@@ -442,6 +442,9 @@ hata:
         Try
             PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
             If PdfBasilacakYazici = True Then
+                Dim Result As System.Diagnostics.Process
+                Result = Process.Start(PDF_YolDosyaAdi)
+                If Result IsNot Nothing Then Result.Kill() : Result.WaitForExit()
                 File.Delete(PDF_YolDosyaAdi)
             End If
         Catch ex As Exception

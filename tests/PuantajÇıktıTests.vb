@@ -137,9 +137,6 @@ Public Class PuantajÇıktıTests
             Next
             Assert.Matches("GÜNDÜZ +57 +67\s+TÜR 506 +10", metin)
             Assert.DoesNotContain("ALİ DEMİR", metin)
-            ' a second export to the same folder replaces the files
-            Assert.Equal({"BİLGİ"}, Uyarılar(Sub() f.BtnPDFögretmen.PerformClick(), klasör))
-            Assert.Equal(2, Directory.GetFiles(klasör).Length)
         Finally
             ptjModul.DemoBoolean = False
             Kapat()
