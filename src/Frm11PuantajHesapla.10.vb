@@ -40,7 +40,7 @@ Başla:
             Varmi = System.IO.File.Exists(path) 'dosya varsa File.Exists  TRUE yoksa FALS
             If Varmi Then
                 Dim iproc As Process = Process.Start(path)
-                iproc.Kill()
+                If iproc IsNot Nothing Then iproc.Kill() : iproc.WaitForExit()
                 File.Delete(path)
             End If
         Catch ex As Exception

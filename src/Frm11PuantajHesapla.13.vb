@@ -307,7 +307,7 @@ Partial Public Class Frm11PuantajHesapla
                 varmi = IO.File.Exists(xDosyaAdi)
                 If varmi = True Then
                     Dim xProcess = Process.Start(xDosyaAdi)
-                    xProcess.Kill()
+                    If xProcess IsNot Nothing Then xProcess.Kill() : xProcess.WaitForExit()
                     IO.File.Delete(xDosyaAdi)
                 End If
             Catch ex As Exception
@@ -380,6 +380,7 @@ Partial Public Class Frm11PuantajHesapla
             ' the method exits without opening anything.
             If varmi = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
+                demoAkışı.Close()
                 varmi = IO.File.Exists(xDosyaAdi)
                 If varmi = True Then IO.File.Delete(xDosyaAdi)
                 GoTo DEMO

@@ -65,6 +65,17 @@ Public Class PuantajÇıktıTests
             Assert.Equal(107, GenelToplam(f))
             Assert.Matches("GÜNDÜZ +3 +8 +7 +3 +2 .* 57 *\n.* 67", metin)
             Assert.Contains("/Image", File.ReadAllText(DemoRaporu, Text.Encoding.GetEncoding(28591)))
+            ' without the stamp's image each report is refused, and the next report is written
+            Dim resim = Path.Combine(Application.StartupPath, "img.jpg")
+            File.Move(resim, resim & ".yok")
+            Try
+                For Each düğme In {f.BtnYazdirPuantaj, f.Button1}
+                    Assert.Equal({"UYARI"}, Uyarılar(Sub() DüğmeyeBas(düğme)))
+                Next
+            Finally
+                File.Move(resim & ".yok", resim)
+            End Try
+            Assert.Contains("EKDERS PUANTAJ ÇİZELGESİ", DemoRaporuYazdır(f.BtnYazdirPuantaj))
         Finally
             Kapat()
         End Try
