@@ -27,9 +27,9 @@ Partial Public Class Frm551Bordro
                     Dim Kill As Process
                     Kill = Process.Start(Dosya)
                     ' Process.Start on a document returns Nothing when no new process is started,
-                    ' for example when the file is handed to a viewer that is already running.
-                    ' Kill then throws, and the catch moves on to the next number.
-                    Kill.Kill()
+                    ' for example when the file is handed to a viewer that is already running; a
+                    ' returned one is killed and waited for, so the delete finds the file released.
+                    If Kill IsNot Nothing Then Kill.Kill() : Kill.WaitForExit()
                     File.Delete(Dosya)
                 End If
             Catch ex As Exception

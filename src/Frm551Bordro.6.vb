@@ -22,7 +22,7 @@ Partial Public Class Frm551Bordro
             varmı = System.IO.File.Exists(tamyol)
             If varmı = True Then
                 Dim Cikti As Process = Process.Start(tamyol)
-                Cikti.Kill()
+                If Cikti IsNot Nothing Then Cikti.Kill() : Cikti.WaitForExit()
                 System.IO.File.Delete(tamyol)
             End If
         Catch ex As Exception

@@ -17,7 +17,7 @@ Partial Public Class Frm551Bordro
             Try
                 If System.IO.File.Exists(fullFAdi) Then
                     Dim islem As Process = Process.Start(fullFAdi)
-                    islem.Kill()
+                    If islem IsNot Nothing Then islem.Kill() : islem.WaitForExit()
                     System.IO.File.Delete(fullFAdi)
                 End If
             Catch ex As Exception

@@ -15,10 +15,9 @@ Partial Public Class Frm551Bordro
         Try
             If System.IO.File.Exists(vdosyaAdi) = True Then
                 Dim pdfProcess As Process = Process.Start(vdosyaAdi)
-                ' Process.Start returns Nothing when no new process is started. In that case Kill
-                ' throws, and the Catch moves on to the next file number, leaving this file in
-                ' place.
-                pdfProcess.Kill()
+                ' Process.Start returns Nothing when no new process is started; a returned one is
+                ' killed and waited for, so the delete finds the file released.
+                If pdfProcess IsNot Nothing Then pdfProcess.Kill() : pdfProcess.WaitForExit()
                 System.IO.File.Delete(vdosyaAdi)
             End If
         Catch ex As Exception
