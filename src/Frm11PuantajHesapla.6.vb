@@ -36,7 +36,6 @@ Partial Public Class Frm11PuantajHesapla
         End With
         AylıkHesaplaEkders()
         HesaplaDersDışıHazırlık()
-YönetimHesapla:
         AylıkHesaplaYönetim()
     End Sub
     Public Sub HesaplaDersDışıHazırlık()
