@@ -11,9 +11,7 @@ Partial Public Class Frm551Bordro
         Dim tamyol As String
         Dim varmı As Boolean
         Dim ToplamDersSaati As Double
-        Dim OgretmenSayisi As Double
         Dim Sütunsayısı As Integer
-        Dim Satirsayısı As Integer
 10:     tamyol = Application.StartupPath & "\" & ismi & dosyano & ".pdf"
         ' When the existing file cannot be handled, the catch increases the number and jumps back
         ' to build a new name, so ücretli-bordro0.pdf is followed by ücretli-bordro1.pdf and so
@@ -32,9 +30,7 @@ Partial Public Class Frm551Bordro
 
 
         ToplamDersSaati = 0
-        OgretmenSayisi = 0
         SabitlerBilgiAl()
-        Satirsayısı = 6
         Sütunsayısı = 5
 
 
@@ -57,7 +53,6 @@ Partial Public Class Frm551Bordro
 
         Dim SatirYükseklik As Double = 20
 
-        Dim SatirSayisiSayfada As Integer = CInt((doc.PageSize.Height - doc.TopMargin - doc.BottomMargin) / SatirYükseklik)
 
         ' IDENTITY_H with the font embedded lets Turkish letters such as İ, Ş and ğ render on
         ' machines that lack Tahoma.
@@ -186,8 +181,8 @@ Partial Public Class Frm551Bordro
         PdfTable2.TotalWidth = doc.PageSize.Width - doc.LeftMargin - doc.RightMargin
         PdfTable2.LockedWidth = True
 
-        ' Widths are relative. With 30 columns the sum is 1+3+3+3+1+1+1+1+22×2 = 58, so a width-2
-        ' column gets 802×2/58 ≈ 27.7 pt.
+        ' Widths are relative. With 32 columns the sum is 1+3+3+3+1+1+1+1+24×2 = 62, so a width-2
+        ' column gets 802×2/62 ≈ 25.9 pt.
         Dim SnclGen(Sütunsayısı - 1) As Integer
         For k = 0 To Sütunsayısı - 1
             If k = 0 Then : SnclGen(k) = 1
@@ -328,29 +323,25 @@ Partial Public Class Frm551Bordro
         Dim ToplamEkdersGEC As Double = 0
         Dim ToplamEkdersDYKgnd As Double = 0
         Dim ToplamEkdersDYKgec As Double = 0
-        Dim ToplamEkdersNobetGGND As Double = 0
-        Dim ToplamEkdersNobetGGEC As Double = 0
-        Dim ToplamEkdersNobetHGND As Double = 0
-        Dim ToplamEkdersNobetHGEC As Double = 0
-        Dim ToplamihsasGND As Double = 0
-        Dim ToplamihsasGEC As Double = 0
-        Dim ToplamDamga As Double = 0
+        Dim ToplamHakSGK11 As Double = 0
+        Dim ToplamHakSGK75 As Double = 0
+        Dim ToplamBürütÜcret As Double = 0
+        Dim ToplamPirimGün As Double = 0
+        Dim ToplamKesSGK11 As Double = 0
+        Dim ToplamKesSGK75 As Double = 0
+        Dim ToplamKesSGK2 As Double = 0
+        Dim ToplamHakediş As Double = 0
+        Dim ToplamAylıkMatrah As Double = 0
+        Dim ToplamHakSGK2 As Double = 0
+        Dim ToplamDestekPirimi As Double = 0
+        Dim ToplamHakSGK245 As Double = 0
+        Dim ToplamKesSGK5 As Double = 0
+        Dim ToplamSGKPirimi As Double = 0
+        Dim ToplamKesSGK9 As Double = 0
         Dim ToplamGelirVergisi As Double = 0
-        Dim ToplamSendikakatkisi As Double = 0
-        Dim ToplamNobetEkUcreti As Double = 0
-        Dim ToplamBakiyeEkders As Double = 0
-        Dim ToplamFazlaMesai As Double = 0
-        Dim ToplamFazlaSaatlikÜcreti As Double = 0
-        Dim ToplamNobetUcret As Double = 0
-        Dim ToplamavukatAFU As Double = 0
-        Dim Toplamavukat As Double = 0
-        Dim ToplamRapor As Double = 0
-        Dim ToplamGelirVergisi1 As Double = 0
-        Dim ToplamGelirVergisi2 As Double = 0
-        Dim ToplamBES As Double = 0
-        Dim ToplamLojman As Double = 0
-        Dim ToplamAvans As Double = 0
-        Dim ToplamDigerKesinti As Double = 0
+        Dim ToplamDamgaVergisi As Double = 0
+        Dim ToplamKesinti As Double = 0
+        Dim ToplamKesSGK245 As Double = 0
         Dim ToplamNET As Double = 0
 
         With GridÖgretmenler
@@ -396,21 +387,20 @@ Partial Public Class Frm551Bordro
 
                     PdfTable4.AddCell(CellTex1)
                 Next
-                ' OgretmenSayisi gets the running total of the four Ekders hour columns across all
-                ' teachers so far, not a head count; after the last teacher it is the grand total,
-                ' half hours included.
-                OgretmenSayisi = ToplamEkdersGND + ToplamEkdersGEC + ToplamEkdersDYKgnd + ToplamEkdersDYKgec
+                ' ToplamDersSaati gets the running total of the four Ekders hour columns across all
+                ' teachers so far; after the last teacher it is the grand total, half hours included.
+                ToplamDersSaati = ToplamEkdersGND + ToplamEkdersGEC + ToplamEkdersDYKgnd + ToplamEkdersDYKgec
 
                 For j = 0 To GridHakedisler.Rows.Count - 1
-                    If j = 0 Then : ToplamihsasGND = ToplamihsasGND + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 1 Then : ToplamihsasGEC = ToplamihsasGEC + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 2 Then : ToplamEkdersNobetGGND = ToplamEkdersNobetGGND + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 3 Then : ToplamEkdersNobetHGND = ToplamEkdersNobetHGND + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 4 Then : ToplamNobetUcret = ToplamNobetUcret + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 5 Then : ToplamavukatAFU = ToplamavukatAFU + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 6 Then : Toplamavukat = Toplamavukat + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 7 Then : ToplamFazlaMesai = ToplamFazlaMesai + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
-                    If j = 8 Then : ToplamFazlaSaatlikÜcreti = ToplamFazlaSaatlikÜcreti + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 0 Then : ToplamBürütÜcret = ToplamBürütÜcret + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 1 Then : ToplamPirimGün = ToplamPirimGün + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 2 Then : ToplamHakSGK11 = ToplamHakSGK11 + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 3 Then : ToplamHakSGK75 = ToplamHakSGK75 + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 4 Then : ToplamHakSGK2 = ToplamHakSGK2 + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 5 Then : ToplamDestekPirimi = ToplamDestekPirimi + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 6 Then : ToplamHakSGK245 = ToplamHakSGK245 + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 7 Then : ToplamHakediş = ToplamHakediş + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
+                    If j = 8 Then : ToplamAylıkMatrah = ToplamAylıkMatrah + Convert.ToDouble(GridHakedisler.Rows(j).Cells(1).Value) : End If
 
 
                     CellTex1 = New PdfPCell(New Phrase(FormatNumber(GridHakedisler.Rows(j).Cells(1).Value), normal5))
@@ -422,16 +412,16 @@ Partial Public Class Frm551Bordro
                 Next
 
                 For j = 0 To GridKesintiler.Rows.Count - 1
-                    If j = 0 Then : ToplamDamga = ToplamDamga + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 1 Then : ToplamGelirVergisi = ToplamGelirVergisi + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 2 Then : ToplamSendikakatkisi = ToplamSendikakatkisi + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 3 Then : ToplamGelirVergisi2 = ToplamGelirVergisi2 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 4 Then : ToplamRapor = ToplamRapor + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 5 Then : ToplamDigerKesinti = ToplamDigerKesinti + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 6 Then : ToplamGelirVergisi1 = ToplamGelirVergisi1 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 7 Then : ToplamBES = ToplamBES + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 8 Then : ToplamLojman = ToplamLojman + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
-                    If j = 9 Then : ToplamAvans = ToplamAvans + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 0 Then : ToplamKesSGK11 = ToplamKesSGK11 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 1 Then : ToplamKesSGK75 = ToplamKesSGK75 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 2 Then : ToplamKesSGK2 = ToplamKesSGK2 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 3 Then : ToplamKesSGK9 = ToplamKesSGK9 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 4 Then : ToplamKesSGK5 = ToplamKesSGK5 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 5 Then : ToplamKesSGK245 = ToplamKesSGK245 + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 6 Then : ToplamSGKPirimi = ToplamSGKPirimi + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 7 Then : ToplamGelirVergisi = ToplamGelirVergisi + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 8 Then : ToplamDamgaVergisi = ToplamDamgaVergisi + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
+                    If j = 9 Then : ToplamKesinti = ToplamKesinti + Convert.ToDouble(GridKesintiler.Rows(j).Cells(1).Value) : End If
 
                     CellTex1 = New PdfPCell(New Phrase(FormatNumber(GridKesintiler.Rows(j).Cells(1).Value), normal5))
                     CellTex1.VerticalAlignment = 5
@@ -466,7 +456,7 @@ Partial Public Class Frm551Bordro
         End With
 
         ' The totals row merges the four personnel columns into one TOPLAM cell, so it has three
-        ' fewer columns; with 30 columns above, it has 27.
+        ' fewer columns; with 32 columns above, it has 29.
         Sütunsayısı = Sütunsayısı - 3
         Dim PdfTable5 As New PdfPTable(Sütunsayısı)
         PdfTable5.WidthPercentage = 100
@@ -497,25 +487,25 @@ Partial Public Class Frm551Bordro
             If j = 2 Then : PuantajAyyili = FormatNumber(ToplamEkdersGEC) : End If
             If j = 3 Then : PuantajAyyili = FormatNumber(ToplamEkdersDYKgnd) : End If
             If j = 4 Then : PuantajAyyili = FormatNumber(ToplamEkdersDYKgec) : End If
-            If j = 5 Then : PuantajAyyili = FormatNumber(ToplamihsasGND) : End If
-            If j = 6 Then : PuantajAyyili = FormatNumber(ToplamihsasGEC) : End If
-            If j = 7 Then : PuantajAyyili = FormatNumber(ToplamEkdersNobetGGND) : End If
-            If j = 8 Then : PuantajAyyili = FormatNumber(ToplamEkdersNobetHGND) : End If
-            If j = 9 Then : PuantajAyyili = FormatNumber(ToplamNobetUcret) : End If
-            If j = 10 Then : PuantajAyyili = FormatNumber(ToplamavukatAFU) : End If
-            If j = 11 Then : PuantajAyyili = FormatNumber(Toplamavukat) : End If
-            If j = 12 Then : PuantajAyyili = FormatNumber(ToplamFazlaMesai) : End If
-            If j = 13 Then : PuantajAyyili = FormatNumber(ToplamFazlaSaatlikÜcreti) : End If
-            If j = 17 Then : PuantajAyyili = FormatNumber(ToplamDamga) : End If
-            If j = 18 Then : PuantajAyyili = FormatNumber(ToplamGelirVergisi) : End If
-            If j = 19 Then : PuantajAyyili = FormatNumber(ToplamSendikakatkisi) : End If
-            If j = 20 Then : PuantajAyyili = FormatNumber(ToplamGelirVergisi2) : End If
-            If j = 21 Then : PuantajAyyili = FormatNumber(ToplamRapor) : End If
-            If j = 22 Then : PuantajAyyili = FormatNumber(ToplamDigerKesinti) : End If
-            If j = 23 Then : PuantajAyyili = FormatNumber(ToplamGelirVergisi1) : End If
-            If j = 24 Then : PuantajAyyili = FormatNumber(ToplamBES) : End If
-            If j = 25 Then : PuantajAyyili = FormatNumber(ToplamLojman) : End If
-            If j = 26 Then : PuantajAyyili = FormatNumber(ToplamAvans) : End If
+            If j = 5 Then : PuantajAyyili = FormatNumber(ToplamBürütÜcret) : End If
+            If j = 6 Then : PuantajAyyili = FormatNumber(ToplamPirimGün) : End If
+            If j = 7 Then : PuantajAyyili = FormatNumber(ToplamHakSGK11) : End If
+            If j = 8 Then : PuantajAyyili = FormatNumber(ToplamHakSGK75) : End If
+            If j = 9 Then : PuantajAyyili = FormatNumber(ToplamHakSGK2) : End If
+            If j = 10 Then : PuantajAyyili = FormatNumber(ToplamDestekPirimi) : End If
+            If j = 11 Then : PuantajAyyili = FormatNumber(ToplamHakSGK245) : End If
+            If j = 12 Then : PuantajAyyili = FormatNumber(ToplamHakediş) : End If
+            If j = 13 Then : PuantajAyyili = FormatNumber(ToplamAylıkMatrah) : End If
+            If j = 17 Then : PuantajAyyili = FormatNumber(ToplamKesSGK11) : End If
+            If j = 18 Then : PuantajAyyili = FormatNumber(ToplamKesSGK75) : End If
+            If j = 19 Then : PuantajAyyili = FormatNumber(ToplamKesSGK2) : End If
+            If j = 20 Then : PuantajAyyili = FormatNumber(ToplamKesSGK9) : End If
+            If j = 21 Then : PuantajAyyili = FormatNumber(ToplamKesSGK5) : End If
+            If j = 22 Then : PuantajAyyili = FormatNumber(ToplamKesSGK245) : End If
+            If j = 23 Then : PuantajAyyili = FormatNumber(ToplamSGKPirimi) : End If
+            If j = 24 Then : PuantajAyyili = FormatNumber(ToplamGelirVergisi) : End If
+            If j = 25 Then : PuantajAyyili = FormatNumber(ToplamDamgaVergisi) : End If
+            If j = 26 Then : PuantajAyyili = FormatNumber(ToplamKesinti) : End If
             If j = 27 Then : PuantajAyyili = FormatNumber(ToplamNET) : End If
 
             CellTex1 = New PdfPCell(New Phrase(PuantajAyyili, kalinnormal5))
@@ -537,9 +527,9 @@ Partial Public Class Frm551Bordro
         PdfTable6.TotalWidth = doc.PageSize.Width - doc.LeftMargin - doc.RightMargin
         PdfTable6.LockedWidth = True
 
-        ' The hours come from OgretmenSayisi, and the accrued amount from ToplamihsasGND, the
+        ' The hours come from ToplamDersSaati, and the accrued amount from ToplamBürütÜcret, the
         ' total of Hakediş row 0 (TOPLAM BÜRÜT ÜCRET, the gross of all the Ekders lines).
-        CellTex = "Yukarıdaki görevlilerce " & PuantajAyı & "-" & PuantajYılı & " ayında toplam -" & YaziyaCevir(OgretmenSayisi) & "- saat ekders okutulmuş ve -" & ParaCevir(ToplamihsasGND) & "- tahakkuk ettirilmiştir."
+        CellTex = "Yukarıdaki görevlilerce " & PuantajAyı & "-" & PuantajYılı & " ayında toplam -" & YaziyaCevir(ToplamDersSaati) & "- saat ekders okutulmuş ve -" & ParaCevir(ToplamBürütÜcret) & "- tahakkuk ettirilmiştir."
         CellTex1 = New PdfPCell(New Phrase(CellTex, ustbaslik8))
         CellTex1.HorizontalAlignment = 0 '(0,1,2) - (Sol,Orta,Sağ)
         CellTex1.VerticalAlignment = 1
