@@ -31,8 +31,7 @@ Partial Public Class Frm551Bordro
         ' This runs before OkulAdı, PuantajAyı and PuantajYılı are read for the header.
         SabitlerBilgiAl()
 
-        Dim Rotation As Integer = 6
-        Dim FirstHeaderRows As Integer = 5
+        Dim SütunSayısı As Integer = 5
 
         ' A4 rotated is 842 x 595 pt. With 20 pt margins, every table is locked to 802 pt wide.
         Dim Document As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4.Rotate, 20, 20, 20, 20)
@@ -49,7 +48,6 @@ Partial Public Class Frm551Bordro
         FirstHeaderTable.SetWidths(FirstHeaderTablerWidths)
 
         Dim rowHeight As Double = 20
-        Dim RowCount As Integer = (Document.PageSize.Height - Document.TopMargin - Document.BottomMargin) / rowHeight
 
         Dim BF As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, True)
         Dim SFont As iTextSharp.text.Font = New iTextSharp.text.Font(BF, 13, iTextSharp.text.Font.BOLD)
@@ -65,7 +63,6 @@ Partial Public Class Frm551Bordro
 
 
         Dim sgkno As String = ""
-        Dim Sıraa As Integer = 1
         Dim sAmaç As String = "SGK ÖDEME - BİLDİRGE TUTARLARI"
 
         ' The title spans both columns. Each later label and value pair then fills exactly one
@@ -110,20 +107,20 @@ Partial Public Class Frm551Bordro
         If Document.IsOpen = False Then Document.Open()
         Document.Add(FirstHeaderTable)
 
-        FirstHeaderRows = 5
+        SütunSayısı = 5
 
         ' The header table and SecondTable share the column count and GridArray, so they line up
         ' as one grid even though they are added separately.
-        Dim Table As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(FirstHeaderRows)
+        Dim Table As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(SütunSayısı)
         Table.WidthPercentage = 100
         Table.SpacingBefore = 5
         Table.TotalWidth = Document.PageSize.Width - Document.LeftMargin - Document.RightMargin
         Table.LockedWidth = True
-        Dim GridArray As Integer() = New Integer(FirstHeaderRows - 1) {}
+        Dim GridArray As Integer() = New Integer(SütunSayısı - 1) {}
 
         ' The widths 1, 8, 2, 2, 2 total 15. On the 802 pt line, that gives about 53.5, 427.7, and
         ' 106.9 for each of the three number columns.
-        For Gi = 0 To FirstHeaderRows - 1
+        For Gi = 0 To SütunSayısı - 1
             If Gi = 0 Then GridArray(Gi) = 1
             If Gi = 1 Then GridArray(Gi) = 8
             If Gi >= 2 Then GridArray(Gi) = 2
@@ -168,30 +165,22 @@ Partial Public Class Frm551Bordro
         Document.Add(Table)
 
         'olmamış toplam tutarlar
-        Dim SoloKAZANC1 As Double = 0
-        Dim SoloKAZANC2 As Double = 0
-        Dim SoloKAZANC3 As Double = 0
-        Dim SoloKAZANC6 As Double = 0
-        Dim SoloKAZANC4 As Double = 0
-        Dim SoloKAZANC7 As Double = 0
-        Dim SoloKAZANC5 As Double = 0
-        Dim SoloKAZANC8 As Double = 0
-        Dim SoloKAZANC9 As Double = 0
-        Dim SoloPIRIM2 As Double = 0
-        Dim SoloPIRIM3 As Double = 0
-        Dim SoloPIRIM As Double = 0
-        Dim SoloPIRIM6 As Double = 0
-        Dim SoloPIRIM1 As Double = 0
-        Dim SoloPIRIM7 As Double = 0
-        Dim SoloPIRIM4 As Double = 0
-        Dim SoloPIRIM5 As Double = 0
-        Dim SoloNETPIRIMC As Double = 0
-        Dim SoloNETPIRIM As Double = 0
+        Dim SoloBürütÜcret As Double = 0
+        Dim SoloPirimGün As Double = 0
+        Dim SoloHakSGK11 As Double = 0
+        Dim SoloHakSGK75 As Double = 0
+        Dim SoloHakSGK2 As Double = 0
+        Dim SoloDestekPirimi As Double = 0
+        Dim SoloHakSGK245 As Double = 0
+        Dim SoloKesSGK11 As Double = 0
+        Dim SoloKesSGK9 As Double = 0
+        Dim SoloKesSGK75 As Double = 0
+        Dim SoloKesSGK5 As Double = 0
+        Dim SoloKesSGK2 As Double = 0
+        Dim SoloKesSGK245 As Double = 0
         Dim SoloGelir As Double = 0
         Dim SoloDAMGA As Double = 0
-        Dim SoloNETODENEN As Double = 0
-        Dim SoloPIRIM8 As Double = 0
-        Dim SoloToplamKAZANC As Double = 0
+        Dim SoloToplamPirim As Double = 0
 
         'KİŞİ SAYISI
         Dim KisiSayisi As Integer = 0
@@ -217,32 +206,31 @@ Partial Public Class Frm551Bordro
                     ' used in all three premium rows. Row 1 is shown as the day count. Rows 3 and
                     ' 4 feed premium amounts. If the grid has fewer rows, the missing sums stay 0.
                     ' Rows after 6 are ignored.
-                    If J = 0 Then SoloKAZANC1 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
-                    If J = 1 Then SoloKAZANC2 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
-                    If J = 2 Then SoloKAZANC3 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
-                    If J = 3 Then SoloKAZANC4 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
-                    If J = 4 Then SoloKAZANC5 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 0 Then SoloBürütÜcret += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 1 Then SoloPirimGün += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 2 Then SoloHakSGK11 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 3 Then SoloHakSGK75 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 4 Then SoloHakSGK2 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
 
-                    If J = 5 Then SoloPIRIM2 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
-                    If J = 6 Then SoloPIRIM3 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 5 Then SoloDestekPirimi += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
+                    If J = 6 Then SoloHakSGK245 += Convert.ToDouble(GridHakedisler.Rows(J).Cells(1).Value)
                 Next
                 For K As Integer = 0 To GridKesintiler.Rows.Count - 1
-                    If K = 0 Then SoloPIRIM += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 1 Then SoloPIRIM1 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 2 Then SoloPIRIM4 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 3 Then SoloPIRIM6 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 4 Then SoloPIRIM7 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 5 Then SoloNETPIRIM += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 0 Then SoloKesSGK11 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 1 Then SoloKesSGK75 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 2 Then SoloKesSGK2 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 3 Then SoloKesSGK9 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 4 Then SoloKesSGK5 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
+                    If K = 5 Then SoloKesSGK245 += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
                     If K = 7 Then SoloGelir += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
                     If K = 8 Then SoloDAMGA += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
-                    If K = 8 Then SoloNETODENEN += Convert.ToDouble(GridKesintiler.Rows(K).Cells(1).Value)
 
                 Next
 
             Next
         End With
 
-        Dim SecondTable As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(FirstHeaderRows)
+        Dim SecondTable As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(SütunSayısı)
 
         SecondTable.WidthPercentage = 100
         SecondTable.TotalWidth = Document.PageSize.Width - Document.LeftMargin - Document.RightMargin
@@ -269,7 +257,7 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloKAZANC1)
+                sgkno = FormatNumber(SoloBürütÜcret)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -286,7 +274,7 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloKAZANC5)
+                sgkno = FormatNumber(SoloHakSGK2)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -310,7 +298,7 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloKAZANC1)
+                sgkno = FormatNumber(SoloBürütÜcret)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -325,7 +313,7 @@ Partial Public Class Frm551Bordro
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
-                sgkno = FormatNumber(SoloPIRIM + SoloPIRIM6)
+                sgkno = FormatNumber(SoloKesSGK11 + SoloKesSGK9)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -348,7 +336,7 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloKAZANC1)
+                sgkno = FormatNumber(SoloBürütÜcret)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -365,7 +353,7 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloKAZANC4 + SoloPIRIM7)
+                sgkno = FormatNumber(SoloHakSGK75 + SoloKesSGK5)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -394,8 +382,8 @@ Partial Public Class Frm551Bordro
                 Cell.Colspan = 2
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
-                SoloToplamKAZANC = SoloPIRIM1 + SoloPIRIM7 + SoloPIRIM + SoloPIRIM6 + SoloPIRIM4
-                sgkno = FormatNumber(SoloToplamKAZANC)
+                SoloToplamPirim = SoloKesSGK75 + SoloKesSGK5 + SoloKesSGK11 + SoloKesSGK9 + SoloKesSGK2
+                sgkno = FormatNumber(SoloToplamPirim)
                 Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
@@ -439,7 +427,7 @@ Partial Public Class Frm551Bordro
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
-        sgkno = FormatNumber(SoloToplamKAZANC)
+        sgkno = FormatNumber(SoloToplamPirim)
         Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
@@ -452,7 +440,7 @@ Partial Public Class Frm551Bordro
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
         ' CStr prints the summed day count without grouping. For example, 30 + 25 gives "55".
-        sgkno = CStr(SoloKAZANC2)
+        sgkno = CStr(SoloPirimGün)
         Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
@@ -494,7 +482,7 @@ Partial Public Class Frm551Bordro
         Table2.AddCell(Cell)
 
         'net ödenecek tutar
-        Dim not1 As Double = SoloToplamKAZANC + SoloDAMGA + SoloGelir
+        Dim SoloNetÖdenecek As Double = SoloToplamPirim + SoloDAMGA + SoloGelir
 
         sgkno = ""
         Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
@@ -513,7 +501,7 @@ Partial Public Class Frm551Bordro
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
-        sgkno = FormatNumber(not1)
+        sgkno = FormatNumber(SoloNetÖdenecek)
         Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
