@@ -13,7 +13,7 @@ Partial Public Class Frm551Bordro
         ' such as deleting a file that is still open, the next number is tried. The loop stops at
         ' the first name that is free or could be deleted.
         Do While True
-10:         fullFAdi = Application.StartupPath & "\" & FileName & nIndex & ".pdf"
+            fullFAdi = Application.StartupPath & "\" & FileName & nIndex & ".pdf"
             Try
                 If System.IO.File.Exists(fullFAdi) Then
                     Dim islem As Process = Process.Start(fullFAdi)
@@ -33,7 +33,7 @@ Partial Public Class Frm551Bordro
         Dim oran As Integer = 6
         Dim toplamColumn = 5
         Dim belge As New Document(PageSize.A4, 20, 20, 20, 20)
-        PdfWriter.GetInstance(belge, New FileStream(fullFAdi.ToString(), FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(belge, New FileStream(fullFAdi, FileMode.OpenOrCreate))
 
         Dim tablo41 As New PdfPTable(2)
         tablo41.SpacingAfter = 4
@@ -340,7 +340,6 @@ Partial Public Class Frm551Bordro
             ' When DemoBoolean is True, the plain file is opened without any image.
             Process.Start(fullFAdi)
         End If
-100:
     End Sub
 
 
@@ -349,7 +348,7 @@ Partial Public Class Frm551Bordro
     ''' shared rs0 and conn.
     ''' </summary>
     Function İbanno(xTCNO As String) As String
-        'TCno dan school numarasını bulalım
+        'TCno dan iban numarasını bulalım
         İbanno = ""
         rs0 = New ADODB.Recordset
         Dim SqlSor As String
@@ -360,8 +359,7 @@ Partial Public Class Frm551Bordro
         ' The TC number is passed as a parameter for the ? placeholder rather than joined into the
         ' SQL text.
         Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, xTCNO & ""))
-        ' The values 2 and 3 are adOpenDynamic and adLockOptimistic.
-        rs0.Open(Komut, , 2, 3)
+        rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If (rs0.EOF And rs0.EOF) = True Then
         Else
             rs0.MoveFirst()
@@ -376,8 +374,6 @@ Partial Public Class Frm551Bordro
         End If
         rs0.Close()
         rs0 = Nothing
-
-        İbanno = İbanno
     End Function
 
 

@@ -40,7 +40,7 @@ Partial Public Class Frm551Bordro
         doc = New Document(PageSize.A4.Rotate(), 20, 20, 20, 20)
         ' The writer must be attached before doc.Open(). OpenOrCreate does not truncate, so this
         ' relies on the block above having removed any earlier file at this path.
-        PdfWriter.GetInstance(doc, New FileStream(tamyol.ToString(), FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(doc, New FileStream(tamyol, FileMode.OpenOrCreate))
 
         Dim PdfTable As New PdfPTable(Sütunsayısı)
         ' With LockedWidth the widths below are treated as proportions of this total. Rotated A4
@@ -654,7 +654,6 @@ Partial Public Class Frm551Bordro
             Process.Start(tamyol)
         End If
 
-100:
     End Sub
 
 End Class

@@ -4,7 +4,7 @@ Partial Public Class Frm551Bordro
     Sub NakitVeriAl()
         DersÜcretiToplam = 0
         SosyalGüvenlikToplam = 0
-        SaglıkSigprtaToplam = 0
+        SağlıkSigortaToplam = 0
         GelirVergisiToplam = 0
         DamgaVergisiToplam = 0
         kısavadeliToplam = 0
@@ -26,7 +26,7 @@ Partial Public Class Frm551Bordro
             ' Row 2 of GridHakedisler feeds this debit total and also MalüllükİşverenToplam on the
             ' credit side.
             SosyalGüvenlikToplam = SosyalGüvenlikToplam + CDbl(GridHakedisler.Rows(2).Cells(1).Value) + CDbl(GridHakedisler.Rows(4).Cells(1).Value)
-            SaglıkSigprtaToplam = SaglıkSigprtaToplam + CDbl(GridHakedisler.Rows(3).Cells(1).Value)
+            SağlıkSigortaToplam = SağlıkSigortaToplam + CDbl(GridHakedisler.Rows(3).Cells(1).Value)
             GelirVergisiToplam = GelirVergisiToplam + CDbl(GridKesintiler.Rows(7).Cells(1).Value)
             DamgaVergisiToplam = DamgaVergisiToplam + CDbl(GridKesintiler.Rows(8).Cells(1).Value)
             kısavadeliToplam = kısavadeliToplam + CDbl(GridKesintiler.Rows(2).Cells(1).Value)
@@ -41,7 +41,7 @@ Partial Public Class Frm551Bordro
             ' The debit and credit totals are rebuilt from the running sums on every pass, so they
             ' are final after the last row. For example, 1000 + 200 + 50 gives a debit of 1250.
             ' With no teacher rows, these two totals keep whatever they held before.
-            BorcToplam = DersÜcretiToplam + SosyalGüvenlikToplam + SaglıkSigprtaToplam
+            BorcToplam = DersÜcretiToplam + SosyalGüvenlikToplam + SağlıkSigortaToplam
             AlacakToplam = GelirVergisiToplam + DamgaVergisiToplam + kısavadeliToplam + MalüllükİşverenToplam + MalüllükİşçiToplam +
                 GenSağlıkİşverenToplam + GenSağlıkİşçiToplam + PersonelGideriToplam
 

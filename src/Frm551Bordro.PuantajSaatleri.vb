@@ -10,14 +10,13 @@ Partial Public Class Frm551Bordro
     ''' </summary>
     Sub ÖgretmenVeriAl(ByVal xTCNO As String)
 
-        Dim sqlSütun As String
-        pGündüzSaat = 0
+        Dim AyTablosu As String
         pGündüzSaat = 0
         pDYKhiSaat = 0
         pDYKhsSaat = 0
         ' The data for each month is a separate table, named year and month joined by an
         ' underscore.
-        sqlSütun = PuantajYılı & "_" & PuantajAyı
+        AyTablosu = PuantajYılı & "_" & PuantajAyı
 
         connA = New ADODB.Connection
         Dim Pwrd As String = ""
@@ -25,10 +24,10 @@ Partial Public Class Frm551Bordro
         rs = New ADODB.Recordset
         Dim sql As String
         ' Single quotes are doubled so a quote in the ID cannot end the SQL string literal.
-        sql = "Select * from " & sqlSütun & " where tcno='" & Replace(pTCNO & "", "'", "''") & "'"
+        sql = "Select * from " & AyTablosu & " where tcno='" & Replace(pTCNO & "", "'", "''") & "'"
 
         Try
-            rs.Open(sql, connA, 2, 3)
+            rs.Open(sql, connA, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         Catch
             ' No month table (say): the period file is released before the error goes on.
             connA.Close()

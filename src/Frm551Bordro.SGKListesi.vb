@@ -37,7 +37,7 @@ Partial Public Class Frm551Bordro
         Dim Document As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4.Rotate, 20, 20, 20, 20)
         ' Reaching this line means the file at vdosyaAdi was either absent or just deleted, so
         ' OpenOrCreate starts an empty file.
-        PdfWriter.GetInstance(Document, New FileStream(vdosyaAdi.ToString, FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(Document, New FileStream(vdosyaAdi, FileMode.OpenOrCreate))
         Dim FirstHeaderTable As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(2)
 
 
@@ -594,6 +594,5 @@ Partial Public Class Frm551Bordro
             Process.Start(vdosyaAdi)
         End If
 
-100:
     End Sub
 End Class

@@ -68,7 +68,7 @@ Partial Public Class Frm551Bordro
     Private NktHesapNo, NktK1, NktK2, NktK3, NktK4, NktK5, NktF1, NktF2, NktF3, NktF4, NktFN As String
     Private NktE1, NktE2, NktE3, NktE4, NktBORC, NktALACAK As String
     Private DersÜcretiToplam, SosyalGüvenlikToplam As Double
-    Private SaglıkSigprtaToplam, GelirVergisiToplam, DamgaVergisiToplam, kısavadeliToplam, MalüllükİşçiToplam As Double
+    Private SağlıkSigortaToplam, GelirVergisiToplam, DamgaVergisiToplam, kısavadeliToplam, MalüllükİşçiToplam As Double
     Private MalüllükİşverenToplam, GenSağlıkİşçiToplam, GenSağlıkİşverenToplam, DestekPirimi, PersonelGideriToplam As Double
     Private BorcToplam, AlacakToplam As Double
 

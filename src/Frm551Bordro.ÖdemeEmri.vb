@@ -55,7 +55,7 @@ Partial Public Class Frm551Bordro
 
         ' The naming loop leaves no file at Dosya, so OpenOrCreate creates a fresh file here. The
         ' stream is not kept in a variable, and PdfWriter closes it when kdoc closes.
-        Dim PDFWrite As PdfWriter = PdfWriter.GetInstance(kdoc, New FileStream(Dosya.ToString, FileMode.OpenOrCreate))
+        Dim PDFWrite As PdfWriter = PdfWriter.GetInstance(kdoc, New FileStream(Dosya, FileMode.OpenOrCreate))
 
         If kdoc.IsOpen = False Then
             kdoc.Open()
@@ -482,7 +482,7 @@ Partial Public Class Frm551Bordro
                         If satır = 4 Then
                             Harfff_ = "Sağlık Pirimi Ödemeleri - Geçici Personel"
                             NakitKodAl(Harfff_)
-                            NktBORC = SaglıkSigprtaToplam
+                            NktBORC = SağlıkSigortaToplam
                         End If
                         If satır = 5 Then
                             Harfff_ = ""
@@ -615,7 +615,7 @@ Partial Public Class Frm551Bordro
                         ' Zero amounts print blank. The match is against FormatNumber's output
                         ' for 0 in the current culture ("0,00" in Turkish), while any non-zero
                         ' amount stays.
-                        If Gelen.ToString = FormatNumber(0) Then Gelen = ""
+                        If Gelen = FormatNumber(0) Then Gelen = ""
                         NktHücre = New PdfPCell(New Phrase(Gelen, HucreIcerikStilUfak))
                     End If
                     NktHücre.VerticalAlignment = Element.ALIGN_MIDDLE

@@ -98,13 +98,13 @@ Partial Public Class Frm551Bordro
                                 KesGV = Math.Round(GVmatrah * GvergiOrani27 / 100 - istGV, 2)
                             Else
                                 '%20 Vergi aralığı kısmen bitirilmişse...
-                                KesGV = Math.Round(CDbl(((GvergiÜst20 - KümülatifMatrah) * GvergiOrani20 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst20) * GvergiOrani27 / 100)) - istGV, 2)
+                                KesGV = Math.Round(((GvergiÜst20 - KümülatifMatrah) * GvergiOrani20 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst20) * GvergiOrani27 / 100) - istGV, 2)
                             End If
                         Else
-                            KesGV = Math.Round(CDbl(GVmatrah * GvergiOrani20 / 100) - istGV, 2)
+                            KesGV = Math.Round(GVmatrah * GvergiOrani20 / 100 - istGV, 2)
                         End If
                     Else
-                        KesGV = Math.Round(CDbl(((GvergiÜst15 - KümülatifMatrah) * GvergiOrani15 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst15) * GvergiOrani20 / 100)) - istGV, 2)
+                        KesGV = Math.Round(((GvergiÜst15 - KümülatifMatrah) * GvergiOrani15 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst15) * GvergiOrani20 / 100) - istGV, 2)
                     End If
                 End If
             Else
@@ -128,7 +128,7 @@ Partial Public Class Frm551Bordro
             GridKesintiler.Rows(6).Cells(1).Value = FormatNumber(SSK, 2)
             GridKesintiler.Rows(7).Cells(1).Value = FormatNumber(KesGV, 2)
             GridKesintiler.Rows(8).Cells(1).Value = FormatNumber(KesDV, 2)
-            Dim Toplam = CDbl(SSK + KesGV + KesDV)
+            Dim Toplam = SSK + KesGV + KesDV
             GridKesintiler.Rows(9).Cells(1).Value = FormatNumber(Toplam, 2)
             '----koşullar bittikten sonra Hakediş Hesaplanıyor.------
             TxtNET.Text = FormatNumber(ToplamHAK - Toplam, 2)
@@ -176,13 +176,13 @@ Partial Public Class Frm551Bordro
                                 KesGV = Math.Round(GVmatrah * GvergiOrani27 / 100 - istGV, 2)
                             Else
                                 '%20 Vergi aralığı kısmen bitirilmişse...
-                                KesGV = Math.Round(CDbl(((GvergiÜst20 - KümülatifMatrah) * GvergiOrani20 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst20) * GvergiOrani27 / 100)) - istGV, 2)
+                                KesGV = Math.Round(((GvergiÜst20 - KümülatifMatrah) * GvergiOrani20 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst20) * GvergiOrani27 / 100) - istGV, 2)
                             End If
                         Else
-                            KesGV = Math.Round(CDbl(GVmatrah * GvergiOrani20 / 100) - istGV, 2)
+                            KesGV = Math.Round(GVmatrah * GvergiOrani20 / 100 - istGV, 2)
                         End If
                     Else
-                        KesGV = Math.Round(CDbl(((GvergiÜst15 - KümülatifMatrah) * GvergiOrani15 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst15) * GvergiOrani20 / 100)) - istGV, 2)
+                        KesGV = Math.Round(((GvergiÜst15 - KümülatifMatrah) * GvergiOrani15 / 100) + ((KümülatifMatrah + AylıkMatrah - GvergiÜst15) * GvergiOrani20 / 100) - istGV, 2)
                     End If
                 End If
             Else
@@ -204,7 +204,7 @@ Partial Public Class Frm551Bordro
             GridKesintiler.Rows(6).Cells(1).Value = FormatNumber(SSK, 2)
             GridKesintiler.Rows(7).Cells(1).Value = FormatNumber(KesGV, 2)
             GridKesintiler.Rows(8).Cells(1).Value = FormatNumber(KesDV, 2)
-            Dim Toplam = CDbl(SSK + KesGV + KesDV)
+            Dim Toplam = SSK + KesGV + KesDV
             GridKesintiler.Rows(9).Cells(1).Value = FormatNumber(Toplam, 2)
             '----koşullar bittikten sonra Hakediş Hesaplanıyor.------
             TxtNET.Text = FormatNumber(ToplamHAK - Toplam, 2)
