@@ -27,10 +27,7 @@ Partial Public Class Frm551Bordro
             Exit Do
         Loop
 
-        Dim Toplam As Double = 0
-        Dim toplamgün As Integer = 0
         SabitlerBilgiAl()
-        Dim oran As Integer = 6
         Dim toplamColumn = 5
         Dim belge As New Document(PageSize.A4, 20, 20, 20, 20)
         PdfWriter.GetInstance(belge, New FileStream(fullFAdi, FileMode.OpenOrCreate))
@@ -43,7 +40,6 @@ Partial Public Class Frm551Bordro
         Dim widthsm41 As Single() = New Single() {1, 11}
         tablo41.SetWidths(widthsm41)
         Dim dervalue As Double = 20.0
-        Dim satir As Integer = CInt((belge.PageSize.Height - belge.TopMargin - belge.BottomMargin) / dervalue)
         Dim fonttahoma = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf",
                                          BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
         Dim fontbaslik13 = New iTextSharp.text.Font(fonttahoma, 13, iTextSharp.text.Font.BOLD)
@@ -57,8 +53,6 @@ Partial Public Class Frm551Bordro
         Dim fonticerik5 = New iTextSharp.text.Font(fonttahoma, 5, iTextSharp.text.Font.NORMAL)
         Dim fonticerik5k = New iTextSharp.text.Font(fonttahoma, 5, iTextSharp.text.Font.BOLD)
 
-        Dim Kolon As String = ""
-        Dim hucresayisi = 1
         Dim metin As String
 
         metin = "BANKA LİSTESİ"

@@ -36,7 +36,7 @@ Partial Class Frm551Bordro
         Me.BtnSGK = New System.Windows.Forms.Button()
         Me.BtnNakit = New System.Windows.Forms.Button()
         Me.BtnNakitBilgiler = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.BtnKapat = New System.Windows.Forms.Button()
         Me.ımageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.GroupBox7 = New System.Windows.Forms.GroupBox()
         Me.ComboStatü = New System.Windows.Forms.ComboBox()
@@ -277,7 +277,7 @@ Partial Class Frm551Bordro
         Me.GroupBox6.Controls.Add(Me.BtnSGK)
         Me.GroupBox6.Controls.Add(Me.BtnNakit)
         Me.GroupBox6.Controls.Add(Me.BtnNakitBilgiler)
-        Me.GroupBox6.Controls.Add(Me.Button2)
+        Me.GroupBox6.Controls.Add(Me.BtnKapat)
         Me.GroupBox6.Location = New System.Drawing.Point(708, 368)
         Me.GroupBox6.Name = "GroupBox6"
         Me.GroupBox6.Size = New System.Drawing.Size(350, 254)
@@ -330,14 +330,14 @@ Partial Class Frm551Bordro
         Me.BtnNakitBilgiler.Text = "ÖDEME EMRİ VERİLERİ"
         Me.BtnNakitBilgiler.UseVisualStyleBackColor = True
         '
-        'Button2
+        'BtnKapat
         '
-        Me.Button2.Location = New System.Drawing.Point(10, 212)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(330, 33)
-        Me.Button2.TabIndex = 5
-        Me.Button2.Text = "KAPAT"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.BtnKapat.Location = New System.Drawing.Point(10, 212)
+        Me.BtnKapat.Name = "BtnKapat"
+        Me.BtnKapat.Size = New System.Drawing.Size(330, 33)
+        Me.BtnKapat.TabIndex = 5
+        Me.BtnKapat.Text = "KAPAT"
+        Me.BtnKapat.UseVisualStyleBackColor = True
         '
         'ımageList1
         '

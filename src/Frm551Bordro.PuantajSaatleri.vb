@@ -71,7 +71,7 @@ Partial Public Class Frm551Bordro
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub BtnKapat_Click(sender As Object, e As EventArgs) Handles BtnKapat.Click
         Close()
     End Sub
 

@@ -26,7 +26,7 @@ Partial Public Class Frm551Bordro
     Friend WithEvents Label1 As Label
     Friend WithEvents GroupBox6 As GroupBox
     Friend WithEvents BtnYazdırBordro As Button
-    Friend WithEvents Button2 As Button
+    Friend WithEvents BtnKapat As Button
     Friend WithEvents ımageList1 As ImageList
     Friend WithEvents GroupBox7 As GroupBox
     Friend WithEvents ComboStatü As ComboBox
@@ -52,14 +52,9 @@ Partial Public Class Frm551Bordro
     Private GösGND, GösGEC, MaasKAT, SGK2, SGK5, SGK75, SGK9, SGK11, SGKi1, SGKi2, SGK245, SGKmatrah As Double
     Private SGK2tutar, SGK5tutar, SGK75tutar, SGK9tutar, SGK11tutar, SGKi1tutar, SGKi2tutar, SGK245tutar As Double
     Private DamgaVO, BürütAÜ, NetAÜ, Yevmiye, EkdersGND, EkdersGEC, EkdersDYKhi, EkdersDYKhs As Double
-    Private PerGündüzToplam, PerDYKhiToplam, PerDYKhsToplam As Double
     Private pGündüzSaat, pGeceSaat, pDYKhiSaat, pDYKhsSaat As Double
     Private pGündüzTutar, pGeceTutar, pDYKhiTutar, pDYKhsTutar As Double
     Private ToplamTUTAR, PirimGünSayısı, AylıkMatrah, KümülatifMatrah, ToplamHAK As Double
-    Private GvergiOrani35 As Double
-    Private Gvergialt35 As Double
-    Private GvergiÜst35 As Double
-    Private GvergiMax35 As Double
     Private istVM, istGV, istDV, GVmatrah, KesGV, KesDV As Double
     Private RowindÖgrt As Integer
     Private pTCNO, pADSOYAD, pGÖREV As String

@@ -24,12 +24,12 @@ Partial Public Class Frm551Bordro
             Try
                 Bul = File.Exists(Dosya)
                 If Bul = True Then
-                    Dim Kill As Process
-                    Kill = Process.Start(Dosya)
+                    Dim Görüntüleyici As Process
+                    Görüntüleyici = Process.Start(Dosya)
                     ' Process.Start on a document returns Nothing when no new process is started,
                     ' for example when the file is handed to a viewer that is already running; a
                     ' returned one is killed and waited for, so the delete finds the file released.
-                    If Kill IsNot Nothing Then Kill.Kill() : Kill.WaitForExit()
+                    If Görüntüleyici IsNot Nothing Then Görüntüleyici.Kill() : Görüntüleyici.WaitForExit()
                     File.Delete(Dosya)
                 End If
             Catch ex As Exception
@@ -48,7 +48,6 @@ Partial Public Class Frm551Bordro
         End If
 
 
-        Dim ColNum As Integer = 6
         ' A4 is 595 × 842 points. With 20-point margins the usable width is 555, so each
         ' half-width table below gets 277.5.
         Dim kdoc As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4, 20, 20, 20, 20)
@@ -77,10 +76,8 @@ Partial Public Class Frm551Bordro
         Dim HucreIcerikStil As New iTextSharp.text.Font(yaziTipi, 8, 0)
         Dim HucreIcerikStilUfak As New iTextSharp.text.Font(yaziTipi, 7, 0)
         Dim HucreIcerikStilUfakKucuk As New iTextSharp.text.Font(yaziTipi, 6, 0)
-        Dim Veri As String = ""
 
         '1.YATAY
-        Dim SatırSay As Integer = 1
         Dim Gelen As String = ""
         Dim SatirYüksekligi As Double = 15
         Dim KolonSayisi As Integer = 1
