@@ -39,7 +39,7 @@ Partial Public Class Frm551Bordro
         tablo41.LockedWidth = True
         Dim widthsm41 As Single() = New Single() {1, 11}
         tablo41.SetWidths(widthsm41)
-        Dim dervalue As Double = 20.0
+        Dim SatirYükseklik As Double = 20.0
         Dim fonttahoma = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf",
                                          BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
         Dim fontbaslik13 = New iTextSharp.text.Font(fonttahoma, 13, iTextSharp.text.Font.BOLD)
@@ -182,7 +182,7 @@ Partial Public Class Frm551Bordro
                     cell.VerticalAlignment = Element.ALIGN_MIDDLE
 
                     cell.BorderWidth = 0.2
-                    cell.MinimumHeight = dervalue
+                    cell.MinimumHeight = SatirYükseklik
                     tablo.AddCell(cell)
                 Next
                 metin = İbanno(pTCNO)
@@ -225,7 +225,7 @@ Partial Public Class Frm551Bordro
             cell4.VerticalAlignment = Element.ALIGN_MIDDLE
             If i = (toplamColumn - 1) Then cell4.HorizontalAlignment = 2
             cell4.BorderWidth = 0.2
-            cell4.MinimumHeight = dervalue
+            cell4.MinimumHeight = SatirYükseklik
             cell4.BackgroundColor = BaseColor.CYAN
             tablot.AddCell(cell4)
         Next
@@ -251,17 +251,17 @@ Partial Public Class Frm551Bordro
         cell41.Border = 0
         tablo4.AddCell(cell41)
 
-        Dim BACKGR As String = ""
-        Dim DervalueBoş5 As Single = 10
-        cell41 = New PdfPCell(New Phrase(BACKGR, fonticerik8))
-        cell41.MinimumHeight = DervalueBoş5
+        Dim BosYazi As String = ""
+        Dim BosSatirYükseklik As Single = 10
+        cell41 = New PdfPCell(New Phrase(BosYazi, fonticerik8))
+        cell41.MinimumHeight = BosSatirYükseklik
         cell41.HorizontalAlignment = 1
         cell41.VerticalAlignment = Element.ALIGN_MIDDLE
         cell41.Border = 0
         tablo4.AddCell(cell41)
 
         cell41 = New PdfPCell(New Phrase("....../....../20......" & vbCrLf & ptjModul.OnayAdSoyad & vbCrLf & "Okul Müdürü", fonticerik8))
-        cell41.MinimumHeight = DervalueBoş5
+        cell41.MinimumHeight = BosSatirYükseklik
         cell41.HorizontalAlignment = 1
         cell41.VerticalAlignment = Element.ALIGN_MIDDLE
         cell41.Border = 0

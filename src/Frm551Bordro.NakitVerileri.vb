@@ -18,8 +18,8 @@ Partial Public Class Frm551Bordro
         ' Each pass selects one teacher, then reads that teacher's figures from fixed rows of
         ' GridHakedisler and GridKesintiler. Those rows are read only after ÖgretmenSec, so
         ' RowindÖgrt must be set before that call.
-        For satiro = 0 To GridÖgretmenler.Rows.Count - 1
-            RowindÖgrt = satiro
+        For satır = 0 To GridÖgretmenler.Rows.Count - 1
+            RowindÖgrt = satır
             ÖgretmenSec()
 
             DersÜcretiToplam = DersÜcretiToplam + CDbl(GridHakedisler.Rows(0).Cells(1).Value)
