@@ -24,12 +24,12 @@ Partial Public Class Frm551Bordro
             Try
                 Bul = File.Exists(Dosya)
                 If Bul = True Then
-                    Dim Kill As Process
-                    Kill = Process.Start(Dosya)
+                    Dim Görüntüleyici As Process
+                    Görüntüleyici = Process.Start(Dosya)
                     ' Process.Start on a document returns Nothing when no new process is started,
                     ' for example when the file is handed to a viewer that is already running; a
                     ' returned one is killed and waited for, so the delete finds the file released.
-                    If Kill IsNot Nothing Then Kill.Kill() : Kill.WaitForExit()
+                    If Görüntüleyici IsNot Nothing Then Görüntüleyici.Kill() : Görüntüleyici.WaitForExit()
                     File.Delete(Dosya)
                 End If
             Catch ex As Exception
@@ -48,14 +48,13 @@ Partial Public Class Frm551Bordro
         End If
 
 
-        Dim ColNum As Integer = 6
         ' A4 is 595 × 842 points. With 20-point margins the usable width is 555, so each
         ' half-width table below gets 277.5.
         Dim kdoc As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4, 20, 20, 20, 20)
 
         ' The naming loop leaves no file at Dosya, so OpenOrCreate creates a fresh file here. The
         ' stream is not kept in a variable, and PdfWriter closes it when kdoc closes.
-        Dim PDFWrite As PdfWriter = PdfWriter.GetInstance(kdoc, New FileStream(Dosya.ToString, FileMode.OpenOrCreate))
+        Dim PDFWrite As PdfWriter = PdfWriter.GetInstance(kdoc, New FileStream(Dosya, FileMode.OpenOrCreate))
 
         If kdoc.IsOpen = False Then
             kdoc.Open()
@@ -77,10 +76,8 @@ Partial Public Class Frm551Bordro
         Dim HucreIcerikStil As New iTextSharp.text.Font(yaziTipi, 8, 0)
         Dim HucreIcerikStilUfak As New iTextSharp.text.Font(yaziTipi, 7, 0)
         Dim HucreIcerikStilUfakKucuk As New iTextSharp.text.Font(yaziTipi, 6, 0)
-        Dim Veri As String = ""
 
         '1.YATAY
-        Dim SatırSay As Integer = 1
         Dim Gelen As String = ""
         Dim SatirYüksekligi As Double = 15
         Dim KolonSayisi As Integer = 1
@@ -482,7 +479,7 @@ Partial Public Class Frm551Bordro
                         If satır = 4 Then
                             Harfff_ = "Sağlık Pirimi Ödemeleri - Geçici Personel"
                             NakitKodAl(Harfff_)
-                            NktBORC = SaglıkSigprtaToplam
+                            NktBORC = SağlıkSigortaToplam
                         End If
                         If satır = 5 Then
                             Harfff_ = ""
@@ -615,7 +612,7 @@ Partial Public Class Frm551Bordro
                         ' Zero amounts print blank. The match is against FormatNumber's output
                         ' for 0 in the current culture ("0,00" in Turkish), while any non-zero
                         ' amount stays.
-                        If Gelen.ToString = FormatNumber(0) Then Gelen = ""
+                        If Gelen = FormatNumber(0) Then Gelen = ""
                         NktHücre = New PdfPCell(New Phrase(Gelen, HucreIcerikStilUfak))
                     End If
                     NktHücre.VerticalAlignment = Element.ALIGN_MIDDLE

@@ -13,7 +13,7 @@ Partial Public Class Frm551Bordro
         ' such as deleting a file that is still open, the next number is tried. The loop stops at
         ' the first name that is free or could be deleted.
         Do While True
-10:         fullFAdi = Application.StartupPath & "\" & FileName & nIndex & ".pdf"
+            fullFAdi = Application.StartupPath & "\" & FileName & nIndex & ".pdf"
             Try
                 If System.IO.File.Exists(fullFAdi) Then
                     Dim islem As Process = Process.Start(fullFAdi)
@@ -27,13 +27,10 @@ Partial Public Class Frm551Bordro
             Exit Do
         Loop
 
-        Dim Toplam As Double = 0
-        Dim toplamgün As Integer = 0
         SabitlerBilgiAl()
-        Dim oran As Integer = 6
         Dim toplamColumn = 5
         Dim belge As New Document(PageSize.A4, 20, 20, 20, 20)
-        PdfWriter.GetInstance(belge, New FileStream(fullFAdi.ToString(), FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(belge, New FileStream(fullFAdi, FileMode.OpenOrCreate))
 
         Dim tablo41 As New PdfPTable(2)
         tablo41.SpacingAfter = 4
@@ -42,8 +39,7 @@ Partial Public Class Frm551Bordro
         tablo41.LockedWidth = True
         Dim widthsm41 As Single() = New Single() {1, 11}
         tablo41.SetWidths(widthsm41)
-        Dim dervalue As Double = 20.0
-        Dim satir As Integer = CInt((belge.PageSize.Height - belge.TopMargin - belge.BottomMargin) / dervalue)
+        Dim SatirYükseklik As Double = 20.0
         Dim fonttahoma = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf",
                                          BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
         Dim fontbaslik13 = New iTextSharp.text.Font(fonttahoma, 13, iTextSharp.text.Font.BOLD)
@@ -57,8 +53,6 @@ Partial Public Class Frm551Bordro
         Dim fonticerik5 = New iTextSharp.text.Font(fonttahoma, 5, iTextSharp.text.Font.NORMAL)
         Dim fonticerik5k = New iTextSharp.text.Font(fonttahoma, 5, iTextSharp.text.Font.BOLD)
 
-        Dim Kolon As String = ""
-        Dim hucresayisi = 1
         Dim metin As String
 
         metin = "BANKA LİSTESİ"
@@ -188,7 +182,7 @@ Partial Public Class Frm551Bordro
                     cell.VerticalAlignment = Element.ALIGN_MIDDLE
 
                     cell.BorderWidth = 0.2
-                    cell.MinimumHeight = dervalue
+                    cell.MinimumHeight = SatirYükseklik
                     tablo.AddCell(cell)
                 Next
                 metin = İbanno(pTCNO)
@@ -231,7 +225,7 @@ Partial Public Class Frm551Bordro
             cell4.VerticalAlignment = Element.ALIGN_MIDDLE
             If i = (toplamColumn - 1) Then cell4.HorizontalAlignment = 2
             cell4.BorderWidth = 0.2
-            cell4.MinimumHeight = dervalue
+            cell4.MinimumHeight = SatirYükseklik
             cell4.BackgroundColor = BaseColor.CYAN
             tablot.AddCell(cell4)
         Next
@@ -257,17 +251,17 @@ Partial Public Class Frm551Bordro
         cell41.Border = 0
         tablo4.AddCell(cell41)
 
-        Dim BACKGR As String = ""
-        Dim DervalueBoş5 As Single = 10
-        cell41 = New PdfPCell(New Phrase(BACKGR, fonticerik8))
-        cell41.MinimumHeight = DervalueBoş5
+        Dim BosYazi As String = ""
+        Dim BosSatirYükseklik As Single = 10
+        cell41 = New PdfPCell(New Phrase(BosYazi, fonticerik8))
+        cell41.MinimumHeight = BosSatirYükseklik
         cell41.HorizontalAlignment = 1
         cell41.VerticalAlignment = Element.ALIGN_MIDDLE
         cell41.Border = 0
         tablo4.AddCell(cell41)
 
         cell41 = New PdfPCell(New Phrase("....../....../20......" & vbCrLf & ptjModul.OnayAdSoyad & vbCrLf & "Okul Müdürü", fonticerik8))
-        cell41.MinimumHeight = DervalueBoş5
+        cell41.MinimumHeight = BosSatirYükseklik
         cell41.HorizontalAlignment = 1
         cell41.VerticalAlignment = Element.ALIGN_MIDDLE
         cell41.Border = 0
@@ -340,7 +334,6 @@ Partial Public Class Frm551Bordro
             ' When DemoBoolean is True, the plain file is opened without any image.
             Process.Start(fullFAdi)
         End If
-100:
     End Sub
 
 
@@ -349,7 +342,7 @@ Partial Public Class Frm551Bordro
     ''' shared rs0 and conn.
     ''' </summary>
     Function İbanno(xTCNO As String) As String
-        'TCno dan school numarasını bulalım
+        'TCno dan iban numarasını bulalım
         İbanno = ""
         rs0 = New ADODB.Recordset
         Dim SqlSor As String
@@ -360,8 +353,7 @@ Partial Public Class Frm551Bordro
         ' The TC number is passed as a parameter for the ? placeholder rather than joined into the
         ' SQL text.
         Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, xTCNO & ""))
-        ' The values 2 and 3 are adOpenDynamic and adLockOptimistic.
-        rs0.Open(Komut, , 2, 3)
+        rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If (rs0.EOF And rs0.EOF) = True Then
         Else
             rs0.MoveFirst()
@@ -376,8 +368,6 @@ Partial Public Class Frm551Bordro
         End If
         rs0.Close()
         rs0 = Nothing
-
-        İbanno = İbanno
     End Function
 
 
