@@ -445,8 +445,6 @@ Module ptjModul
     ''' </summary>
     Sub BaglantıAc()
         Dim db As String
-        Dim HataKontrol As Boolean
-        HataKontrol = False
         conn = New Connection
         YöneticiSifre = "YOUR_ADMIN_PASSWORD"
         VTsifre = "YOUR_DB_PASSWORD"
@@ -1120,8 +1118,7 @@ L0:
     '
     Public Function TabloKontrol(Baglantiadi As Connection, ByRef Ad As String) As Boolean
         TabloKontrol = False
-        Dim TablKontRS As Recordset = New Recordset
-        TablKontRS = Baglantiadi.OpenSchema(SchemaEnum.adSchemaTables)
+        Dim TablKontRS As Recordset = Baglantiadi.OpenSchema(SchemaEnum.adSchemaTables)
 
         Do While Not TablKontRS.EOF
             If TablKontRS.Fields("TABLE_NAME").Value = Ad Then
