@@ -344,7 +344,6 @@ Module ptjModul
         TurkceYap = ""
         Dim i As Integer
         For i = 1 To Len(Mmetin)
-            Hkey = 0
             Hkey = trkBuyuk(Asc(Mid(Mmetin, i, 1)))
             TurkceYap = TurkceYap & Chr(Hkey)
 
@@ -502,7 +501,6 @@ Module ptjModul
     ''' </summary>
     Public Sub EmekliGörevEkle()
         Dim Sorgu1 As String
-        Sorgu1 = ""
         Sorgu1 = "update Ögretmenler set görevi='ÜCRETLİ ÖĞRETMEN - EMEKLİ' where görevi='EMEKLİ ÜCRETLİ ÖĞRETMEN'"
         rs = New Recordset
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
@@ -1090,7 +1088,6 @@ L0:
         Dim bulundu As Boolean = False
         Dim alterQuery As String = ""
         Dim SQLQuery As String = ""
-        bulundu = False
         SQLQuery = "select * from " & TabloAdi
         ' Uses the shared module-level rs2, which is reopened here and set to Nothing on return. A
         ' caller must not keep its own work in rs2 across this call.
