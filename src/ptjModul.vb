@@ -344,7 +344,6 @@ Module ptjModul
         TurkceYap = ""
         Dim i As Integer
         For i = 1 To Len(Mmetin)
-            Hkey = 0
             Hkey = trkBuyuk(Asc(Mid(Mmetin, i, 1)))
             TurkceYap = TurkceYap & Chr(Hkey)
 
@@ -445,8 +444,6 @@ Module ptjModul
     ''' </summary>
     Sub BaglantıAc()
         Dim db As String
-        Dim HataKontrol As Boolean
-        HataKontrol = False
         conn = New Connection
         YöneticiSifre = "YOUR_ADMIN_PASSWORD"
         VTsifre = "YOUR_DB_PASSWORD"
@@ -504,7 +501,6 @@ Module ptjModul
     ''' </summary>
     Public Sub EmekliGörevEkle()
         Dim Sorgu1 As String
-        Sorgu1 = ""
         Sorgu1 = "update Ögretmenler set görevi='ÜCRETLİ ÖĞRETMEN - EMEKLİ' where görevi='EMEKLİ ÜCRETLİ ÖĞRETMEN'"
         rs = New Recordset
         rs.Open(Sorgu1, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
@@ -1092,7 +1088,6 @@ L0:
         Dim bulundu As Boolean = False
         Dim alterQuery As String = ""
         Dim SQLQuery As String = ""
-        bulundu = False
         SQLQuery = "select * from " & TabloAdi
         ' Uses the shared module-level rs2, which is reopened here and set to Nothing on return. A
         ' caller must not keep its own work in rs2 across this call.
@@ -1120,8 +1115,7 @@ L0:
     '
     Public Function TabloKontrol(Baglantiadi As Connection, ByRef Ad As String) As Boolean
         TabloKontrol = False
-        Dim TablKontRS As Recordset = New Recordset
-        TablKontRS = Baglantiadi.OpenSchema(SchemaEnum.adSchemaTables)
+        Dim TablKontRS As Recordset = Baglantiadi.OpenSchema(SchemaEnum.adSchemaTables)
 
         Do While Not TablKontRS.EOF
             If TablKontRS.Fields("TABLE_NAME").Value = Ad Then
