@@ -61,9 +61,9 @@ Public Class Frm44NöbMüdYrd2
 
         For kytSay = 0 To GridMüdYrd.Rows.Count - 1
             smr = pGrid.Rows.Count + 1
-            Dim KytSırrr(0) As String
-            KytSırrr(0) = smr.ToString
-            pGrid.Rows.Add(KytSırrr)
+            Dim Satır(0) As String
+            Satır(0) = smr.ToString
+            pGrid.Rows.Add(Satır)
             ' With 3 deputies, the rows are labelled "1. …" to "3. NÖBETCİ MÜDÜR YARDIMCISI".
             pGrid.Rows(smr - 1).Cells(1).Value = smr & ". NÖBETCİ MÜDÜR YARDIMCISI"
         Next
@@ -111,9 +111,9 @@ Public Class Frm44NöbMüdYrd2
                 If Mid(rs.Fields("görevi").Value & "", 1, 10) = "MÜDÜR YARD" Or
                    Mid(rs.Fields("görevi").Value & "", 1, 12) = "PANSİYON MÜD" Then
 
-                    Dim KytSırrr(0) As String
-                    KytSırrr(0) = smr.ToString
-                    pGrid.Rows.Add(KytSırrr)
+                    Dim Satır(0) As String
+                    Satır(0) = smr.ToString
+                    pGrid.Rows.Add(Satır)
                     pGrid.Rows(smr - 1).Cells(1).Value = rs.Fields("tcno").Value & ""
                     pGrid.Rows(smr - 1).Cells(2).Value = rs.Fields("adısoyadı").Value & ""
                     pGrid.Rows(smr - 1).Cells(3).Value = NöbetGünüAl(rs.Fields("tcno").Value & "")
@@ -142,11 +142,11 @@ Public Class Frm44NöbMüdYrd2
     ''' Returns the first matching record's day, or "" when there is none. Single quotes are doubled
     ''' to keep the literal intact.
     ''' </summary>
-    Public Function NöbetGünüAl(ByVal TcNox As String) As String
+    Public Function NöbetGünüAl(ByVal TcNo As String) As String
         Dim sorgu As String
         NöbetGünüAl = ""
         rs0 = New ADODB.Recordset
-        sorgu = "Select * from ProgramBilgileri where tcno='" & Replace(TcNox & "", "'", "''") & "'"
+        sorgu = "Select * from ProgramBilgileri where tcno='" & Replace(TcNo & "", "'", "''") & "'"
         rs0.Open(sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
         If rs0.BOF And rs0.EOF Then

@@ -58,7 +58,7 @@ Public Class Frm44NöbetYeriBelirleme
             Else
                 rs.MoveFirst()
 
-                Dim GelDeger As Color = Renk1
+                Dim YerRengi As Color = Renk1
 
                 Do While rs.EOF <> True
 
@@ -85,7 +85,7 @@ Public Class Frm44NöbetYeriBelirleme
                         ' nöbetyerkodu, and NöbetleriTabloyaAl matches on it.
                         .Rows(i - 1).Cells(1).Value = rs.Fields("sıra").Value & h
                         .Rows(i - 1).Cells(2).Value = rs.Fields("sıra").Value & ") " & rs.Fields("yeradı").Value & ""
-                        .Rows(i - 1).DefaultCellStyle.BackColor = GelDeger
+                        .Rows(i - 1).DefaultCellStyle.BackColor = YerRengi
 
 
                         For n = 0 To .ColumnCount - 1
@@ -108,10 +108,10 @@ Public Class Frm44NöbetYeriBelirleme
 
                     ' The colour alternates per post, not per row, so all slot rows of one post
                     ' share a colour.
-                    If GelDeger = Renk1 Then
-                        GelDeger = Renk
+                    If YerRengi = Renk1 Then
+                        YerRengi = Renk
                     Else
-                        GelDeger = Renk1
+                        YerRengi = Renk1
                     End If
 
 
@@ -211,15 +211,15 @@ Public Class Frm44NöbetYeriBelirleme
                 ' equals.
                 For sütun = 2 To GridNöbetYerleri.ColumnCount - 1
                     If GridNöbetYerleri.Columns(sütun).HeaderText = NbtGünü Then
-                        For sütunbul = 0 To GridNöbetYerleri.Rows.Count - 1
-                            If GridNöbetYerleri.Rows(sütunbul).Cells(1).Value = NbtYerKodu Then
+                        For satırbul = 0 To GridNöbetYerleri.Rows.Count - 1
+                            If GridNöbetYerleri.Rows(satırbul).Cells(1).Value = NbtYerKodu Then
                                 ' Unset cells hold Nothing, which VB string comparison treats as
                                 ' "", so they count as free. A teacher whose code matches no row,
                                 ' or whose slots are all taken, stays out of the table.
-                                If GridNöbetYerleri.Rows(sütunbul).Cells(sütun).Value = "" Then
-                                    GridNöbetYerleri.Rows(sütunbul).Cells(sütun).Value = NbtÖgrt
+                                If GridNöbetYerleri.Rows(satırbul).Cells(sütun).Value = "" Then
+                                    GridNöbetYerleri.Rows(satırbul).Cells(sütun).Value = NbtÖgrt
                                     If NbtDrum = "SABİT" Then
-                                        GridNöbetYerleri.Rows(sütunbul).Cells(sütun).Style.BackColor = Color.LightCoral
+                                        GridNöbetYerleri.Rows(satırbul).Cells(sütun).Style.BackColor = Color.LightCoral
                                     End If
                                     Exit For
                                 End If
@@ -233,7 +233,7 @@ Public Class Frm44NöbetYeriBelirleme
         End With
 
     End Sub
-    Public Sub NöbetGünüAl(TcNox As String)
+    Public Sub NöbetGünüAl(TcNo As String)
 
         ' These are cleared first so a teacher without a ProgramBilgileri row shows empty values
         ' instead of the previous teacher's.
@@ -249,7 +249,7 @@ Public Class Frm44NöbetYeriBelirleme
         Dim Komut As New ADODB.Command
         Komut.ActiveConnection = conn
         Komut.CommandText = SQLcümlesi
-        Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, TcNox))
+        Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, TcNo))
 
         rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs0.BOF And rs0.EOF Then
@@ -374,11 +374,11 @@ Public Class Frm44NöbetYeriBelirleme
 
         With GridNöbetYerleri
             For sütun = 3 To .ColumnCount - 1
-                For sütunbul = 0 To .Rows.Count - 1
+                For satırbul = 0 To .Rows.Count - 1
                     ' Only the first occurrence found is cleared.
-                    If .Rows(sütunbul).Cells(sütun).Value = ÖgrtAd Then
-                        .Rows(sütunbul).Cells(sütun).Value = ""
-                        .Rows(sütunbul).Cells(sütun).Style.BackColor = Color.Empty
+                    If .Rows(satırbul).Cells(sütun).Value = ÖgrtAd Then
+                        .Rows(satırbul).Cells(sütun).Value = ""
+                        .Rows(satırbul).Cells(sütun).Style.BackColor = Color.Empty
                         Exit Sub
                     End If
                 Next
