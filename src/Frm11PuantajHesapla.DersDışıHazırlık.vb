@@ -1,5 +1,3 @@
-Imports ADODB
-
 Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 

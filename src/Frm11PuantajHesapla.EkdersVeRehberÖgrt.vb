@@ -1,9 +1,3 @@
-Imports System.Windows.Forms.DataGridView
-Imports System.Drawing.Drawing2D
-Imports System.Data.OleDb
-Imports System.Math
-
-
 Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 

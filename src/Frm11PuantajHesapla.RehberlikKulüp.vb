@@ -1,6 +1,3 @@
-Imports iTextSharp.text.pdf
-Imports System.Drawing.Printing
-
 Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
