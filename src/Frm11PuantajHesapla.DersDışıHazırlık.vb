@@ -50,12 +50,12 @@ Partial Public Class Frm11PuantajHesapla
                         Fazla = 5
                     End If
                     ' Each repetition places one hour. Column visits follow the order 1, 5, 3, 2,
-                    ' 4, 6, 7 and then wrap to 1. An unsuitable day jumps back to d without
+                    ' 4, 6, 7 and then wrap to 1. An unsuitable day jumps back to Tekrar without
                     ' advancing c, so only t limits how often a column is retried.
                     For c As Integer = 1 To Rtekrar
-d:
+Tekrar:
                         t += 1
-                        ' GoTo d re-enters the loop body without touching c. This counter is the
+                        ' GoTo Tekrar re-enters the loop body without touching c. This counter is the
                         ' only thing that stops endless retries when no column in the row
                         ' qualifies.
                         If t > 100 Then
@@ -72,11 +72,11 @@ d:
                         If Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Cmt" Or Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Paz" Then
                             GoTo arafazla
                         End If
-                        ' Codes YT, AT and ŞT use up this repetition at essizes without adding an
+                        ' Codes YT, AT and ŞT use up this repetition at SütunBaşaDön without adding an
                         ' hour. The column does not advance, so the next repetition tests the same
                         ' day again.
                         If Convert.ToString(.Rows(2).Cells(Fazla).Value) = "YT" Or Convert.ToString(.Rows(2).Cells(Fazla).Value) = "AT" Or Convert.ToString(.Rows(2).Cells(Fazla).Value) = "ŞT" Then
-                            GoTo essizes
+                            GoTo SütunBaşaDön
                         Else
                             If Convert.ToString(.Rows(2).Cells(Fazla).Value) = "İİ" Then
                                 If EDödeme_iiödeme = "HAYIR" Then
@@ -125,31 +125,31 @@ d:
                                         If EDödeme_29ekim = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "23.04" Then
                                         If EDödeme_23nisan = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "19.05" Then
                                         If EDödeme_19mayıs = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "01.01" Then
                                         If EDödeme_1ocak = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "01.05" Then
                                         If EDödeme_1mayıs = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     End If
                                 End If
@@ -160,43 +160,43 @@ d:
                             If Rtekrar > 0 Then
                                 If Fazla = 1 Then
                                     Fazla = 5
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 5 Then
                                     Fazla = 3
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 3 Then
                                     Fazla = 2
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 2 Then
                                     Fazla = 4
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 4 Then
                                     Fazla = 6
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 6 Then
                                     Fazla = 7
-                                    GoTo d
+                                    GoTo Tekrar
                                 End If
                             Else
                                 Exit For
                             End If
                         Else
-                            GoTo essiz
+                            GoTo SaatEkle
                         End If
 ' From columns 6 and 7 the search restarts at column 1 without using up a repetition. From any
 ' other column the repetition is skipped.
 arafazla:
                         If Fazla >= 6 Or Fazla >= 7 Then
                             Fazla = 1
-                            GoTo d
+                            GoTo Tekrar
                         End If
                         GoTo atla
-essiz:
+SaatEkle:
                         If Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Cmt" Or Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Paz" Then
-                            GoTo essizes
+                            GoTo SütunBaşaDön
                         Else
                             ' Both branches add one hour to the target row and move to the next
-                            ' column in visit order. Neither branch wraps from 7; essizes does
+                            ' column in visit order. Neither branch wraps from 7; SütunBaşaDön does
                             ' that.
                             If Val(.Rows(Str000).Cells(Fazla).Value) < 2 Then
                                 .Rows(Str000).Cells(Fazla).Value = Val(.Rows(Str000).Cells(Fazla).Value) + 1
@@ -233,29 +233,29 @@ essiz:
                             Else
                                 If Fazla = 1 Then
                                     Fazla = 5
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 5 Then
                                     Fazla = 3
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 3 Then
                                     Fazla = 2
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 2 Then
                                     Fazla = 4
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 4 Then
                                     Fazla = 6
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 6 Then
                                     Fazla = 7
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 7 Then
                                     Fazla = 1
-                                    GoTo d
+                                    GoTo Tekrar
                                 End If
                             End If
                         End If
-essizes:
+SütunBaşaDön:
                         If Fazla >= 6 Or Fazla >= 7 Then
                             Fazla = 1
                         End If
@@ -361,31 +361,31 @@ atla:
                                         If EDödeme_29ekim = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "23.04" Then
                                         If EDödeme_23nisan = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "19.05" Then
                                         If EDödeme_19mayıs = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "01.01" Then
                                         If EDödeme_1ocak = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "01.05" Then
                                         If EDödeme_1mayıs = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     End If
                                 End If
@@ -393,12 +393,12 @@ atla:
                             ' An unsuitable column 5 still receives an hour while repetitions
                             ' remain.
                             If F = 5 And Rtekrar > 0 Then
-                                GoTo essizes
+                                GoTo SaatEkle
                             Else
                                 GoTo atla
                             End If
                         End If
-essiz:
+GünüTopla:
                         If Convert.ToString(.Rows(0).Cells(F).Value) = "Cmt" Or Convert.ToString(.Rows(0).Cells(F).Value) = "Paz" Then
                             GoTo atla
                         Else
@@ -408,7 +408,7 @@ essiz:
                                 GoTo araliste
                             End If
                         End If
-essizes:
+SaatEkle:
                         .Rows(Str000).Cells(F).Value = Val(.Rows(Str000).Cells(F).Value) + 1
                         Rtekrar = Rtekrar - 1
                         DurumPaz1_12 = DurumPaz1_12 - 10

@@ -61,7 +61,7 @@ Partial Public Class Frm11PuantajHesapla
             ' Each branch ends at once when its payment switch in ptjModul is "ok".
             If pRehberlik = "VAR" Then
                 If ptjModul.RehberlikÖdeme = "ok" Then Exit Sub
-Bbb:
+RehberlikTara:
                 For Sıra = 1 To 5
                     ' Only columns 1..5 are scanned. These cells are read with .Value.ToString, so
                     ' a Nothing cell throws here. The club branch reads through Convert.ToString
@@ -81,14 +81,14 @@ Bbb:
                         End If
 
                         If .Rows(0).Cells(Sıra).Value.ToString = RehGünü Then
-                            ' An İİ duty day with İİ payment set to "HAYIR" ends the whole method,
+                            ' An İİ guidance day with İİ payment set to "HAYIR" ends the whole method,
                             ' not just this column.
                             If .Rows(2).Cells(Sıra).Value.ToString = "İİ" And EDödeme_iiödeme = "HAYIR" Then Exit Sub
                             If .Rows(2).Cells(Sıra).Value.ToString = "YG" And ptjModul.ygrehber = "ok" Then
-' Moves the duty day to the next weekday, with Cum wrapping to Pzt, and restarts the scan from
+' Moves the guidance day to the next weekday, with Cum wrapping to Pzt, and restarts the scan from
 ' column 1. Sıra1 counts moves for YG days and unpaid RT days alike; after five moves the method
 ' ends with nothing added.
-Aa:
+RehGünüKaydır:
                                 Select Case RehGünü
                                     Case "Pzt" : RehGünü = "Sal"
                                         Exit Select
@@ -107,11 +107,11 @@ Aa:
                                 If Sıra1 > 5 Then
                                     Exit Sub
                                 Else
-                                    GoTo Bbb
+                                    GoTo RehberlikTara
                                 End If
-                            ' A public holiday on the duty day is paid 2 hours only when its date
+                            ' A public holiday on the guidance day is paid 2 hours only when its date
                             ' matches one of the five listed dates of PuantajYılı and that date's
-                            ' EDödeme flag is "EVET". Otherwise the duty day moves on, as it does
+                            ' EDödeme flag is "EVET". Otherwise the guidance day moves on, as it does
                             ' for YG.
                             ElseIf .Rows(2).Cells(Sıra).Value.ToString = "RT" Then
                                 If .Rows(1).Cells(Sıra).Value.ToString = "29.10." & ptjModul.PuantajYılı Then
@@ -128,7 +128,7 @@ Aa:
                                     If EDödeme_1mayıs = "EVET" Then .Rows(Str000).Cells(Sıra).Value = Val(.Rows(Str000).Cells(Sıra).Value) + 2 : Exit Sub
                                 Else
                                 End If
-                                GoTo Aa
+                                GoTo RehGünüKaydır
                             Else
                                 If .Rows(str500).Cells(Sıra).Value.ToString = "X" Or
                                .Rows(str500).Cells(Sıra).Value.ToString = "R" Or
@@ -173,7 +173,7 @@ Aa:
                 Next
             ElseIf pKulüp = "VAR" Then
                 If ptjModul.SosKulüpÖdeme = "ok" Then Exit Sub
-bba:
+KulüpTara:
                 For Sıra = 1 To 5
                     If Convert.ToString(.Rows(2).Cells(Sıra).Value) = "X" Or
                        Convert.ToString(.Rows(2).Cells(Sıra).Value) = "ŞT" Or
@@ -187,7 +187,7 @@ bba:
                             ' row or the RehGündüz split; every paid day adds 2 to the target row.
                             If Convert.ToString(.Rows(2).Cells(Sıra).Value) = "İİ" And EDödeme_iiödeme = "HAYIR" Then Exit For
                             If Convert.ToString(.Rows(2).Cells(Sıra).Value) = "YG" And ptjModul.ygrehber = "ok" Then
-knbj:
+KlpGünüKaydır:
                                 Select Case KlpGünü
                                     Case "Pzt" : KlpGünü = "Sal"
                                         Exit Select
@@ -201,7 +201,7 @@ knbj:
                                         Exit Select
                                 End Select
                                 Sıra1 = Sıra1 + 1
-                                If Sıra1 > 5 Then Exit For Else GoTo bba
+                                If Sıra1 > 5 Then Exit For Else GoTo KulüpTara
                             ElseIf Convert.ToString(.Rows(2).Cells(Sıra).Value) = "RT" Then
                                 If Convert.ToString(.Rows(1).Cells(Sıra).Value) = "29.10." & ptjModul.PuantajYılı Then
                                     If EDödeme_29ekim = "EVET" Then .Rows(Str000).Cells(Sıra).Value = Val(.Rows(Str000).Cells(Sıra).Value) + 2 : Exit For
@@ -215,7 +215,7 @@ knbj:
                                     If EDödeme_1mayıs = "EVET" Then .Rows(Str000).Cells(Sıra).Value = Val(.Rows(Str000).Cells(Sıra).Value) + 2 : Exit For
                                 Else
                                 End If
-                                GoTo knbj
+                                GoTo KlpGünüKaydır
                             Else
                                 If Convert.ToString(.Rows(str500).Cells(Sıra).Value) = "X" Or
                                   Convert.ToString(.Rows(str500).Cells(Sıra).Value) = "R" Or
