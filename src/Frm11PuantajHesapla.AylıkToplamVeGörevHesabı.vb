@@ -3,31 +3,31 @@ Partial Public Class Frm11PuantajHesapla
 
     Sub KesintiYap()
         KES = 0
-        Dim Ro As Integer
-        Ro = 0
+        Dim KodNo As Integer
+        KodNo = 0
         With GridPuantaj
             For i = 3 To .Rows.Count - 1
                 If pTCNO = .Rows(i).Cells(1).Value Then
-                    Ro = Val(.Rows(i).Cells(4).Value)
+                    KodNo = Val(.Rows(i).Cells(4).Value)
                     ' Codes index the arrays as code minus 500, so every code row must be at least
                     ' 500 and within the array bounds. PtjKesilen is not reset here, so rows
                     ' sharing a code draw on one deduction.
-                    If PtjKesinti(Ro - 500) > 0 Then
+                    If PtjKesinti(KodNo - 500) > 0 Then
                         For Col = 6 To .ColumnCount - 4
                             Paj = Val(.Rows(i).Cells(Col).Value)
                             ' The deduction for this code is taken from days in column order.
                             ' Whole days are zeroed while more remains, then the last day loses
                             ' only the rest. A deduction of 5 over days of 2 and 4 leaves 0 and 1.
-                            If (PtjKesinti(Ro - 500) - PtjKesilen(Ro - 500)) > Paj Then
-                                PtjKesilen(Ro - 500) = PtjKesilen(Ro - 500) + Paj
+                            If (PtjKesinti(KodNo - 500) - PtjKesilen(KodNo - 500)) > Paj Then
+                                PtjKesilen(KodNo - 500) = PtjKesilen(KodNo - 500) + Paj
                                 .Rows(i).Cells(Col).Value = 0
-                            ElseIf (PtjKesinti(Ro - 500) - PtjKesilen(Ro - 500)) <= Paj Then
-                                KES = (PtjKesinti(Ro - 500) - PtjKesilen(Ro - 500))
-                                PtjKesilen(Ro - 500) = PtjKesilen(Ro - 500) + KES
+                            ElseIf (PtjKesinti(KodNo - 500) - PtjKesilen(KodNo - 500)) <= Paj Then
+                                KES = (PtjKesinti(KodNo - 500) - PtjKesilen(KodNo - 500))
+                                PtjKesilen(KodNo - 500) = PtjKesilen(KodNo - 500) + KES
                                 .Rows(i).Cells(Col).Value = Val(.Rows(i).Cells(Col).Value) - KES
                             End If
                             If Val(.Rows(i).Cells(Col).Value) = 0 Then .Rows(i).Cells(Col).Value = ""
-                            If PtjKesilen(Ro - 500) = PtjKesinti(Ro - 500) Then Exit For
+                            If PtjKesilen(KodNo - 500) = PtjKesinti(KodNo - 500) Then Exit For
                         Next
                     End If
                 End If
@@ -164,31 +164,31 @@ Partial Public Class Frm11PuantajHesapla
     End Sub
 
     Sub PuantajaAktar()
-        Dim AdGevNo, Col500, Col510, SonFark As Integer
-        Dim ADGEV As String
+        Dim İlkFark, PtjSütun, PtjSonSütun, SonFark As Integer
+        Dim SatırKodu As String
         With GridHesaplama
-            Col500 = 6
+            PtjSütun = 6
             For Satır = 3 To .Rows.Count - 1
-                ADGEV = .Rows(Satır).Cells(0).Value
+                SatırKodu = .Rows(Satır).Cells(0).Value
                 For Col = 1 To .ColumnCount - 1
-                    Col510 = GridPuantaj.ColumnCount - 1
-                    Col500 = 6
-                    Do While Col500 <= Col510
-                        If .Rows(1).Cells(Col).Value = GridPuantaj.Columns(Col500).HeaderText Then
+                    PtjSonSütun = GridPuantaj.ColumnCount - 1
+                    PtjSütun = 6
+                    Do While PtjSütun <= PtjSonSütun
+                        If .Rows(1).Cells(Col).Value = GridPuantaj.Columns(PtjSütun).HeaderText Then
                             ' Only dates from PERilkTRH through PERsonTRH inclusive are copied.
                             ' Both strings go through Convert.ToDateTime, so they must be in a
                             ' format the current culture accepts.
-                            AdGevNo = DateDiff("d", DateValue(Convert.ToDateTime(PERilkTRH)), DateValue(Convert.ToDateTime(.Rows(1).Cells(Col).Value)))
-                            If AdGevNo >= 0 Then
+                            İlkFark = DateDiff("d", DateValue(Convert.ToDateTime(PERilkTRH)), DateValue(Convert.ToDateTime(.Rows(1).Cells(Col).Value)))
+                            If İlkFark >= 0 Then
                                 SonFark = DateDiff("d", DateValue(Convert.ToDateTime(.Rows(1).Cells(Col).Value)), DateValue(Convert.ToDateTime(PERsonTRH)))
                                 If SonFark >= 0 Then
                                     For PtjSatır = 2 To GridPuantaj.Rows.Count - 1
                                         If GridPuantaj.Rows(PtjSatır).Cells(1).Value = pTCNO And
-                                        GridPuantaj.Rows(PtjSatır).Cells(4).Value = ADGEV Then
+                                        GridPuantaj.Rows(PtjSatır).Cells(4).Value = SatırKodu Then
                                             ' A "KES" cell is not copied, so the timesheet cell
                                             ' keeps its value.
-                                            If .Rows(Satır).Cells(Col).Value.ToString = "KES" Or .Rows(Satır).Cells(Col).Value.ToString = "KES" Then Exit For
-                                            GridPuantaj.Rows(PtjSatır).Cells(Col500).Value = .Rows(Satır).Cells(Col).Value
+                                            If .Rows(Satır).Cells(Col).Value.ToString = "KES" Then Exit For
+                                            GridPuantaj.Rows(PtjSatır).Cells(PtjSütun).Value = .Rows(Satır).Cells(Col).Value
                                             ' Each worksheet column matches one timesheet column,
                                             ' so the search stops after the copy.
                                             Exit Do
@@ -197,7 +197,7 @@ Partial Public Class Frm11PuantajHesapla
                                 End If
                             End If
                         End If
-                        Col500 = Col500 + 1
+                        PtjSütun = PtjSütun + 1
                     Loop
                 Next
             Next
@@ -207,16 +207,14 @@ Partial Public Class Frm11PuantajHesapla
     Sub GörevParametreAl()
         rs1 = New ADODB.Recordset
         Dim SorguCumlesi As String
-        Dim GörevP As String
-        GörevP = pGRV
         SorguCumlesi = "Select * from GörevParametreleri where personel=?"
         Dim Komut As New ADODB.Command
         Komut.ActiveConnection = conn
         Komut.CommandText = SorguCumlesi
-        Komut.Parameters.Append(Komut.CreateParameter("personel", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, GörevP))
+        Komut.Parameters.Append(Komut.CreateParameter("personel", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, pGRV))
         rs1.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' If no row matches this role, the six parameters keep the values they already held.
-        If rs1.EOF And rs1.EOF Then
+        If rs1.EOF Then
         Else
             rs1.MoveFirst()
             ' Appending "" turns a database null into an empty string, so Val yields 0.
