@@ -9,19 +9,19 @@ Partial Public Class Frm11PuantajHesapla
     ''' </summary>
     Public Sub AylıkHesaplaücretli()
         With GridHesaplama
-            For ay As Integer = 1 To .ColumnCount - 1
-                If Convert.ToString(.Rows(2).Cells(ay).Value) = "YT" Or Convert.ToString(.Rows(2).Cells(ay).Value) = "AT" Or
-                    Convert.ToString(.Rows(2).Cells(ay).Value) = "ŞT" Or Convert.ToString(.Rows(2).Cells(ay).Value) = "RT" Or
-                    Convert.ToString(.Rows(2).Cells(ay).Value) = "SD" Or Convert.ToString(.Rows(2).Cells(ay).Value) = "X" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "R" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "O" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "Ü" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "İ" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "S" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "D" Or
-                    Convert.ToString(.Rows(str500).Cells(ay).Value) = "" Then
+            For Col As Integer = 1 To .ColumnCount - 1
+                If Convert.ToString(.Rows(2).Cells(Col).Value) = "YT" Or Convert.ToString(.Rows(2).Cells(Col).Value) = "AT" Or
+                    Convert.ToString(.Rows(2).Cells(Col).Value) = "ŞT" Or Convert.ToString(.Rows(2).Cells(Col).Value) = "RT" Or
+                    Convert.ToString(.Rows(2).Cells(Col).Value) = "SD" Or Convert.ToString(.Rows(2).Cells(Col).Value) = "X" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "R" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "O" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "Ü" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "İ" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "S" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "D" Or
+                    Convert.ToString(.Rows(str500).Cells(Col).Value) = "" Then
                 Else
-                    .Rows(Str501).Cells(ay).Value = .Rows(str500).Cells(ay).Value
+                    .Rows(Str501).Cells(Col).Value = .Rows(str500).Cells(Col).Value
                 End If
             Next
         End With
@@ -54,26 +54,19 @@ Partial Public Class Frm11PuantajHesapla
             PKod = .Rows(Str000).Cells(0).Value
             Dim sutun_sıra As Integer = 1
             Dim sayaç As Integer = 0
-            ' ücDestek must not be zero. The carried leftover joins the total in both branches.
+            ' ücDestek must not be zero. The carried leftover joins the total.
             ' Example with ücDestek 5: a total of 12 plus 3 carried gives 15, so 3 credits and 0
             ' left. A total of 10 plus 3 carried gives 2 credits and 3 left.
-            If DDHPtoplamıNORMAL Mod ücDestek = 0 Then
-                sayaç = Int((DDHPtoplamıNORMAL + ÜcretliArtıkNOR) / Int(ücDestek))
-                ÜcretliArtıkNOR = (DDHPtoplamıNORMAL + ÜcretliArtıkNOR) Mod ücDestek
-            Else
-                sayaç = Int((DDHPtoplamıNORMAL + ÜcretliArtıkNOR) / Int(ücDestek))
-                ÜcretliArtıkNOR = (DDHPtoplamıNORMAL + ÜcretliArtıkNOR) Mod ücDestek
-            End If
-            Dim SeciliAy As Integer = sayaç
+            sayaç = Int((DDHPtoplamıNORMAL + ÜcretliArtıkNOR) / Int(ücDestek))
+            ÜcretliArtıkNOR = (DDHPtoplamıNORMAL + ÜcretliArtıkNOR) Mod ücDestek
             ' No whole block means nothing is written, but the leftover was already updated above.
-            If SeciliAy <= 0 Then Exit Sub
+            If sayaç <= 0 Then Exit Sub
 
             Dim AyBasla As Integer = 1
             ' Day columns are visited in the order 1, 5, 3, 2, 4, 6, 7. Esitücret "no" starts that
             ' order at column 5.
             If Esitücret = "no" Then AyBasla = 5
-            Dim ATOPLA As Integer = 0
-            For ataYAP = 1 To SeciliAy
+            For kredi = 1 To sayaç
 Tekrar:
                 ' Skipped days jump back with GoTo and never reach Next. This counter caps the
                 ' total visits at 99 across all credits, so a month with no usable day still ends.
@@ -96,7 +89,7 @@ Tekrar:
     Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "" Then
                     ' A skipped day moves to the next column in the order without using up a
                     ' credit. From column 7 it falls through to the reset below.
-                    If SeciliAy <= 0 Then
+                    If sayaç <= 0 Then
                         Exit For
                     ElseIf AyBasla = 1 Then
                         AyBasla = 5
@@ -180,13 +173,13 @@ Tekrar:
                     ' After a credit, moving on to column 6 or 7 restarts at column 1. Credits
                     ' therefore rotate over 1, 5, 3, 2, 4, and columns 6 and 7 are tried only when
                     ' an earlier day was skipped.
-                    If AyBasla >= 6 Or AyBasla >= 7 Then
+                    If AyBasla >= 6 Then
                         AyBasla = 1
                     End If
                 End If
                 ' Restarts the order at column 1 for paths that leave the pointer at 6 or 7. It
                 ' retries at once, without spending a credit.
-                If AyBasla >= 6 Or AyBasla >= 7 Then
+                If AyBasla >= 6 Then
                     AyBasla = 1
                     GoTo Tekrar
                 End If
@@ -205,22 +198,14 @@ Tekrar:
             PKod = .Rows(Str000).Cells(0).Value
             Dim sutun_sıra As Integer = 1
             Dim sayaç As Integer = 0
-            ' ücDestek must not be zero. The carried DYK leftover joins the total in both
-            ' branches.
-            If DDHPtoplamıDYK Mod ücDestek = 0 Then
-                sayaç = Int((DDHPtoplamıDYK + ÜcretliArtıkDYK) / Int(ücDestek))
-                ÜcretliArtıkDYK = (DDHPtoplamıDYK + ÜcretliArtıkDYK) Mod ücDestek
-            Else
-                sayaç = Int((DDHPtoplamıDYK + ÜcretliArtıkDYK) / Int(ücDestek))
-                ÜcretliArtıkDYK = (DDHPtoplamıDYK + ÜcretliArtıkDYK) Mod ücDestek
-            End If
-            Dim SeciliAy As Integer = sayaç
-            If SeciliAy <= 0 Then Exit Sub
+            ' ücDestek must not be zero. The carried DYK leftover joins the total.
+            sayaç = Int((DDHPtoplamıDYK + ÜcretliArtıkDYK) / Int(ücDestek))
+            ÜcretliArtıkDYK = (DDHPtoplamıDYK + ÜcretliArtıkDYK) Mod ücDestek
+            If sayaç <= 0 Then Exit Sub
 
             Dim AyBasla As Integer = 1
             If Esitücret = "no" Then AyBasla = 5
-            Dim ATOPLA As Integer = 0
-            For ataYAP = 1 To SeciliAy
+            For kredi = 1 To sayaç
 Tekrar:
                 sutun_sıra = sutun_sıra + 1
                 If sutun_sıra > 100 Then
@@ -238,7 +223,7 @@ Tekrar:
     Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "S" Or
     Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "D" Or
     Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "" Then
-                    If SeciliAy <= 0 Then
+                    If sayaç <= 0 Then
                         Exit For
                     ElseIf AyBasla = 1 Then
                         AyBasla = 5
@@ -318,11 +303,11 @@ Tekrar:
                             GoTo Tekrar
                         End If
                     End If
-                    If AyBasla >= 6 Or AyBasla >= 7 Then
+                    If AyBasla >= 6 Then
                         AyBasla = 1
                     End If
                 End If
-                If AyBasla >= 6 Or AyBasla >= 7 Then
+                If AyBasla >= 6 Then
                     AyBasla = 1
                     GoTo Tekrar
                 End If
