@@ -91,16 +91,16 @@ SatirDon:
                     If pGRV = "GENEL BİLGİ VE MESLEK DERSLERİ ÖĞRETMENİ" Then FazlaEkdersSür = 15     'GBMD MAX 15 haftaly ekder olabilir.
                 End If
                 If FazlaEkdersSür > 0 Then
-                    Dim Gun, Sut, FazlaEkders As Integer
+                    Dim Gun, Sut As Integer
                     Gun = 1
-                    ' With Esitücret "no" the walk starts at column 7 and steps back one column
-                    ' per hour (7, 6, ... 1, then 7 again). Otherwise it starts at column 1 and
-                    ' follows the rotations below.
+                    ' With Esitücret "no" the walk starts at column 7 and fills a column until
+                    ' its excess equals its lessons before it steps back one column (7, 6, ... 1,
+                    ' then 7 again). Otherwise it starts at column 1 and follows the rotations
+                    ' below.
                     If ptjModul.Esitücret = "no" Then Gun = 7
                     Sut = 0
-                    FazlaEkders = FazlaEkdersSür
 
-                    For S As Integer = 1 To FazlaEkders
+                    For S As Integer = 1 To FazlaEkdersSür
                         Sut = 0
 ' GoTo GunTamamla retries the same hour S on another column without adding anything, while GoTo
 ' GunTamamla3 ends the hour. Only columns 1 to 7 are ever visited, so the excess lands in the
@@ -221,8 +221,8 @@ YazOna:
                             'SON GÜNLER CMT.-PAZ. İSE AY BAŞI GÖRE EKDERS VER!!GÜNCELLEME 26 KASIM
                             If ptjModul.HaftasonuEkders = "ok" Then
                                 ' With weekend lessons the rotation covers all seven columns in
-                                ' the order 1, 7, 6, 5, 3, 2, 4, skipping any column whose lesson
-                                ' cell is zero or not numeric.
+                                ' the order 1, 7, 6, 5, 3, 2, 4. A column whose lesson cell is zero
+                                ' or not numeric is passed over in the order 1, 7, 6, 5, 4, 3, 2.
                                 If Val(.Rows(str500).Cells(Gun).Value.ToString) <= 0 Then
                                     If Gun = 1 Then Gun = 7 : GoTo GunTamamla
                                     If Gun = 7 Then Gun = 6 : GoTo GunTamamla
@@ -250,8 +250,6 @@ YazOna:
                                     If Gun = 5 Then Gun = 3 : GoTo GunTamamla
                                     If Gun = 3 Then Gun = 2 : GoTo GunTamamla
                                     If Gun = 2 Then Gun = 4 : GoTo GunTamamla
-                                    If Gun = 4 Then Gun = 1 : GoTo GunTamamla
-                                    If Gun = 4 Then Gun = 1 : GoTo GunTamamla
                                     If Gun = 4 Then Gun = 1 : GoTo GunTamamla
                                 End If
                                 .Rows(Str000).Cells(Gun).Value = Val(.Rows(Str000).Cells(Gun).Value.ToString) + 1
