@@ -186,7 +186,7 @@ Tekrar:
 ' From columns 6 and 7 the search restarts at column 1 without using up a repetition. From any
 ' other column the repetition is skipped.
 arafazla:
-                        If Fazla >= 6 Or Fazla >= 7 Then
+                        If Fazla >= 6 Then
                             Fazla = 1
                             GoTo Tekrar
                         End If
@@ -256,7 +256,7 @@ SaatEkle:
                             End If
                         End If
 SütunBaşaDön:
-                        If Fazla >= 6 Or Fazla >= 7 Then
+                        If Fazla >= 6 Then
                             Fazla = 1
                         End If
 atla:
@@ -303,7 +303,7 @@ atla:
                     ' extra hour on the day the total reaches 10, and 10 is then subtracted. For
                     ' example, days of 4, 4 and 3 hours reach 11 on the third day, which gets 1
                     ' hour and leaves 1 carried forward.
-                    Dim DurumPaz1_12 As Integer = 0
+                    Dim BirikenDersSaati As Integer = 0
                     ' Walks the day columns once, left to right. Unlike HesaplaDersDışıHazırlık1,
                     ' it never revisits a column.
                     For F As Integer = 1 To .ColumnCount - 1
@@ -403,15 +403,15 @@ GünüTopla:
                             GoTo atla
                         Else
                             ' Val treats a non-numeric cell as 0, so leave letters add nothing.
-                            DurumPaz1_12 += Val(.Rows(str500).Cells(F).Value)
-                            If DurumPaz1_12 < 10 Then
+                            BirikenDersSaati += Val(.Rows(str500).Cells(F).Value)
+                            If BirikenDersSaati < 10 Then
                                 GoTo araliste
                             End If
                         End If
 SaatEkle:
                         .Rows(Str000).Cells(F).Value = Val(.Rows(Str000).Cells(F).Value) + 1
                         Rtekrar = Rtekrar - 1
-                        DurumPaz1_12 = DurumPaz1_12 - 10
+                        BirikenDersSaati = BirikenDersSaati - 10
                         ' Stops once every repetition earned by the total has been placed.
                         If Rtekrar <= 0 Then
                             Exit For
@@ -469,7 +469,7 @@ atla:
         ' value.
         komut.Parameters.Append(komut.CreateParameter("tur_kodu", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, PKod & ""))
         rs.Open(komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
-        If rs.EOF And rs.EOF Then
+        If rs.EOF Then
             GoTo atla
         End If
         rs.MoveFirst()
@@ -506,7 +506,7 @@ atla:
         komut.Parameters.Append(komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, pTCNO & ""))
         rs0 = New ADODB.Recordset
         rs0.Open(komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
-        If rs0.EOF And rs0.EOF Then
+        If rs0.EOF Then
             GoTo atla
         Else
             rs0.MoveFirst()

@@ -10,23 +10,23 @@ Partial Public Class Frm11PuantajHesapla
 
             EkdersTürüHesaplamaDurumu()
 
-            Dim Satir As Integer
+            Dim Col As Integer
             ' Weekday SD and AT columns get 3 hours added unless row str500 carries one of the
             ' listed codes. Val treats an empty cell as 0. Weekend SD and AT columns get none.
-            For Satir = 1 To .ColumnCount - 1
-                If Convert.ToString(.Rows(2).Cells(Satir).Value) = "SD" Or
-                   Convert.ToString(.Rows(2).Cells(Satir).Value) = "AT" Then
-                    If Convert.ToString(.Rows(0).Cells(Satir).Value) = "Cmt" Or
-                       Convert.ToString(.Rows(0).Cells(Satir).Value) = "Paz" Then Continue For
-                    If Convert.ToString(.Rows(str500).Cells(Satir).Value) = "X" Or
-                       Convert.ToString(.Rows(str500).Cells(Satir).Value) = "R" Or
-                       Convert.ToString(.Rows(str500).Cells(Satir).Value) = "O" Or
-                       Convert.ToString(.Rows(str500).Cells(Satir).Value) = "Ü" Or
-                       Convert.ToString(.Rows(str500).Cells(Satir).Value) = "İ" Or
-                       Convert.ToString(.Rows(str500).Cells(Satir).Value) = "S" Or
-                       Convert.ToString(.Rows(str500).Cells(Satir).Value) = "D" Then
+            For Col = 1 To .ColumnCount - 1
+                If Convert.ToString(.Rows(2).Cells(Col).Value) = "SD" Or
+                   Convert.ToString(.Rows(2).Cells(Col).Value) = "AT" Then
+                    If Convert.ToString(.Rows(0).Cells(Col).Value) = "Cmt" Or
+                       Convert.ToString(.Rows(0).Cells(Col).Value) = "Paz" Then Continue For
+                    If Convert.ToString(.Rows(str500).Cells(Col).Value) = "X" Or
+                       Convert.ToString(.Rows(str500).Cells(Col).Value) = "R" Or
+                       Convert.ToString(.Rows(str500).Cells(Col).Value) = "O" Or
+                       Convert.ToString(.Rows(str500).Cells(Col).Value) = "Ü" Or
+                       Convert.ToString(.Rows(str500).Cells(Col).Value) = "İ" Or
+                       Convert.ToString(.Rows(str500).Cells(Col).Value) = "S" Or
+                       Convert.ToString(.Rows(str500).Cells(Col).Value) = "D" Then
                     Else
-                        .Rows(Str000).Cells(Satir).Value = Val(.Rows(Str000).Cells(Satir).Value) + 3 ' KoşulDaki Fazla Ders  kısmı boşaltıldı
+                        .Rows(Str000).Cells(Col).Value = Val(.Rows(Str000).Cells(Col).Value) + 3 ' KoşulDaki Fazla Ders  kısmı boşaltıldı
                     End If
                 End If
             Next
