@@ -365,7 +365,7 @@ EkdersALINMA:   'YÖNETİCİ ÖĞRETMEN YAPILIRKEN FAZLAEKDERS ÖDEMESİNEVET HA
             ' Hours go round the slots in the order 0, 4, 2, 1, 3. Example: 7 hours give 2, 1, 1,
             ' 1, 2 for columns 1 to 5, and 0 hours leave every slot at 0.
             For s As Integer = 1 To EkdersSüresi
-                GünlükPuantaj(satır) = Val(GünlükPuantaj(satır)) + 1
+                GünlükPuantaj(satır) = GünlükPuantaj(satır) + 1
                 If satır = 0 Then satır = 4 : GoTo SatirTamam
                 If satır = 4 Then satır = 2 : GoTo SatirTamam
                 If satır = 2 Then satır = 1 : GoTo SatirTamam
@@ -376,7 +376,6 @@ SatirTamam:
 
 
             Dim gn As Integer = 1
-            Dim Sut As Integer = 0
             Do While gn <= .ColumnCount - 1   'her gün teg et.
                 If Convert.ToString(.Rows(0).Cells(gn).Value) = "Paz" Then
                     Exit Do            'PAZARTESİ GÜNÜNDEN İTİBAREN HESAPLA! CMT VE PAZ GÜNLERİ HESAPLANMAZ.
