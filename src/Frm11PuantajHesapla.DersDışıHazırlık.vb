@@ -1,5 +1,3 @@
-Imports ADODB
-
 Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
@@ -52,12 +50,12 @@ Partial Public Class Frm11PuantajHesapla
                         Fazla = 5
                     End If
                     ' Each repetition places one hour. Column visits follow the order 1, 5, 3, 2,
-                    ' 4, 6, 7 and then wrap to 1. An unsuitable day jumps back to d without
+                    ' 4, 6, 7 and then wrap to 1. An unsuitable day jumps back to Tekrar without
                     ' advancing c, so only t limits how often a column is retried.
                     For c As Integer = 1 To Rtekrar
-d:
+Tekrar:
                         t += 1
-                        ' GoTo d re-enters the loop body without touching c. This counter is the
+                        ' GoTo Tekrar re-enters the loop body without touching c. This counter is the
                         ' only thing that stops endless retries when no column in the row
                         ' qualifies.
                         If t > 100 Then
@@ -74,11 +72,11 @@ d:
                         If Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Cmt" Or Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Paz" Then
                             GoTo arafazla
                         End If
-                        ' Codes YT, AT and ŞT use up this repetition at essizes without adding an
+                        ' Codes YT, AT and ŞT use up this repetition at SütunBaşaDön without adding an
                         ' hour. The column does not advance, so the next repetition tests the same
                         ' day again.
                         If Convert.ToString(.Rows(2).Cells(Fazla).Value) = "YT" Or Convert.ToString(.Rows(2).Cells(Fazla).Value) = "AT" Or Convert.ToString(.Rows(2).Cells(Fazla).Value) = "ŞT" Then
-                            GoTo essizes
+                            GoTo SütunBaşaDön
                         Else
                             If Convert.ToString(.Rows(2).Cells(Fazla).Value) = "İİ" Then
                                 If EDödeme_iiödeme = "HAYIR" Then
@@ -127,31 +125,31 @@ d:
                                         If EDödeme_29ekim = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "23.04" Then
                                         If EDödeme_23nisan = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "19.05" Then
                                         If EDödeme_19mayıs = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "01.01" Then
                                         If EDödeme_1ocak = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(Fazla).Value, 1, 5) = "01.05" Then
                                         If EDödeme_1mayıs = "HAYIR" Then
                                             GoTo arafazla
                                         Else
-                                            GoTo essiz
+                                            GoTo SaatEkle
                                         End If
                                     End If
                                 End If
@@ -162,43 +160,43 @@ d:
                             If Rtekrar > 0 Then
                                 If Fazla = 1 Then
                                     Fazla = 5
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 5 Then
                                     Fazla = 3
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 3 Then
                                     Fazla = 2
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 2 Then
                                     Fazla = 4
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 4 Then
                                     Fazla = 6
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 6 Then
                                     Fazla = 7
-                                    GoTo d
+                                    GoTo Tekrar
                                 End If
                             Else
                                 Exit For
                             End If
                         Else
-                            GoTo essiz
+                            GoTo SaatEkle
                         End If
 ' From columns 6 and 7 the search restarts at column 1 without using up a repetition. From any
 ' other column the repetition is skipped.
 arafazla:
-                        If Fazla >= 6 Or Fazla >= 7 Then
+                        If Fazla >= 6 Then
                             Fazla = 1
-                            GoTo d
+                            GoTo Tekrar
                         End If
                         GoTo atla
-essiz:
+SaatEkle:
                         If Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Cmt" Or Convert.ToString(.Rows(0).Cells(Fazla).Value) = "Paz" Then
-                            GoTo essizes
+                            GoTo SütunBaşaDön
                         Else
                             ' Both branches add one hour to the target row and move to the next
-                            ' column in visit order. Neither branch wraps from 7; essizes does
+                            ' column in visit order. Neither branch wraps from 7; SütunBaşaDön does
                             ' that.
                             If Val(.Rows(Str000).Cells(Fazla).Value) < 2 Then
                                 .Rows(Str000).Cells(Fazla).Value = Val(.Rows(Str000).Cells(Fazla).Value) + 1
@@ -235,30 +233,30 @@ essiz:
                             Else
                                 If Fazla = 1 Then
                                     Fazla = 5
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 5 Then
                                     Fazla = 3
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 3 Then
                                     Fazla = 2
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 2 Then
                                     Fazla = 4
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 4 Then
                                     Fazla = 6
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 6 Then
                                     Fazla = 7
-                                    GoTo d
+                                    GoTo Tekrar
                                 ElseIf Fazla = 7 Then
                                     Fazla = 1
-                                    GoTo d
+                                    GoTo Tekrar
                                 End If
                             End If
                         End If
-essizes:
-                        If Fazla >= 6 Or Fazla >= 7 Then
+SütunBaşaDön:
+                        If Fazla >= 6 Then
                             Fazla = 1
                         End If
 atla:
@@ -305,7 +303,7 @@ atla:
                     ' extra hour on the day the total reaches 10, and 10 is then subtracted. For
                     ' example, days of 4, 4 and 3 hours reach 11 on the third day, which gets 1
                     ' hour and leaves 1 carried forward.
-                    Dim DurumPaz1_12 As Integer = 0
+                    Dim BirikenDersSaati As Integer = 0
                     ' Walks the day columns once, left to right. Unlike HesaplaDersDışıHazırlık1,
                     ' it never revisits a column.
                     For F As Integer = 1 To .ColumnCount - 1
@@ -363,31 +361,31 @@ atla:
                                         If EDödeme_29ekim = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "23.04" Then
                                         If EDödeme_23nisan = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "19.05" Then
                                         If EDödeme_19mayıs = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "01.01" Then
                                         If EDödeme_1ocak = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     ElseIf Mid(.Rows(1).Cells(F).Value, 1, 5) = "01.05" Then
                                         If EDödeme_1mayıs = "HAYIR" Then
                                             GoTo atla
                                         Else
-                                            GoTo essiz
+                                            GoTo GünüTopla
                                         End If
                                     End If
                                 End If
@@ -395,25 +393,25 @@ atla:
                             ' An unsuitable column 5 still receives an hour while repetitions
                             ' remain.
                             If F = 5 And Rtekrar > 0 Then
-                                GoTo essizes
+                                GoTo SaatEkle
                             Else
                                 GoTo atla
                             End If
                         End If
-essiz:
+GünüTopla:
                         If Convert.ToString(.Rows(0).Cells(F).Value) = "Cmt" Or Convert.ToString(.Rows(0).Cells(F).Value) = "Paz" Then
                             GoTo atla
                         Else
                             ' Val treats a non-numeric cell as 0, so leave letters add nothing.
-                            DurumPaz1_12 += Val(.Rows(str500).Cells(F).Value)
-                            If DurumPaz1_12 < 10 Then
+                            BirikenDersSaati += Val(.Rows(str500).Cells(F).Value)
+                            If BirikenDersSaati < 10 Then
                                 GoTo araliste
                             End If
                         End If
-essizes:
+SaatEkle:
                         .Rows(Str000).Cells(F).Value = Val(.Rows(Str000).Cells(F).Value) + 1
                         Rtekrar = Rtekrar - 1
-                        DurumPaz1_12 = DurumPaz1_12 - 10
+                        BirikenDersSaati = BirikenDersSaati - 10
                         ' Stops once every repetition earned by the total has been placed.
                         If Rtekrar <= 0 Then
                             Exit For
@@ -471,7 +469,7 @@ atla:
         ' value.
         komut.Parameters.Append(komut.CreateParameter("tur_kodu", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, PKod & ""))
         rs.Open(komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
-        If rs.EOF And rs.EOF Then
+        If rs.EOF Then
             GoTo atla
         End If
         rs.MoveFirst()
@@ -508,7 +506,7 @@ atla:
         komut.Parameters.Append(komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, pTCNO & ""))
         rs0 = New ADODB.Recordset
         rs0.Open(komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
-        If rs0.EOF And rs0.EOF Then
+        If rs0.EOF Then
             GoTo atla
         Else
             rs0.MoveFirst()

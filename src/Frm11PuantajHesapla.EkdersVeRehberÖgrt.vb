@@ -1,9 +1,3 @@
-Imports System.Windows.Forms.DataGridView
-Imports System.Drawing.Drawing2D
-Imports System.Data.OleDb
-Imports System.Math
-
-
 Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
@@ -97,16 +91,16 @@ SatirDon:
                     If pGRV = "GENEL BİLGİ VE MESLEK DERSLERİ ÖĞRETMENİ" Then FazlaEkdersSür = 15     'GBMD MAX 15 haftaly ekder olabilir.
                 End If
                 If FazlaEkdersSür > 0 Then
-                    Dim Gun, Sut, FazlaEkders As Integer
+                    Dim Gun, Sut As Integer
                     Gun = 1
-                    ' With Esitücret "no" the walk starts at column 7 and steps back one column
-                    ' per hour (7, 6, ... 1, then 7 again). Otherwise it starts at column 1 and
-                    ' follows the rotations below.
+                    ' With Esitücret "no" the walk starts at column 7 and fills a column until
+                    ' its excess equals its lessons before it steps back one column (7, 6, ... 1,
+                    ' then 7 again). Otherwise it starts at column 1 and follows the rotations
+                    ' below.
                     If ptjModul.Esitücret = "no" Then Gun = 7
                     Sut = 0
-                    FazlaEkders = FazlaEkdersSür
 
-                    For S As Integer = 1 To FazlaEkders
+                    For S As Integer = 1 To FazlaEkdersSür
                         Sut = 0
 ' GoTo GunTamamla retries the same hour S on another column without adding anything, while GoTo
 ' GunTamamla3 ends the hour. Only columns 1 to 7 are ever visited, so the excess lands in the
@@ -227,8 +221,8 @@ YazOna:
                             'SON GÜNLER CMT.-PAZ. İSE AY BAŞI GÖRE EKDERS VER!!GÜNCELLEME 26 KASIM
                             If ptjModul.HaftasonuEkders = "ok" Then
                                 ' With weekend lessons the rotation covers all seven columns in
-                                ' the order 1, 7, 6, 5, 3, 2, 4, skipping any column whose lesson
-                                ' cell is zero or not numeric.
+                                ' the order 1, 7, 6, 5, 3, 2, 4. A column whose lesson cell is zero
+                                ' or not numeric is passed over in the order 1, 7, 6, 5, 4, 3, 2.
                                 If Val(.Rows(str500).Cells(Gun).Value.ToString) <= 0 Then
                                     If Gun = 1 Then Gun = 7 : GoTo GunTamamla
                                     If Gun = 7 Then Gun = 6 : GoTo GunTamamla
@@ -256,8 +250,6 @@ YazOna:
                                     If Gun = 5 Then Gun = 3 : GoTo GunTamamla
                                     If Gun = 3 Then Gun = 2 : GoTo GunTamamla
                                     If Gun = 2 Then Gun = 4 : GoTo GunTamamla
-                                    If Gun = 4 Then Gun = 1 : GoTo GunTamamla
-                                    If Gun = 4 Then Gun = 1 : GoTo GunTamamla
                                     If Gun = 4 Then Gun = 1 : GoTo GunTamamla
                                 End If
                                 .Rows(Str000).Cells(Gun).Value = Val(.Rows(Str000).Cells(Gun).Value.ToString) + 1
@@ -373,7 +365,7 @@ EkdersALINMA:   'YÖNETİCİ ÖĞRETMEN YAPILIRKEN FAZLAEKDERS ÖDEMESİNEVET HA
             ' Hours go round the slots in the order 0, 4, 2, 1, 3. Example: 7 hours give 2, 1, 1,
             ' 1, 2 for columns 1 to 5, and 0 hours leave every slot at 0.
             For s As Integer = 1 To EkdersSüresi
-                GünlükPuantaj(satır) = Val(GünlükPuantaj(satır)) + 1
+                GünlükPuantaj(satır) = GünlükPuantaj(satır) + 1
                 If satır = 0 Then satır = 4 : GoTo SatirTamam
                 If satır = 4 Then satır = 2 : GoTo SatirTamam
                 If satır = 2 Then satır = 1 : GoTo SatirTamam
@@ -384,7 +376,6 @@ SatirTamam:
 
 
             Dim gn As Integer = 1
-            Dim Sut As Integer = 0
             Do While gn <= .ColumnCount - 1   'her gün teg et.
                 If Convert.ToString(.Rows(0).Cells(gn).Value) = "Paz" Then
                     Exit Do            'PAZARTESİ GÜNÜNDEN İTİBAREN HESAPLA! CMT VE PAZ GÜNLERİ HESAPLANMAZ.
