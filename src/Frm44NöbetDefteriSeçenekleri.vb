@@ -1,6 +1,6 @@
 Public Class Frm44NöbetDefteriSeçenekleri
     Public SayfaNo As Integer
-    Public HSgöster As Boolean
+    Public HaftaSonuYok As Boolean
     Public NBTGöster As Boolean
     Private Sub Frm44NöbetDefteriSeçenekleri_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         TxtSayfaNo.Text = ""
@@ -14,9 +14,9 @@ Public Class Frm44NöbetDefteriSeçenekleri
     Private Sub Frm44NöbetDefteriSeçenekleri_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Empty text gives 0; "12a" gives 12.
         SayfaNo = CInt(Val(TxtSayfaNo.Text))
-        HSgöster = False
+        HaftaSonuYok = False
         NBTGöster = False
-        If CBoxHS.Checked = True Then HSgöster = True
+        If CBoxHS.Checked = True Then HaftaSonuYok = True
         If CBoxNbtÖgrt.Checked = True Then NBTGöster = True
     End Sub
 

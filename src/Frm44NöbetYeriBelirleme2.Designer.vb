@@ -160,7 +160,7 @@ Partial Class Frm44NöbetYeriBelirleme2
         Me.MenuMüdYrd = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.MenuDegistir = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuSil = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ımageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.GBoxÖgrt.SuspendLayout()
         CType(Me.GridÖgretmenler, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1467,11 +1467,11 @@ Partial Class Frm44NöbetYeriBelirleme2
         Me.MenuSil.Size = New System.Drawing.Size(124, 22)
         Me.MenuSil.Text = "SİL"
         '
-        'ımageList1
+        'ImageList1
         '
-        Me.ımageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
-        Me.ımageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ımageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Frm44NöbetYeriBelirleme2
         '
@@ -1575,7 +1575,7 @@ Partial Class Frm44NöbetYeriBelirleme2
     Friend WithEvents BtnAsagi As System.Windows.Forms.Button
     Friend WithEvents BtnYukari As System.Windows.Forms.Button
     Friend WithEvents BtnAsagiPZT As System.Windows.Forms.Button
-    Friend WithEvents ımageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents BtnYukariPZT As System.Windows.Forms.Button
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents BtnYukariCMT As System.Windows.Forms.Button

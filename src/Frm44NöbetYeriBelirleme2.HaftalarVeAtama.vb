@@ -321,20 +321,19 @@ Dongu0:      'xGridGünAdları
         TabloNöbetçiAl()
     End Sub
     Private Sub BtnNöbetYerlestir_Click(sender As Object, e As EventArgs) Handles BtnNöbetYerlestir.Click
-        Dim NbtTarih As String
-        Dim NbtYeri As String
+        Dim xNbtKodu As String
+        Dim xNbtGünü As String
         With GridNöbetYerleri
             For R = 1 To .Rows.Count - 1
                 For C = 3 To .ColumnCount - 1
-                    NbtTarih = .Rows(R).Cells(1).Value
+                    xNbtKodu = .Rows(R).Cells(1).Value
                     ' The column header is matched against a teacher's duty day, and the row's
-                    ' column 1 against the place code. These locals shadow the form-level NbtYeri,
-                    ' so the current selection is left unchanged.
-                    NbtYeri = .Columns(C).HeaderText
+                    ' column 1 against the place code.
+                    xNbtGünü = .Columns(C).HeaderText
                     '========================================================
                     If .Rows(R).Cells(C).Value = "x" Or .Rows(R).Cells(C).Value = "X" Then Continue For
                     '========================================================
-                    .Rows(R).Cells(C).Value = NöbetçiÖgretmenAl(NbtYeri, NbtTarih)
+                    .Rows(R).Cells(C).Value = NöbetçiÖgretmenAl(xNbtGünü, xNbtKodu)
                 Next
             Next
         End With

@@ -531,25 +531,24 @@ Partial Public Class Frm44NöbetYeriBelirleme2
     Private Sub BtnEkdersAktar_Click(sender As Object, e As EventArgs) Handles BtnEkdersAktar.Click
         With GridÖgretmenler
             For sn = 0 To .Rows.Count - 1
-                Dim xAD As String = .Rows(sn).Cells(1).Value
-                Dim günü As String = .Rows(sn).Cells(2).Value
-                ' günü, from column 2 of the teacher row, is the text searched for in the roster
-                ' cells. xAD, from column 1, is the tcno key.
-                Call TabloNöbetGünüYeriAl(günü)
+                Dim xTcNo As String = .Rows(sn).Cells(1).Value
+                Dim xAD As String = .Rows(sn).Cells(2).Value
+                ' The name is the text searched for in the roster cells, and the tcno is the key.
+                Call TabloNöbetGünüYeriAl(xAD)
                 .Rows(sn).Cells(3).Value = NbtGünü
                 .Rows(sn).Cells(4).Value = NbtYeri
                 .Rows(sn).Cells(5).Value = NbtDrum
                 .Rows(sn).Cells(6).Value = NbtYerKodu
 
                 rs0 = New Recordset
-                Dim sorgu As String = "Select * from ProgramBilgileri where tcno='" & Replace(xAD, "'", "''") & "'"
+                Dim sorgu As String = "Select * from ProgramBilgileri where tcno='" & Replace(xTcNo, "'", "''") & "'"
                 rs0.Open(sorgu, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 ' An empty result inserts a row keyed by tcno. Otherwise only the four duty fields
                 ' of every existing row of the teacher change. Empty values from a teacher missing
                 ' in the roster are written too, clearing an earlier stored duty.
                 If rs0.EOF And rs0.BOF Then
                     rs0.AddNew()
-                    rs0.Fields("tcno").Value = xAD
+                    rs0.Fields("tcno").Value = xTcNo
                     rs0.Fields("nöbetgünü").Value = NbtGünü
                     rs0.Fields("nöbetyeri").Value = NbtYeri
                     rs0.Fields("nöbetdurumu").Value = NbtDrum
@@ -606,7 +605,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         If dlr = System.Windows.Forms.DialogResult.OK Then
             TekNöbetTablosuÖgretmenAl()
             TekNöbetTablosuMüdYrdAl()
-            YazdirTekTablo(frm.SatırYüksekligi, frm.FontSize, frm.HaftaSonuGöster)
+            YazdirTekTablo(frm.SatırYüksekligi, frm.FontSize, frm.HaftaSonuYok)
         End If
         frm.Dispose()
 

@@ -320,7 +320,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             ' The date grid's columns and rows must exist before GridTarihVeriAl fills them.
             GridTarihAyarı()
             GridTarihVeriAl()
-            YazdırNöbetDefteri(frmNöbetDefteri.SayfaNo, frmNöbetDefteri.HSgöster, frmNöbetDefteri.NBTGöster)
+            YazdırNöbetDefteri(frmNöbetDefteri.SayfaNo, frmNöbetDefteri.HaftaSonuYok, frmNöbetDefteri.NBTGöster)
         End If
         frmNöbetDefteri.Dispose()
     End Sub
