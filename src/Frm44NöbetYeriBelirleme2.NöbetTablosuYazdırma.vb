@@ -34,7 +34,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                                 ' All teachers found for the same place and day are joined with a
                                 ' line break into one cell. Row 0 and the columns before 3 are
                                 ' never searched, and "" is returned when nothing matches.
-                                TekTabloyaNöbetciAl = TekTabloyaNöbetciAl & Chr(13) & Chr(10) & .Rows(satır).Cells(kolon).Value
+                                TekTabloyaNöbetciAl = TekTabloyaNöbetciAl & vbCrLf & .Rows(satır).Cells(kolon).Value
                             End If
                         End If
                     Next
@@ -71,7 +71,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                         ElseIf TekTabloyaMüdYrdAl = "" Then
                             TekTabloyaMüdYrdAl = .Rows(nt).Cells(3).Value & " (" & .Rows(nt).Cells(1).Value & ")"
                         Else
-                            TekTabloyaMüdYrdAl = TekTabloyaMüdYrdAl & Chr(13) & Chr(10) & .Rows(nt).Cells(3).Value & " (" & .Rows(nt).Cells(1).Value & ")"
+                            TekTabloyaMüdYrdAl = TekTabloyaMüdYrdAl & vbCrLf & .Rows(nt).Cells(3).Value & " (" & .Rows(nt).Cells(1).Value & ")"
                         End If
 
                     End If
@@ -140,65 +140,63 @@ TekrarDene:
             ' Identity-H with embedding keeps Turkish characters intact in the PDF. These locals
             ' shadow the form's font fields of the same names.
             Dim tahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
-            Dim font16b As New iTextSharp.text.Font(tahoma, 16, 1)
-            Dim font14b As New iTextSharp.text.Font(tahoma, 14, 1)
-            Dim font10b As New iTextSharp.text.Font(tahoma, 10, 0)
-            Dim font10c As New iTextSharp.text.Font(tahoma, 10, 1)
-            Dim font8 As New iTextSharp.text.Font(tahoma, FontSize, 0)
-            Dim font8b As New iTextSharp.text.Font(tahoma, FontSize + 1, 1)
+            Dim font16b As New iTextSharp.text.Font(tahoma, 16, iTextSharp.text.Font.BOLD)
+            Dim font14b As New iTextSharp.text.Font(tahoma, 14, iTextSharp.text.Font.BOLD)
+            Dim font10b As New iTextSharp.text.Font(tahoma, 10, iTextSharp.text.Font.NORMAL)
+            Dim font10c As New iTextSharp.text.Font(tahoma, 10, iTextSharp.text.Font.BOLD)
+            Dim font8 As New iTextSharp.text.Font(tahoma, FontSize, iTextSharp.text.Font.NORMAL)
+            Dim font8b As New iTextSharp.text.Font(tahoma, FontSize + 1, iTextSharp.text.Font.BOLD)
             Dim aciklama As String = ""
             Dim n As Integer = 1
 
             Dim c17 As PdfPCell = New PdfPCell(New Phrase("N Ö B E T Ç İ   Ö Ğ R E T M E N L E R   T A B L O S U", font16b))
-            ' In iTextSharp, horizontal alignment 1 is centre and 0 is left. Font style 1 is bold
-            ' and 0 is normal.
-            c17.VerticalAlignment = 5
-            c17.HorizontalAlignment = 1
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.HorizontalAlignment = Element.ALIGN_CENTER
             c17.Colspan = 4
             c17.MinimumHeight = 40
-            c17.Border = 0
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase("Kurum: ", font10b))
-            c17.VerticalAlignment = 5
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             c17.Rowspan = 3
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase(il & " / " & ilçe & " / " & OkulAdı, font10c))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             c17.Rowspan = 3
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase("Başlama Tarihi: ", font10b))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase(DTbaşTarih.Value.ToLongDateString, font10c))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase("Bitiş Tarihi: ", font10b))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase(DTsonTarih.Value.ToLongDateString, font10c))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase("Hafta Sayısı: ", font10b))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             c17 = New PdfPCell(New Phrase(LBLhaftaSayısı.Text, font10c))
-            c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-            c17.Border = 0
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table.AddCell(c17)
 
             If Rapor.IsOpen = False Then Rapor.Open()
@@ -230,8 +228,8 @@ TekrarDene:
                 For sütn = 1 To sonsütün
                     bilgi = .Columns.Item(sütn).HeaderText & ""
                     c17 = New PdfPCell(New Phrase(bilgi.ToString, font8b))
-                    c17.HorizontalAlignment = 1
-                    c17.VerticalAlignment = 5
+                    c17.HorizontalAlignment = Element.ALIGN_CENTER
+                    c17.VerticalAlignment = Element.ALIGN_MIDDLE
                     c17.MinimumHeight = 30
                     c17.BorderWidth = 0.2
                     sTable.AddCell(c17)
@@ -254,13 +252,13 @@ TekrarDene:
                         bilgi = .Rows(satır).Cells(sütn).Value & ""
                         If sütn = 1 Then
                             c17 = New PdfPCell(New Phrase(bilgi.ToString, font8b))
-                            c17.HorizontalAlignment = 0
+                            c17.HorizontalAlignment = Element.ALIGN_LEFT
                         Else
                             c17 = New PdfPCell(New Phrase(bilgi.ToString, font8))
-                            c17.HorizontalAlignment = 1
+                            c17.HorizontalAlignment = Element.ALIGN_CENTER
                         End If
                         c17.MinimumHeight = satırYükseklik
-                        c17.VerticalAlignment = 5
+                        c17.VerticalAlignment = Element.ALIGN_MIDDLE
                         c17.BorderWidth = 0.2
                         sTableS.AddCell(c17)
                     Next
@@ -272,7 +270,7 @@ TekrarDene:
 
             '-------------------------
             Dim table2 As New pdf.PdfPTable(2)
-            table2.HorizontalAlignment = 0
+            table2.HorizontalAlignment = Element.ALIGN_LEFT
             table2.WidthPercentage = 100
             table2.SpacingBefore = 10
             table2.SpacingAfter = 10
@@ -283,24 +281,24 @@ TekrarDene:
             Dim aciklama2 As String = "AÇIKLAMALAR"
             c17 = New PdfPCell(New Phrase(aciklama2, font10c))
             c17.MinimumHeight = 10
-            c17.HorizontalAlignment = 0
-            c17.VerticalAlignment = 5
-            c17.Border = 0
+            c17.HorizontalAlignment = Element.ALIGN_LEFT
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             c17.Colspan = 2
             table2.AddCell(c17)
             aciklama2 = NöbetAciklamaAl()
             c17 = New PdfPCell(New Phrase(aciklama2, font8))
             c17.MinimumHeight = 10
-            c17.HorizontalAlignment = 0
-            c17.VerticalAlignment = 5
-            c17.Border = 0
+            c17.HorizontalAlignment = Element.ALIGN_LEFT
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table2.AddCell(c17)
             ' The date is left as blanks to be filled in by hand above the principal's name.
             c17 = New PdfPCell(New Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", font8b))
             c17.MinimumHeight = 12
-            c17.HorizontalAlignment = 1
-            c17.VerticalAlignment = 5
-            c17.Border = 0
+            c17.HorizontalAlignment = Element.ALIGN_CENTER
+            c17.VerticalAlignment = Element.ALIGN_MIDDLE
+            c17.Border = PdfPCell.NO_BORDER
             table2.AddCell(c17)
             Rapor.Add(table2)
             Rapor.Close()
@@ -455,31 +453,31 @@ TekrarDene:
         ' Fonts are kept in form fields here rather than locals, so they stay reachable from other
         ' methods of the form.
         tahoma = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
-        font16b = New iTextSharp.text.Font(tahoma, 16, 1)
-        font14b = New iTextSharp.text.Font(tahoma, 14, 1)
-        font10b = New iTextSharp.text.Font(tahoma, 10, 1)
-        font8 = New iTextSharp.text.Font(tahoma, 8, 0)
-        font8b = New iTextSharp.text.Font(tahoma, 8, 1)
-        fontN = New iTextSharp.text.Font(tahoma, FontSize, 0)
-        fontB = New iTextSharp.text.Font(tahoma, FontSize + 1, 1)
+        font16b = New iTextSharp.text.Font(tahoma, 16, iTextSharp.text.Font.BOLD)
+        font14b = New iTextSharp.text.Font(tahoma, 14, iTextSharp.text.Font.BOLD)
+        font10b = New iTextSharp.text.Font(tahoma, 10, iTextSharp.text.Font.BOLD)
+        font8 = New iTextSharp.text.Font(tahoma, 8, iTextSharp.text.Font.NORMAL)
+        font8b = New iTextSharp.text.Font(tahoma, 8, iTextSharp.text.Font.BOLD)
+        fontN = New iTextSharp.text.Font(tahoma, FontSize, iTextSharp.text.Font.NORMAL)
+        fontB = New iTextSharp.text.Font(tahoma, FontSize + 1, iTextSharp.text.Font.BOLD)
         Dim aciklama As String = ""
         Dim n As Integer = 1
         Dim c17 As PdfPCell = New PdfPCell(New Phrase("N Ö B E T Ç İ   Ö Ğ R E T M E N L E R   T A B L O S U", font16b))
-        c17.VerticalAlignment = 5
-        c17.HorizontalAlignment = 1
+        c17.VerticalAlignment = Element.ALIGN_MIDDLE
+        c17.HorizontalAlignment = Element.ALIGN_CENTER
         c17.Colspan = 4
         c17.MinimumHeight = 40
-        c17.Border = 0
+        c17.Border = PdfPCell.NO_BORDER
         table.AddCell(c17)
 
         c17 = New PdfPCell(New Phrase("Kurum: ", font8))
-        c17.VerticalAlignment = 5
-        c17.Border = 0
+        c17.VerticalAlignment = Element.ALIGN_MIDDLE
+        c17.Border = PdfPCell.NO_BORDER
         table.AddCell(c17)
 
         c17 = New PdfPCell(New Phrase(il & " / " & ilçe & " / " & OkulAdı, font8b))
-        c17.VerticalAlignment = 5 '4 Top, 5 Middle, 6 Bottom
-        c17.Border = 0
+        c17.VerticalAlignment = Element.ALIGN_MIDDLE
+        c17.Border = PdfPCell.NO_BORDER
         table.AddCell(c17)
 
         If raporum.IsOpen = False Then raporum.Open()
@@ -533,7 +531,7 @@ TekrarDene:
 
         '-------------------------
         Dim table2 As New pdf.PdfPTable(2)
-        table2.HorizontalAlignment = 0
+        table2.HorizontalAlignment = Element.ALIGN_LEFT
         table2.WidthPercentage = 100
         table2.SpacingBefore = 10
         table2.SpacingAfter = 10
@@ -544,23 +542,23 @@ TekrarDene:
         Dim aciklama2 As String = "AÇIKLAMALAR"
         c17 = New PdfPCell(New Phrase(aciklama2, fontB))
         c17.MinimumHeight = 10
-        c17.HorizontalAlignment = 0
-        c17.VerticalAlignment = 5
-        c17.Border = 0
+        c17.HorizontalAlignment = Element.ALIGN_LEFT
+        c17.VerticalAlignment = Element.ALIGN_MIDDLE
+        c17.Border = PdfPCell.NO_BORDER
         c17.Colspan = 2
         table2.AddCell(c17)
         aciklama2 = NöbetAciklamaAl()
         c17 = New PdfPCell(New Phrase(aciklama2, fontN))
         c17.MinimumHeight = 10
-        c17.HorizontalAlignment = 0
-        c17.VerticalAlignment = 5
-        c17.Border = 0
+        c17.HorizontalAlignment = Element.ALIGN_LEFT
+        c17.VerticalAlignment = Element.ALIGN_MIDDLE
+        c17.Border = PdfPCell.NO_BORDER
         table2.AddCell(c17)
         c17 = New PdfPCell(New Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", fontB))
         c17.MinimumHeight = 12
-        c17.HorizontalAlignment = 1
-        c17.VerticalAlignment = 5
-        c17.Border = 0
+        c17.HorizontalAlignment = Element.ALIGN_CENTER
+        c17.VerticalAlignment = Element.ALIGN_MIDDLE
+        c17.Border = PdfPCell.NO_BORDER
         table2.AddCell(c17)
         raporum.Add(table2)
         raporum.Close()

@@ -297,17 +297,16 @@ RaporAdıVarmı:
 
         Dim RDYazisi = OkulAdı & vbCrLf & DTbaşTarih.Value.ToShortDateString & " - " & DTsonTarih.Value.ToShortDateString & " TARİHLERİ ARASI NÖBETÇİ ÖĞRETMEN LİSTESİ"
         Dim YmbCell = New iTextSharp.text.pdf.PdfPCell(New Phrase(RDYazisi, arial14bold))
-        ' 5 is Element.ALIGN_MIDDLE and 1 is Element.ALIGN_CENTER. 0, used below, is ALIGN_LEFT.
-        YmbCell.VerticalAlignment = 5
-        YmbCell.HorizontalAlignment = 1
+        YmbCell.VerticalAlignment = Element.ALIGN_MIDDLE
+        YmbCell.HorizontalAlignment = Element.ALIGN_CENTER
         YmbCell.MinimumHeight = 30
         YmbCell.BorderWidth = 0
         pdft.AddCell(YmbCell)
 
         'Sayfa Başlığı
         YmbCell = New iTextSharp.text.pdf.PdfPCell(New Phrase("İ M Z A   S İ R K Ü S Ü", arial16bold))
-        YmbCell.VerticalAlignment = 5
-        YmbCell.HorizontalAlignment = 1
+        YmbCell.VerticalAlignment = Element.ALIGN_MIDDLE
+        YmbCell.HorizontalAlignment = Element.ALIGN_CENTER
         YmbCell.BorderWidth = 0
         YmbCell.MinimumHeight = 40
         pdft.AddCell(YmbCell)
@@ -362,8 +361,8 @@ RaporAdıVarmı:
             For column = 0 To .ColumnCount - 1
                 celL = .Columns(column).HeaderText & ""
                 YmbCell = New iTextSharp.text.pdf.PdfPCell(New Phrase(celL.ToString, arial10bold))
-                YmbCell.HorizontalAlignment = 1
-                YmbCell.VerticalAlignment = 5
+                YmbCell.HorizontalAlignment = Element.ALIGN_CENTER
+                YmbCell.VerticalAlignment = Element.ALIGN_MIDDLE
                 YmbCell.MinimumHeight = 30
                 YmbCell.BorderWidth = 0.2
                 pdftNöbet.AddCell(YmbCell)
@@ -386,8 +385,8 @@ RaporAdıVarmı:
                 For column = 0 To .ColumnCount - 1
                     celL = .Rows(grid).Cells(column).Value & ""
                     YmbCell = New iTextSharp.text.pdf.PdfPCell(New Phrase(celL.ToString, arial8normal))
-                    YmbCell.HorizontalAlignment = 0
-                    YmbCell.VerticalAlignment = 5
+                    YmbCell.HorizontalAlignment = Element.ALIGN_LEFT
+                    YmbCell.VerticalAlignment = Element.ALIGN_MIDDLE
                     YmbCell.MinimumHeight = RowsHeight
                     YmbCell.BorderWidth = 0.2
                     pdftNöbetYer.AddCell(YmbCell)
