@@ -199,9 +199,9 @@ Partial Public Class Frm44NöbetYeriBelirleme2
     Public Sub MenüMüdYrdAl()
         With MenuMüdYrd
             rs = New Recordset ' rs recordsetini tanımla
-            Dim sqlKytSil As String
-            sqlKytSil = "Select * from Ögretmenler"
-            rs.Open(sqlKytSil, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+            Dim Sorgu As String
+            Sorgu = "Select * from Ögretmenler"
+            rs.Open(Sorgu, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             If rs.EOF And rs.EOF Then
 
             Else
@@ -263,7 +263,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         For vsa = 0 To GridMüdYrd.Rows.Count - 1
             Dim hrfbşl As Integer = 2
             Dim i As Integer = 0
-            Dim tarihy As String = GridMüdYrd.Rows(vsa).Cells(1).Value.ToString
+            Dim GünAdı As String = GridMüdYrd.Rows(vsa).Cells(1).Value.ToString
             'Müd yrd.grid başlangıç haftaiçi=2 bitiş=.ColumnCount
             'sonra başa dön 2.sütundan
             Do
@@ -278,7 +278,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
                     With GridNöbetciMüdYrd
                         Do
                             For hj = 0 To .Rows.Count - 1
-                                If .Rows(hj).Cells(2).Value.ToString = tarihy And (.Rows(hj).Cells(3).Value & "") = "" Then
+                                If .Rows(hj).Cells(2).Value.ToString = GünAdı And (.Rows(hj).Cells(3).Value & "") = "" Then
                                     .Rows(hj).Cells(3).Value = GridMüdYrd.Rows(vsa).Cells(hrfbşl).Value & ""
                                     hrfbşl = hrfbşl + 1
                                     If hrfbşl > GridMüdYrd.ColumnCount - 1 Then hrfbşl = 2

@@ -221,15 +221,15 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         SirküÖgrtAl()
 
         Dim VarmıYokmu As Boolean
-        Dim SayfaNo As Integer = 0
-        Dim SınıfListesi As String = "nöbetimzasirküsü"
+        Dim sonEk As Integer = 0
+        Dim raporDosya As String = "nöbetimzasirküsü"
 
         Dim Yazıboyutu2 As String
 
-' Retry point for choosing a file name. Each failure in the Try raises SayfaNo, so the report
+' Retry point for choosing a file name. Each failure in the Try raises sonEk, so the report
 ' moves on to nöbetimzasirküsü1.pdf, then 2 and so on, until one succeeds.
 RaporAdıVarmı:
-        Dim RaporAdı As String = Application.StartupPath & "\" & SınıfListesi & SayfaNo & ".pdf"
+        Dim RaporAdı As String = Application.StartupPath & "\" & raporDosya & sonEk & ".pdf"
 
         Try
             VarmıYokmu = File.Exists(RaporAdı)
@@ -241,7 +241,7 @@ RaporAdıVarmı:
                 File.Delete(RaporAdı)
             End If
         Catch ex As Exception  '--> Your code couldn't write to the file because it's in use. 
-            SayfaNo = SayfaNo + 1
+            sonEk = sonEk + 1
             GoTo RaporAdıVarmı
         End Try
 
