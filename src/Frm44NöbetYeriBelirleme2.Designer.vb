@@ -160,7 +160,7 @@ Partial Class Frm44NöbetYeriBelirleme2
         Me.MenuMüdYrd = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.MenuDegistir = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuSil = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ımageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.GBoxÖgrt.SuspendLayout()
         CType(Me.GridÖgretmenler, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1467,11 +1467,11 @@ Partial Class Frm44NöbetYeriBelirleme2
         Me.MenuSil.Size = New System.Drawing.Size(124, 22)
         Me.MenuSil.Text = "SİL"
         '
-        'ımageList1
+        'ImageList1
         '
-        Me.ımageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
-        Me.ımageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ımageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Frm44NöbetYeriBelirleme2
         '
@@ -1575,4 +1575,61 @@ Partial Class Frm44NöbetYeriBelirleme2
     Friend WithEvents BtnAsagi As System.Windows.Forms.Button
     Friend WithEvents BtnYukari As System.Windows.Forms.Button
     Friend WithEvents BtnAsagiPZT As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents BtnYukariPZT As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents BtnYukariCMT As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiCMT As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariCUM As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiCUM As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariPER As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiPER As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariCAR As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiCAR As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariSAL As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiSAL As System.Windows.Forms.Button
+    Friend WithEvents BtnYukariPAZ As System.Windows.Forms.Button
+    Friend WithEvents BtnAsagiPAZ As System.Windows.Forms.Button
+    Friend WithEvents BtnEkdersAktar As System.Windows.Forms.Button
+    Friend WithEvents BtnYazdırTümHaftalar As System.Windows.Forms.Button
+    Friend WithEvents BtnYazdirTekTablo As System.Windows.Forms.Button
+    Friend WithEvents GridNöbetTablosu As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents GBoxMüdYrd As System.Windows.Forms.GroupBox
+    Friend WithEvents GridMüdYrd As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents GridNöbetciMüdYrd As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents MenuMüdYrd As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuDegistir As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSil As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnMüdYrdYerleştir As System.Windows.Forms.Button
+    Friend WithEvents BtnSilMüdYrd As System.Windows.Forms.Button
+    Friend WithEvents GridTarihler As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents BtnYazdirNöbetDefteri As System.Windows.Forms.Button
 End Class
