@@ -36,11 +36,9 @@ Partial Public Class Frm44NöbetYeriBelirleme2
     End Sub
     Public Sub HaftaYükle()
         '---------------------------------------------
-        Dim xXtarih1 As Date
         Dim xXtarih2 As Date
         Dim xtarih3 As Date
         Dim xtarih4 As Date
-        Dim xHaftaAdi As String
         TBindex = 0
         RBTNenbFalse()
 
@@ -58,7 +56,6 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         Dim haftano As Integer
         haftano = 1
 
-        Dim xHaftaSayısı As Integer
 
 Dongu0:
         ' Walks one day at a time and closes a week on a Sunday (GünNo 7) or on the end date.
@@ -234,9 +231,8 @@ Dongu2:
             If xilkTRH = "" Then Exit Sub
 
             Dim xGünSatırı As Integer
-            Dim xhaftasındaDumu As Boolean
             'xGridGünAdları
-            Dim sTarih As Date, Tarih As Date = Convert.ToDateTime(xilkTRH)
+            Dim Tarih As Date = Convert.ToDateTime(xilkTRH)
             ' Steps back to the Monday of the start date's week, so the list always begins on a
             ' Monday.
             Do While Weekday(Tarih, FirstDayOfWeek.Monday) > 1
@@ -266,7 +262,7 @@ Dongu0:      'xGridGünAdları
         '-----------------------------------------------------
         '   ilkTRH --------------   sonTRH       yazılıyor
         '-----------------------------------------------------
-        Dim ilk, sonn As String
+        Dim ilk As String
         Dim GünAdı As String
         '----------------------------------------------------------
         If ilkTRH = "" Then Exit Sub
@@ -275,7 +271,7 @@ Dongu0:      'xGridGünAdları
         With GridNöbetYerleri       'NöbetYerleri
             If .Rows.Count <= 0 Then Exit Sub
             ilk = ilkTRH
-            Dim sTarih As Date, Tarih As Date = Convert.ToDateTime(ilkTRH)
+            Dim Tarih As Date = Convert.ToDateTime(ilkTRH)
             Do While Weekday(Tarih, FirstDayOfWeek.Monday) > 1
                 Tarih = DateAdd("d", -1, Tarih)
             Loop

@@ -2,7 +2,6 @@ Imports ADODB
 Imports ADODB.DataTypeEnum
 
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports ADOX
 Imports iTextSharp
 Imports iTextSharp.text.pdf
 Imports iTextSharp.text

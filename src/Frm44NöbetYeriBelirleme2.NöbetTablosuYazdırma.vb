@@ -82,7 +82,6 @@ Partial Public Class Frm44NöbetYeriBelirleme2
     End Function
 
     Sub YazdirTekTablo(xSatırYüksekligi As Integer, xFontSize As Integer, xHaftaSonu As Boolean)
-        Dim SayiVar As Boolean
         Dim sonEk As Integer = 0
         Dim raporDosya As String = "nöbettablosu"
         Dim EVET As Boolean
@@ -406,7 +405,6 @@ TekrarDene:
 
     Sub YazdirTümHaftalar()
 
-        Dim SayiVar As Boolean
         Dim sonEk As Integer = 0
         Dim raporDosya As String = "nöbettablosu-tümhaftalar"
         Dim EVET As Boolean

@@ -224,7 +224,6 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         Dim sonEk As Integer = 0
         Dim raporDosya As String = "nöbetimzasirküsü"
 
-        Dim Yazıboyutu2 As String
 
 ' Retry point for choosing a file name. Each failure in the Try raises sonEk, so the report
 ' moves on to nöbetimzasirküsü1.pdf, then 2 and so on, until one succeeds.
@@ -245,8 +244,7 @@ RaporAdıVarmı:
             GoTo RaporAdıVarmı
         End Try
 
-        Dim Satır, Sütun, k As Integer
-        Dim sınıfadı As String
+        Dim Sütun, k As Integer
 
         Sütun = 0
 
@@ -293,7 +291,6 @@ RaporAdıVarmı:
         Dim Sıra As Integer = 1
 
 
-        Dim SatirNo As Integer
 
         Dim RDYazisi = OkulAdı & vbCrLf & DTbaşTarih.Value.ToShortDateString & " - " & DTsonTarih.Value.ToShortDateString & " TARİHLERİ ARASI NÖBETÇİ ÖĞRETMEN LİSTESİ"
         Dim YmbCell = New iTextSharp.text.pdf.PdfPCell(New Phrase(RDYazisi, arial14bold))
@@ -351,7 +348,6 @@ RaporAdıVarmı:
         'Gidi YAzdır 1.Hazrlanmalar
 
         Dim celL, ft As String
-        Dim NöbetColumncount, NöbetRowcount As Integer
 
         celL = ""
         ft = ""
