@@ -9,10 +9,10 @@ Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
+    Private Sub BtnKayıtlıPuantajAl_Click(sender As System.Object, e As System.EventArgs) Handles BtnKayıtlıPuantajAl.Click
         On Error GoTo hata
         Me.Cursor = Cursors.WaitCursor
-        Button5.Enabled = False
+        BtnPuantajKaydet.Enabled = False
 
         ' Each period is read from its own table, named PuantajYılı and PuantajAyı joined by an
         ' underscore.
@@ -43,10 +43,10 @@ Partial Public Class Frm11PuantajHesapla
             ' The progress bar appears only with at least two teachers, and Maximum equals the
             ' last k.
             If .Rows.Count - 1 > 0 Then
-                Bar2.Maximum = .Rows.Count - 1
-                Bar2.Minimum = 0
-                Bar2.Value = 0
-                Bar2.Visible = True
+                BarKayıtlıPuantaj.Maximum = .Rows.Count - 1
+                BarKayıtlıPuantaj.Minimum = 0
+                BarKayıtlıPuantaj.Value = 0
+                BarKayıtlıPuantaj.Visible = True
             End If
             For k = 0 To .Rows.Count - 1
                 GridKodAl(.Rows.Item(k).Cells(1).Value)
@@ -64,7 +64,7 @@ Partial Public Class Frm11PuantajHesapla
                     GridPuantaj.Rows.Item(Idx).Cells(5).Value = GridKodlar.Rows.Item(j).Cells(1).Value
 
                 Next j
-                Bar2.Value = k
+                BarKayıtlıPuantaj.Value = k
                 Application.DoEvents()
             Next k
         End With
@@ -80,12 +80,12 @@ Partial Public Class Frm11PuantajHesapla
 
 
         AylıkPuantajToplamGenel2()
-        Bar2.Visible = False
+        BarKayıtlıPuantaj.Visible = False
         If GridPuantaj.Rows.Count > 3 Then
             BtnYazdirPuantaj.Enabled = True
-            Button1.Enabled = True
+            BtnYazdirİcmal.Enabled = True
             BtnKBSaktar.Enabled = True
-            Button5.Enabled = True
+            BtnPuantajKaydet.Enabled = True
             BtnPDFögretmen.Enabled = True
             MsgBox("Kayıtlı olan " & AktifTabloAdı & " puantajı alındı.", vbInformation, "BİLGİ")
         Else
@@ -139,7 +139,7 @@ hata:
                     For j = 6 To .ColumnCount - 4
                         Dim FldTarh As String
                         ' The field name is the column header followed by that column's row-0
-                        ' text, so the header reformat in Button6_Click must already have run. A
+                        ' text, so the header reformat in BtnKayıtlıPuantajAl_Click must already have run. A
                         ' name with no matching field makes ADO raise an error.
                         FldTarh = .Columns(j).HeaderText & .Rows.Item(0).Cells(j).Value & ""
                         .Rows.Item(kRow).Cells(j).Value = rs.Fields(FldTarh).Value & ""
@@ -410,12 +410,12 @@ hata:
         End With
         StrYaz()
     End Sub
-    Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
+    Private Sub BtnDur_Click(sender As System.Object, e As System.EventArgs) Handles BtnDur.Click
         DurDur = True
     End Sub
 
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+    Private Sub BtnYazdirİcmal_Click(sender As System.Object, e As System.EventArgs) Handles BtnYazdirİcmal.Click
         Yazdırİcmal()
     End Sub
 

@@ -293,7 +293,7 @@ Partial Public Class Frm11PuantajHesapla
         End With
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub BtnPuantajKapat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPuantajKapat.Click
         Me.Close()
     End Sub
 

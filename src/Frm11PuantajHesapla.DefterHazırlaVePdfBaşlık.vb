@@ -273,7 +273,7 @@ Partial Public Class Frm11PuantajHesapla
         Me.Cursor = Cursors.Default
 
     End Sub
-    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+    Private Sub BtnDefterKapat_Click(sender As Object, e As EventArgs) Handles BtnDefterKapat.Click
         Me.Close()
     End Sub
     Private Sub BtnDefterPDFaktar_Click(sender As Object, e As EventArgs) Handles BtnDefterPDFaktar.Click

@@ -22,23 +22,23 @@ Partial Class Frm11PuantajHesapla
         Me.LBLpersonelSayısı = New System.Windows.Forms.Label()
         Me.LBLPersonelSeçilen = New System.Windows.Forms.Label()
         Me.BtnHesapla = New System.Windows.Forms.Button()
-        Me.Button4 = New System.Windows.Forms.Button()
-        Me.Zbar1 = New System.Windows.Forms.ProgressBar()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.BtnDur = New System.Windows.Forms.Button()
+        Me.BarHesapla = New System.Windows.Forms.ProgressBar()
+        Me.BtnKapat = New System.Windows.Forms.Button()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.GridPuantaj = New System.Windows.Forms.DataGridView()
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
         Me.BtnYazdirPuantaj = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.BtnYazdirİcmal = New System.Windows.Forms.Button()
         Me.BtnPDFögretmen = New System.Windows.Forms.Button()
         Me.BtnKBSaktar = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TxtStrYük = New System.Windows.Forms.TextBox()
-        Me.Button5 = New System.Windows.Forms.Button()
-        Me.Button6 = New System.Windows.Forms.Button()
-        Me.Bar2 = New System.Windows.Forms.ProgressBar()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.BtnPuantajKaydet = New System.Windows.Forms.Button()
+        Me.BtnKayıtlıPuantajAl = New System.Windows.Forms.Button()
+        Me.BarKayıtlıPuantaj = New System.Windows.Forms.ProgressBar()
+        Me.BtnPuantajKapat = New System.Windows.Forms.Button()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.GridHesaplama = New System.Windows.Forms.DataGridView()
@@ -69,7 +69,7 @@ Partial Class Frm11PuantajHesapla
         Me.BtnDefterPDFaktar = New System.Windows.Forms.Button()
         Me.BtnDefterExcelAktar = New System.Windows.Forms.Button()
         Me.BarDef = New System.Windows.Forms.ProgressBar()
-        Me.Button7 = New System.Windows.Forms.Button()
+        Me.BtnDefterKapat = New System.Windows.Forms.Button()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.SATIREKLEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SATIRSİLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -207,9 +207,9 @@ Partial Class Frm11PuantajHesapla
         Me.GroupBox4.Controls.Add(Me.LBLpersonelSayısı)
         Me.GroupBox4.Controls.Add(Me.LBLPersonelSeçilen)
         Me.GroupBox4.Controls.Add(Me.BtnHesapla)
-        Me.GroupBox4.Controls.Add(Me.Button4)
-        Me.GroupBox4.Controls.Add(Me.Zbar1)
-        Me.GroupBox4.Controls.Add(Me.Button2)
+        Me.GroupBox4.Controls.Add(Me.BtnDur)
+        Me.GroupBox4.Controls.Add(Me.BarHesapla)
+        Me.GroupBox4.Controls.Add(Me.BtnKapat)
         Me.GroupBox4.Dock = System.Windows.Forms.DockStyle.Top
         Me.GroupBox4.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox4.Name = "GroupBox4"
@@ -243,30 +243,30 @@ Partial Class Frm11PuantajHesapla
         Me.BtnHesapla.Text = "PUANTAJ HESAPLA"
         Me.BtnHesapla.UseVisualStyleBackColor = True
         '
-        'Button4
+        'BtnDur
         '
-        Me.Button4.Location = New System.Drawing.Point(336, 14)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(80, 38)
-        Me.Button4.TabIndex = 3
-        Me.Button4.Text = "DUR"
-        Me.Button4.UseVisualStyleBackColor = True
+        Me.BtnDur.Location = New System.Drawing.Point(336, 14)
+        Me.BtnDur.Name = "BtnDur"
+        Me.BtnDur.Size = New System.Drawing.Size(80, 38)
+        Me.BtnDur.TabIndex = 3
+        Me.BtnDur.Text = "DUR"
+        Me.BtnDur.UseVisualStyleBackColor = True
         '
-        'Zbar1
+        'BarHesapla
         '
-        Me.Zbar1.Location = New System.Drawing.Point(422, 22)
-        Me.Zbar1.Name = "Zbar1"
-        Me.Zbar1.Size = New System.Drawing.Size(300, 22)
-        Me.Zbar1.TabIndex = 4
+        Me.BarHesapla.Location = New System.Drawing.Point(422, 22)
+        Me.BarHesapla.Name = "BarHesapla"
+        Me.BarHesapla.Size = New System.Drawing.Size(300, 22)
+        Me.BarHesapla.TabIndex = 4
         '
-        'Button2
+        'BtnKapat
         '
-        Me.Button2.Location = New System.Drawing.Point(728, 14)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(80, 38)
-        Me.Button2.TabIndex = 5
-        Me.Button2.Text = "KAPAT"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.BtnKapat.Location = New System.Drawing.Point(728, 14)
+        Me.BtnKapat.Name = "BtnKapat"
+        Me.BtnKapat.Size = New System.Drawing.Size(80, 38)
+        Me.BtnKapat.TabIndex = 5
+        Me.BtnKapat.Text = "KAPAT"
+        Me.BtnKapat.UseVisualStyleBackColor = True
         '
         'TabPage2
         '
@@ -317,15 +317,15 @@ Partial Class Frm11PuantajHesapla
         'GroupBox6
         '
         Me.GroupBox6.Controls.Add(Me.BtnYazdirPuantaj)
-        Me.GroupBox6.Controls.Add(Me.Button1)
+        Me.GroupBox6.Controls.Add(Me.BtnYazdirİcmal)
         Me.GroupBox6.Controls.Add(Me.BtnPDFögretmen)
         Me.GroupBox6.Controls.Add(Me.BtnKBSaktar)
         Me.GroupBox6.Controls.Add(Me.Label1)
         Me.GroupBox6.Controls.Add(Me.TxtStrYük)
-        Me.GroupBox6.Controls.Add(Me.Button5)
-        Me.GroupBox6.Controls.Add(Me.Button6)
-        Me.GroupBox6.Controls.Add(Me.Bar2)
-        Me.GroupBox6.Controls.Add(Me.Button3)
+        Me.GroupBox6.Controls.Add(Me.BtnPuantajKaydet)
+        Me.GroupBox6.Controls.Add(Me.BtnKayıtlıPuantajAl)
+        Me.GroupBox6.Controls.Add(Me.BarKayıtlıPuantaj)
+        Me.GroupBox6.Controls.Add(Me.BtnPuantajKapat)
         Me.GroupBox6.Dock = System.Windows.Forms.DockStyle.Top
         Me.GroupBox6.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox6.Name = "GroupBox6"
@@ -343,15 +343,15 @@ Partial Class Frm11PuantajHesapla
         Me.BtnYazdirPuantaj.Text = "PUANTAJ YAZDIR"
         Me.BtnYazdirPuantaj.UseVisualStyleBackColor = True
         '
-        'Button1
+        'BtnYazdirİcmal
         '
-        Me.Button1.Enabled = False
-        Me.Button1.Location = New System.Drawing.Point(124, 14)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(110, 38)
-        Me.Button1.TabIndex = 1
-        Me.Button1.Text = "İCMAL YAZDIR"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.BtnYazdirİcmal.Enabled = False
+        Me.BtnYazdirİcmal.Location = New System.Drawing.Point(124, 14)
+        Me.BtnYazdirİcmal.Name = "BtnYazdirİcmal"
+        Me.BtnYazdirİcmal.Size = New System.Drawing.Size(110, 38)
+        Me.BtnYazdirİcmal.TabIndex = 1
+        Me.BtnYazdirİcmal.Text = "İCMAL YAZDIR"
+        Me.BtnYazdirİcmal.UseVisualStyleBackColor = True
         '
         'BtnPDFögretmen
         '
@@ -388,41 +388,41 @@ Partial Class Frm11PuantajHesapla
         Me.TxtStrYük.Size = New System.Drawing.Size(40, 20)
         Me.TxtStrYük.TabIndex = 5
         '
-        'Button5
+        'BtnPuantajKaydet
         '
-        Me.Button5.Enabled = False
-        Me.Button5.Location = New System.Drawing.Point(620, 14)
-        Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(110, 38)
-        Me.Button5.TabIndex = 6
-        Me.Button5.Text = "PUANTAJI KAYDET"
-        Me.Button5.UseVisualStyleBackColor = True
+        Me.BtnPuantajKaydet.Enabled = False
+        Me.BtnPuantajKaydet.Location = New System.Drawing.Point(620, 14)
+        Me.BtnPuantajKaydet.Name = "BtnPuantajKaydet"
+        Me.BtnPuantajKaydet.Size = New System.Drawing.Size(110, 38)
+        Me.BtnPuantajKaydet.TabIndex = 6
+        Me.BtnPuantajKaydet.Text = "PUANTAJI KAYDET"
+        Me.BtnPuantajKaydet.UseVisualStyleBackColor = True
         '
-        'Button6
+        'BtnKayıtlıPuantajAl
         '
-        Me.Button6.Location = New System.Drawing.Point(736, 14)
-        Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(110, 38)
-        Me.Button6.TabIndex = 7
-        Me.Button6.Text = "KAYITLI PUANTAJI AL"
-        Me.Button6.UseVisualStyleBackColor = True
+        Me.BtnKayıtlıPuantajAl.Location = New System.Drawing.Point(736, 14)
+        Me.BtnKayıtlıPuantajAl.Name = "BtnKayıtlıPuantajAl"
+        Me.BtnKayıtlıPuantajAl.Size = New System.Drawing.Size(110, 38)
+        Me.BtnKayıtlıPuantajAl.TabIndex = 7
+        Me.BtnKayıtlıPuantajAl.Text = "KAYITLI PUANTAJI AL"
+        Me.BtnKayıtlıPuantajAl.UseVisualStyleBackColor = True
         '
-        'Bar2
+        'BarKayıtlıPuantaj
         '
-        Me.Bar2.Location = New System.Drawing.Point(852, 22)
-        Me.Bar2.Name = "Bar2"
-        Me.Bar2.Size = New System.Drawing.Size(200, 22)
-        Me.Bar2.TabIndex = 8
-        Me.Bar2.Visible = False
+        Me.BarKayıtlıPuantaj.Location = New System.Drawing.Point(852, 22)
+        Me.BarKayıtlıPuantaj.Name = "BarKayıtlıPuantaj"
+        Me.BarKayıtlıPuantaj.Size = New System.Drawing.Size(200, 22)
+        Me.BarKayıtlıPuantaj.TabIndex = 8
+        Me.BarKayıtlıPuantaj.Visible = False
         '
-        'Button3
+        'BtnPuantajKapat
         '
-        Me.Button3.Location = New System.Drawing.Point(1058, 14)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(80, 38)
-        Me.Button3.TabIndex = 9
-        Me.Button3.Text = "KAPAT"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.BtnPuantajKapat.Location = New System.Drawing.Point(1058, 14)
+        Me.BtnPuantajKapat.Name = "BtnPuantajKapat"
+        Me.BtnPuantajKapat.Size = New System.Drawing.Size(80, 38)
+        Me.BtnPuantajKapat.TabIndex = 9
+        Me.BtnPuantajKapat.Text = "KAPAT"
+        Me.BtnPuantajKapat.UseVisualStyleBackColor = True
         '
         'TabPage3
         '
@@ -642,7 +642,7 @@ Partial Class Frm11PuantajHesapla
         Me.GroupBox7.Controls.Add(Me.BtnDefterPDFaktar)
         Me.GroupBox7.Controls.Add(Me.BtnDefterExcelAktar)
         Me.GroupBox7.Controls.Add(Me.BarDef)
-        Me.GroupBox7.Controls.Add(Me.Button7)
+        Me.GroupBox7.Controls.Add(Me.BtnDefterKapat)
         Me.GroupBox7.Dock = System.Windows.Forms.DockStyle.Top
         Me.GroupBox7.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox7.Name = "GroupBox7"
@@ -687,14 +687,14 @@ Partial Class Frm11PuantajHesapla
         Me.BarDef.TabIndex = 3
         Me.BarDef.Visible = False
         '
-        'Button7
+        'BtnDefterKapat
         '
-        Me.Button7.Location = New System.Drawing.Point(692, 14)
-        Me.Button7.Name = "Button7"
-        Me.Button7.Size = New System.Drawing.Size(80, 38)
-        Me.Button7.TabIndex = 4
-        Me.Button7.Text = "KAPAT"
-        Me.Button7.UseVisualStyleBackColor = True
+        Me.BtnDefterKapat.Location = New System.Drawing.Point(692, 14)
+        Me.BtnDefterKapat.Name = "BtnDefterKapat"
+        Me.BtnDefterKapat.Size = New System.Drawing.Size(80, 38)
+        Me.BtnDefterKapat.TabIndex = 4
+        Me.BtnDefterKapat.Text = "KAPAT"
+        Me.BtnDefterKapat.UseVisualStyleBackColor = True
         '
         'ContextMenuStrip1
         '
@@ -775,14 +775,14 @@ Partial Class Frm11PuantajHesapla
     Friend WithEvents LBLPersonelSeçilen As System.Windows.Forms.Label
     Friend WithEvents LBLpersonelSayısı As System.Windows.Forms.Label
     Friend WithEvents CBoxTümü As System.Windows.Forms.CheckBox
-    Friend WithEvents Zbar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents BarHesapla As System.Windows.Forms.ProgressBar
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button6 As System.Windows.Forms.Button
-    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents BtnYazdirİcmal As System.Windows.Forms.Button
+    Friend WithEvents BtnKayıtlıPuantajAl As System.Windows.Forms.Button
+    Friend WithEvents BtnPuantajKaydet As System.Windows.Forms.Button
     Friend WithEvents BtnKBSaktar As System.Windows.Forms.Button
-    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents BtnDur As System.Windows.Forms.Button
     Friend WithEvents GridKBS As System.Windows.Forms.DataGridView
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Public WithEvents TabPage1 As System.Windows.Forms.TabPage
@@ -793,13 +793,13 @@ Partial Class Frm11PuantajHesapla
     Public WithEvents DTsonTarih As System.Windows.Forms.DateTimePicker
     Public WithEvents DTbaşTarih As System.Windows.Forms.DateTimePicker
     Public WithEvents GridPersonel As System.Windows.Forms.DataGridView
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents BtnKapat As System.Windows.Forms.Button
     Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents GridDefter As System.Windows.Forms.DataGridView
     Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
     Friend WithEvents BtnDefterExcelAktar As System.Windows.Forms.Button
-    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents BtnDefterKapat As System.Windows.Forms.Button
     Friend WithEvents BtnDefterOlustur As System.Windows.Forms.Button
     Friend WithEvents BtnDefterPDFaktar As System.Windows.Forms.Button
     Friend WithEvents BarDef As System.Windows.Forms.ProgressBar
@@ -807,7 +807,7 @@ Partial Class Frm11PuantajHesapla
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents SATIREKLEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SATIRSİLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents BtnPuantajKapat As System.Windows.Forms.Button
     Friend WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GridKayit As System.Windows.Forms.DataGridView

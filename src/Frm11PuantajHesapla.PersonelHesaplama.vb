@@ -33,9 +33,9 @@ Partial Public Class Frm11PuantajHesapla
     End Sub
     Private Sub BtnHesapla_Click(sender As System.Object, e As System.EventArgs) Handles BtnHesapla.Click
         BtnYazdirPuantaj.Enabled = False
-        Button1.Enabled = False
+        BtnYazdirİcmal.Enabled = False
         BtnKBSaktar.Enabled = False
-        Button5.Enabled = False
+        BtnPuantajKaydet.Enabled = False
         BtnPDFögretmen.Enabled = False
         ÜcretliArtıkNOR = 0
         ÜcretliArtıkDYK = 0
@@ -51,9 +51,9 @@ Partial Public Class Frm11PuantajHesapla
             ' they stay disabled from the start of this click.
             If GridPuantaj.Rows.Count > 3 Then
                 BtnYazdirPuantaj.Enabled = True
-                Button1.Enabled = True
+                BtnYazdirİcmal.Enabled = True
                 BtnKBSaktar.Enabled = True
-                Button5.Enabled = True
+                BtnPuantajKaydet.Enabled = True
                 BtnPDFögretmen.Enabled = True
             End If
             '*******************************************************
@@ -82,13 +82,13 @@ Partial Public Class Frm11PuantajHesapla
                 .Rows(SS).Cells(8).Value = "" 'eklenen ekders sıfrlanıyor
             Next
             '''''''''''''''''''''''''''''''''''''''''''''''
-            Zbar1.Maximum = pSay
-            Zbar1.Minimum = 0
-            Zbar1.Value = 0
+            BarHesapla.Maximum = pSay
+            BarHesapla.Minimum = 0
+            BarHesapla.Value = 0
             Dim y As Integer = .Rows.Count - 1
             For satır As Integer = 0 To y
                 If .Rows(satır).Cells(1).Value = True Then
-                    Zbar1.Value += 1
+                    BarHesapla.Value += 1
                     .Rows(satır).Selected = True
                     ' CurrentCell is set first because Rowind is read from it and DTgöster runs
                     ' after.
@@ -132,9 +132,9 @@ Partial Public Class Frm11PuantajHesapla
                 End If
             Next
         End With
-        ' This enables Button5 at more than two rows, a lower limit than the click handler uses
+        ' This enables BtnPuantajKaydet at more than two rows, a lower limit than the click handler uses
         ' for its buttons.
-        If GridPuantaj.Rows.Count > 2 Then Button5.Enabled = True
+        If GridPuantaj.Rows.Count > 2 Then BtnPuantajKaydet.Enabled = True
     End Sub
     Public Sub AylıkPuantajHesaplama()
         Cursor = Cursors.WaitCursor

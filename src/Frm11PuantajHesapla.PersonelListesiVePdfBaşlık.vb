@@ -227,7 +227,7 @@ Partial Public Class Frm11PuantajHesapla
         Call PuantajTarihDegistir()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub BtnKapat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKapat.Click
         Me.Close()
     End Sub
     Private Sub BtnYazdirPuantaj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYazdirPuantaj.Click

@@ -320,7 +320,7 @@ L2:
         rs.Close()
         rs = Nothing
     End Sub
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+    Private Sub BtnPuantajKaydet_Click(sender As Object, e As EventArgs) Handles BtnPuantajKaydet.Click
         ' Any error jumps to hata, which skips the remaining rows, undoes the deletes and inserts
         ' of this save and closes what is open.
         On Error GoTo hata

@@ -33,7 +33,7 @@ Partial Public Class Frm11PuantajHesapla
     Friend WithEvents GridKodlar As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Bar2 As System.Windows.Forms.ProgressBar
+    Friend WithEvents BarKayıtlıPuantaj As System.Windows.Forms.ProgressBar
     Friend WithEvents TxtStrYük As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents BtnPDFögretmen As System.Windows.Forms.Button

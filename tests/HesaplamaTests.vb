@@ -169,7 +169,7 @@ Public Class HesaplamaTests
             f.TabControl1.SelectedIndex = 0
             Dim dur As EventHandler = Sub()
                                           RemoveHandler f.GridPersonel.CurrentCellChanged, dur
-                                          f.Button4.PerformClick()
+                                          f.BtnDur.PerformClick()
                                       End Sub
             AddHandler f.GridPersonel.CurrentCellChanged, dur
             Uyarılar(Sub() f.BtnHesapla.PerformClick())

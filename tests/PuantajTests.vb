@@ -148,7 +148,7 @@ Public Class PuantajTests
             HücreyeYaz(g, s501.Index, 6, "9")
             Dim beklenen = g.Rows.Cast(Of DataGridViewRow).Skip(2).Where(Function(r) r.Cells(4).Value & "" <> "500").
                 Select(Function(r) String.Join("|", Enumerable.Range(0, g.ColumnCount - 3).Select(Function(c) r.Cells(c).Value & ""))).ToList()
-            Yanıtla(Sub() f.Button5.PerformClick())
+            Yanıtla(Sub() f.BtnPuantajKaydet.PerformClick())
 
             Dim dönem As New ADODB.Connection
             dönem.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DönemDosyası)
@@ -162,20 +162,20 @@ Public Class PuantajTests
             Assert.DoesNotContain("500", kodlar)
             Assert.Equal("9", Değerler("2024_MART", "0103Cum", dönem)(0))
             ' saving again replaces the rows
-            Yanıtla(Sub() f.Button5.PerformClick())
+            Yanıtla(Sub() f.BtnPuantajKaydet.PerformClick())
             Assert.Equal(kodlar.Count, Değerler("2024_MART", "kod", dönem).Count)
             ' a save whose insert the database refuses keeps the stored rows
             dönem.Execute("create trigger ret before insert on [2024_MART] begin select raise(abort, 'ret'); end")
-            Assert.Equal("HATA UYARISI", Yanıtla(Sub() f.Button5.PerformClick()))
+            Assert.Equal("HATA UYARISI", Yanıtla(Sub() f.BtnPuantajKaydet.PerformClick()))
             Assert.Equal(kodlar.Count, Değerler("2024_MART", "kod", dönem).Count)
             dönem.Execute("drop trigger ret")
             dönem.Close()
 
-            Yanıtla(Sub() f.Button6.PerformClick())
+            Yanıtla(Sub() f.BtnKayıtlıPuantajAl.PerformClick())
             Dim okunan = g.Rows.Cast(Of DataGridViewRow).Skip(2).
                 Select(Function(r) String.Join("|", Enumerable.Range(0, g.ColumnCount - 3).Select(Function(c) r.Cells(c).Value & ""))).ToList()
             Assert.Equal(beklenen, okunan)
-            Assert.True(f.Button5.Enabled)
+            Assert.True(f.BtnPuantajKaydet.Enabled)
         Finally
             Kapat()
         End Try

@@ -69,7 +69,7 @@ Public Class PuantajÇıktıTests
             Dim resim = Path.Combine(Application.StartupPath, "img.jpg")
             File.Move(resim, resim & ".yok")
             Try
-                For Each düğme In {f.BtnYazdirPuantaj, f.Button1}
+                For Each düğme In {f.BtnYazdirPuantaj, f.BtnYazdirİcmal}
                     Assert.Equal({"UYARI"}, Uyarılar(Sub() DüğmeyeBas(düğme)))
                 Next
             Finally
@@ -85,8 +85,8 @@ Public Class PuantajÇıktıTests
     Public Sub YenidenAlınanDönemToplamlarıylaYazdırılır()
         Dim f = Aç()
         Try
-            Uyarılar(Sub() f.Button5.PerformClick())
-            Uyarılar(Sub() f.Button6.PerformClick())
+            Uyarılar(Sub() f.BtnPuantajKaydet.PerformClick())
+            Uyarılar(Sub() f.BtnKayıtlıPuantajAl.PerformClick())
             Dim g = f.GridPuantaj
             Dim s501 = g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value & "" = "11111111111")
             Assert.Equal({"57", "67"}, {s501.Cells(g.ColumnCount - 3).Value & "", s501.Cells(g.ColumnCount - 2).Value & ""})
@@ -110,7 +110,7 @@ Public Class PuantajÇıktıTests
     Public Sub İcmalPdfiHerKodSatırınıSıraNumarasıVeToplamıylaYazar()
         Dim f = Aç()
         Try
-            Dim metin = DemoRaporuYazdır(f.Button1)
+            Dim metin = DemoRaporuYazdır(f.BtnYazdirİcmal)
             For Each parça In {"EKDERS İCMALİ", "Başlangıç Tarihi:", "01.03.2024", "Bitiş Tarihi: 31.03.2024", "KEMAL ÖZTÜRK"}
                 Assert.Contains(parça, metin)
             Next
@@ -150,7 +150,7 @@ Public Class PuantajÇıktıTests
         Try
             ' a report before: the stamped file is written again in the same session
             File.Delete(DemoRaporu)
-            DüğmeyeBas(f.Button1)
+            DüğmeyeBas(f.BtnYazdirİcmal)
             Assert.Equal({"BİLGİ"}, Uyarılar(Sub() f.BtnPDFögretmen.PerformClick(), klasör))
             Assert.Empty(Directory.GetFiles(klasör))
             Dim metin = PdfMetni(DemoRaporu)
