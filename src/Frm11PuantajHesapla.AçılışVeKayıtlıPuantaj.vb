@@ -242,7 +242,7 @@ hata:
         GP.Sort(GP.Columns(0), ListSortDirection.Ascending)
         GP = Nothing
     End Sub
-    Private Sub SortByPriorityAndDesigner(
+    Private Sub İlkHücreyeGöreSırala(
                                     ByVal comparer As System.Collections.IComparer, DGV As DataGridView)
 
 

@@ -4,7 +4,7 @@ Imports iTextSharp.text
 Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
-    Public Sub PersonelAl1()
+    Public Sub PersonelAl()
 
         ptjModul.connA = New ADODB.Connection
 

@@ -205,14 +205,14 @@ sonraki:
             Exit Sub
         End If
 
-        KBSaktar2()
+        KBSaktar()
     End Sub
 
     ''' <summary>
     ''' Rebuilds GridKBS from GridPuantaj and writes it to an .xls file: headers in row 1, one row
     ''' per TCKN and KBS code.
     ''' </summary>
-    Sub KBSaktar2()
+    Sub KBSaktar()
 
         Dim KBS_DosyaİSİM As String = PuantajYılı & "_" & PuantajAyı & "_KBS_aktarim_dosyasi"
         Dim KBSDosyaKonumu As String = ""
@@ -595,8 +595,8 @@ Başa:
                 .Columns(x).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
         End With
-        ' PersonelAl1 is called only once every column is in place.
-        PersonelAl1()
+        ' PersonelAl is called only once every column is in place.
+        PersonelAl()
     End Sub
 
 
