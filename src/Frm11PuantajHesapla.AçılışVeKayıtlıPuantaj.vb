@@ -26,12 +26,12 @@ Partial Public Class Frm11PuantajHesapla
 
         With GridPuantaj
             For j = 6 To .ColumnCount - 4
-                Dim Ay As String = Mid(.Columns.Item(j).HeaderText, 1, 2)
-                Dim gn As String = Mid(.Columns.Item(j).HeaderText, 4, 2)
+                Dim Gün As String = Mid(.Columns.Item(j).HeaderText, 1, 2)
+                Dim Ay As String = Mid(.Columns.Item(j).HeaderText, 4, 2)
 
-                ' Keeps characters 1-2 and 4-5 and drops the third, e.g. a header "03/07" becomes
-                ' "0307". GridVeriAl builds field names from this text.
-                GridPuantaj.Columns.Item(j).HeaderText = Ay & gn
+                ' Keeps characters 1-2 and 4-5 and drops the third, e.g. a header "01.03.2024"
+                ' becomes "0103". GridVeriAl builds field names from this text.
+                GridPuantaj.Columns.Item(j).HeaderText = Gün & Ay
             Next j
         End With
         Application.DoEvents()
@@ -265,7 +265,7 @@ hata:
         End Function
     End Class
     Sub AylıkPuantajToplamGenel2()
-        Dim ADIx As String = ""
+        Dim BlokTCNO As String = ""
         Dim RowSnc As Integer = 0
         Dim RowBasla As Integer
         Dim RowPls As Integer
@@ -277,14 +277,14 @@ hata:
                 ' A "500" row opens a teacher's block. Later rows with the same tcno are summed
                 ' into it until the next "500" row or the next tcno.
                 If .Rows.Item(j).Cells(4).Value = "500" Then
-                    ADIx = .Rows.Item(j).Cells(1).Value
+                    BlokTCNO = .Rows.Item(j).Cells(1).Value
                     RowSnc = j
                     RowPls = j + 1
                     Genel = 0
                 Else
                     ' A saved month has no "500" rows: a teacher's block starts at the first code row.
-                    If ADIx <> Convert.ToString(.Rows.Item(j).Cells(1).Value) Then ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) : RowPls = j : Genel = 0
-                    If ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) Then
+                    If BlokTCNO <> Convert.ToString(.Rows.Item(j).Cells(1).Value) Then BlokTCNO = Convert.ToString(.Rows.Item(j).Cells(1).Value) : RowPls = j : Genel = 0
+                    If BlokTCNO = Convert.ToString(.Rows.Item(j).Cells(1).Value) Then
                         RowSnc = 0
                         For h = 0 To .ColumnCount - 1
                             ' Adds every column after 5 except the last, which holds the
@@ -420,7 +420,7 @@ hata:
     End Sub
 
     Sub AddHeaderToPDFİcmal(KayıtDosyaAdi As String)
-        Dim PdfBasilacakYazici = False
+        Dim DosyaVar = False
         Dim XSayfa = 0
         Dim XSayfaSayısı = 0
         Dim pdfstring As String = String.Empty
@@ -440,8 +440,8 @@ hata:
         Dim PDF_YolDosyaAdi = Application.StartupPath & "\" &
             "ekders_puantaj_icmal" & CStr(i) & ".pdf"
         Try
-            PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
-            If PdfBasilacakYazici = True Then
+            DosyaVar = File.Exists(PDF_YolDosyaAdi)
+            If DosyaVar = True Then
                 Dim Result As System.Diagnostics.Process
                 Result = Process.Start(PDF_YolDosyaAdi)
                 If Result IsNot Nothing Then Result.Kill() : Result.WaitForExit()
@@ -524,13 +524,13 @@ hata:
             sayfaBoyutu = reader.GetPageSizeWithRotation(1)
             Dim demoAkışı As New FileStream(pdfOpath, FileMode.Create)
             stamper = New PdfStamper(reader, demoAkışı)
-            PdfBasilacakYazici = File.Exists(jpegPath)
+            DosyaVar = File.Exists(jpegPath)
             ' Without img.jpg the report is refused and the intermediate file is deleted.
-            If PdfBasilacakYazici = False Then
+            If DosyaVar = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", vbCritical, "UYARI")
                 demoAkışı.Close()
-                PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
-                If PdfBasilacakYazici = True Then
+                DosyaVar = File.Exists(PDF_YolDosyaAdi)
+                If DosyaVar = True Then
                     File.Delete(PDF_YolDosyaAdi)
                 End If
             Else
@@ -579,13 +579,13 @@ hata:
     Private Sub PDF_üst_baslikİcmal(xSayfaSayısı As Integer)
 
         ' These fonts are created on every call, so once per output page.
-        Dim bfTimes As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", "Identity-H", True)
+        Dim bfTahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", "Identity-H", True)
 
-        Dim font1 = New Font(bfTimes, 14, 1)
-        Dim font2 = New Font(bfTimes, 13, 1)
-        Dim font3 = New Font(bfTimes, 9, 1)
-        Dim font4 = New Font(bfTimes, 6, 1)
-        Dim font5 = New Font(bfTimes, 6, 0)
+        Dim font1 = New Font(bfTahoma, 14, 1)
+        Dim font2 = New Font(bfTahoma, 13, 1)
+        Dim font3 = New Font(bfTahoma, 9, 1)
+        Dim font4 = New Font(bfTahoma, 6, 1)
+        Dim font5 = New Font(bfTahoma, 6, 0)
 
         Dim kbColor As New BaseColor(Color.LightBlue)
 
@@ -711,7 +711,7 @@ hata:
         ' pdfyazar.PageNumber is the current output page and xSayfaSayısı the source page count,
         ' e.g. "Sayfa 2 / 5".
         Dim PageXN As String = "Sayfa " & pdfyazar.PageNumber & " / " & xSayfaSayısı
-        Dim ptDpiX = bfTimes.GetWidthPoint(PageXN, yaziBoyutu)
+        Dim ptDpiX = bfTahoma.GetWidthPoint(PageXN, yaziBoyutu)
 
         ' Creating a new BaseFont Object to be used on Pdf File ,
         ' otherwise there would be problems in different 

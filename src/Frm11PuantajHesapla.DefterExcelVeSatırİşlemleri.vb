@@ -238,7 +238,7 @@ Partial Public Class Frm11PuantajHesapla
         'SEÇİLİ ÖĞRETMEN İÇİN SATIR EKLER
 
         Dim f As Frm11PuantajSatırekle
-        Dim AtmaBilgisi As DialogResult
+        Dim Sonuç As DialogResult
 
         With GridPuantaj
 
@@ -252,10 +252,10 @@ Partial Public Class Frm11PuantajHesapla
         End With
 
         f = New Frm11PuantajSatırekle
-        AtmaBilgisi = f.ShowDialog
+        Sonuç = f.ShowDialog
 
         ' This handler does not recompute the totals.
-        If AtmaBilgisi = Windows.Forms.DialogResult.OK Then
+        If Sonuç = Windows.Forms.DialogResult.OK Then
             Dim sırano As String() = New String() {pSıraNo.ToString}
 
             GridPuantaj.Rows.Insert(RowindPTJ)

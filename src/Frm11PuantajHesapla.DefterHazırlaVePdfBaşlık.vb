@@ -457,10 +457,10 @@ DEMO:   Exit Sub
         pdfDoc.Add(table)
 
         '####################################################
-        Dim adresBasliklar As New PdfPTable(ToplamTabloSütunSayısı)
-        adresBasliklar.WidthPercentage = 100
-        adresBasliklar.TotalWidth = pdfDoc.PageSize.Width - pdfDoc.LeftMargin - pdfDoc.RightMargin
-        adresBasliklar.LockedWidth = True
+        Dim sütunBaşlıkları As New PdfPTable(ToplamTabloSütunSayısı)
+        sütunBaşlıkları.WidthPercentage = 100
+        sütunBaşlıkları.TotalWidth = pdfDoc.PageSize.Width - pdfDoc.LeftMargin - pdfDoc.RightMargin
+        sütunBaşlıkları.LockedWidth = True
 
         Dim SutunGenislikleri(0 To ToplamTabloSütunSayısı - 1) As Integer
 
@@ -485,7 +485,7 @@ DEMO:   Exit Sub
                 SutunGenislikleri(c) = 1
             End If
         Next
-        adresBasliklar.SetWidths(SutunGenislikleri)
+        sütunBaşlıkları.SetWidths(SutunGenislikleri)
         Dim TabloDegeri As String = ""
 
         Yazi = ""
@@ -521,7 +521,7 @@ DEMO:   Exit Sub
                 If TabloDegeri = "Cmt" Or TabloDegeri = "Paz" Then
                     cell3.BackgroundColor = New BaseColor(Color.Yellow)
                 End If
-                adresBasliklar.AddCell(cell3)
+                sütunBaşlıkları.AddCell(cell3)
             Next
             For q As Integer = 0 To 2
                 ' Only the day columns are copied here: from index 6 up to the column just before
@@ -552,13 +552,13 @@ DEMO:   Exit Sub
                     If TabloDegeri = "Cmt" Or TabloDegeri = "Paz" Then
                         cell3.BackgroundColor = New BaseColor(Color.Yellow)
                     End If
-                    adresBasliklar.AddCell(cell3)
+                    sütunBaşlıkları.AddCell(cell3)
 
                 Next
             Next
         End With
 
-        pdfDoc.Add(adresBasliklar)
+        pdfDoc.Add(sütunBaşlıkları)
 
         'Sayfa numarasıyla birlikte sayfa sayısını belirt
         Dim fontSize As Integer = 6

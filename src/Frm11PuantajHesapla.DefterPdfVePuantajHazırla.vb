@@ -282,10 +282,10 @@ Partial Public Class Frm11PuantajHesapla
 
             ' Two hidden rows come first. Row 0 holds each column's day name and row 1 receives
             ' the holiday code from TatilAl, so the staff rows start after them.
-            Dim DataRecieved() As String = {"0"}
-            .Rows.Add(DataRecieved)
-            Dim DataRecieved1() As String = {"0"}
-            .Rows.Add(DataRecieved1)
+            Dim SatırDeğerleri() As String = {"0"}
+            .Rows.Add(SatırDeğerleri)
+            Dim SatırDeğerleri1() As String = {"0"}
+            .Rows.Add(SatırDeğerleri1)
 
             .Rows(0).DefaultCellStyle.BackColor = Color.LightGray
             .Rows(0).Visible = False

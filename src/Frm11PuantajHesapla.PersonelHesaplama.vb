@@ -62,9 +62,9 @@ Partial Public Class Frm11PuantajHesapla
             For v As Integer = 6 To N
                 ' Keeps characters 1–2 and 4–5 and drops the separator at position 3, so a header
                 ' "ab.cd" becomes "abcd".
-                Dim AA As String = Mid(.Columns(v).HeaderText, 1, 2)
-                Dim BB As String = Mid(.Columns(v).HeaderText, 4, 2)
-                GridPuantaj.Columns(v).HeaderText = AA & BB
+                Dim Gün As String = Mid(.Columns(v).HeaderText, 1, 2)
+                Dim Ay As String = Mid(.Columns(v).HeaderText, 4, 2)
+                GridPuantaj.Columns(v).HeaderText = Gün & Ay
             Next
             '*******************************************************
             For kk As Integer = 0 To .ColumnCount - 1

@@ -91,8 +91,8 @@ Partial Public Class Frm11PuantajHesapla
     ''' must already be open. It returns "" when no teacher matches.
     ''' </summary>
     Public Function BaslamaTarihiAl(ByVal xTCNO As String)
-        Dim xHesaplama As Object
-        xHesaplama = ""
+        Dim xBaşlamaTarihi As Object
+        xBaşlamaTarihi = ""
 
         ptjModul.rs = New ADODB.Recordset
         Dim sorgu As String = "Select * from Ögretmenler where tcno=?"
@@ -106,13 +106,13 @@ Partial Public Class Frm11PuantajHesapla
         If ptjModul.rs.EOF And ptjModul.rs.EOF Then
         Else
             ptjModul.rs.MoveFirst()
-            xHesaplama = ptjModul.rs.Fields("baslamatarihi").Value & ""
+            xBaşlamaTarihi = ptjModul.rs.Fields("baslamatarihi").Value & ""
         End If
         ptjModul.rs.Close()
 
         ptjModul.rs = Nothing
 
-        BaslamaTarihiAl = xHesaplama
+        BaslamaTarihiAl = xBaşlamaTarihi
 
     End Function
     ''' <summary>
@@ -239,7 +239,7 @@ Partial Public Class Frm11PuantajHesapla
     ''' opens the result, or a watermarked copy when DemoBoolean is False.
     ''' </summary>
     Public Sub AddHeaderToPDF(ByVal KayıtDosyaAdi As String)
-        Dim boo As Boolean = False
+        Dim dosyaVar As Boolean = False
         Dim i, xSayfa As Integer
         Dim readFile As String = String.Empty
         Dim reader As PdfReader = Nothing
@@ -258,8 +258,8 @@ Partial Public Class Frm11PuantajHesapla
         Do While True
             pth = System.Windows.Forms.Application.StartupPath & "\" & st & i & ".pdf"
             Try
-                boo = System.IO.File.Exists(pth)
-                If boo = True Then
+                dosyaVar = System.IO.File.Exists(pth)
+                If dosyaVar = True Then
                     Dim proc As System.Diagnostics.Process = Process.Start(pth)
                     If proc IsNot Nothing Then proc.Kill() : proc.WaitForExit()
                     System.IO.File.Delete(pth)
@@ -342,13 +342,13 @@ Partial Public Class Frm11PuantajHesapla
             Dim x, y1 As Single
 
             ' Without the watermark image, the report is deleted and only a warning is shown.
-            boo = System.IO.File.Exists(DemoUyarıFoto)
+            dosyaVar = System.IO.File.Exists(DemoUyarıFoto)
 
-            If boo = False Then
+            If dosyaVar = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", MsgBoxStyle.Critical, "UYARI")
                 demoAkışı.Close()
-                boo = System.IO.File.Exists(pth)
-                If boo = True Then System.IO.File.Delete(pth)
+                dosyaVar = System.IO.File.Exists(pth)
+                If dosyaVar = True Then System.IO.File.Delete(pth)
 
             Else
 
@@ -404,12 +404,12 @@ Partial Public Class Frm11PuantajHesapla
         ' GridPuantaj.
         Dim colSize As Integer = GridPuantaj.Columns.Count - 1
 
-        Dim arial As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
+        Dim tahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
-        Dim fontBaslik As Font = New Font(arial, 13, iTextSharp.text.Font.BOLD)
-        Dim font1 As Font = New Font(arial, 9, iTextSharp.text.Font.BOLD)
-        Dim font2 As Font = New Font(arial, 6, iTextSharp.text.Font.BOLD)
-        Dim font3 As Font = New Font(arial, 6)
+        Dim fontBaslik As Font = New Font(tahoma, 13, iTextSharp.text.Font.BOLD)
+        Dim font1 As Font = New Font(tahoma, 9, iTextSharp.text.Font.BOLD)
+        Dim font2 As Font = New Font(tahoma, 6, iTextSharp.text.Font.BOLD)
+        Dim font3 As Font = New Font(tahoma, 6)
         Dim BaseColor As iTextSharp.text.BaseColor = New iTextSharp.text.BaseColor(Drawing.Color.LightBlue)
         Dim cell As PdfPCell
         Dim headerTable As PdfPTable = New PdfPTable(3)
@@ -492,7 +492,7 @@ Partial Public Class Frm11PuantajHesapla
 
 
         table.SetWidths(Widths)
-        Dim dipnot As String = ""
+        Dim sütunGünü As String = ""
         Dim dipnotsicil As String = ""
 
         With GridPuantaj
@@ -519,9 +519,9 @@ Partial Public Class Frm11PuantajHesapla
 
                 ' Row 0 of GridPuantaj is read here, so the grid must hold at least one row. A
                 ' "Cmt" or "Paz" value colours that column's title yellow.
-                dipnot = GridPuantaj.Rows(0).Cells(i).Value & ""
+                sütunGünü = GridPuantaj.Rows(0).Cells(i).Value & ""
 
-                If dipnot = "Cmt" Or dipnot = "Paz" Then cell.BackgroundColor = New iTextSharp.text.BaseColor(Drawing.Color.Yellow)
+                If sütunGünü = "Cmt" Or sütunGünü = "Paz" Then cell.BackgroundColor = New iTextSharp.text.BaseColor(Drawing.Color.Yellow)
 
                 table.AddCell(cell)
 
@@ -533,7 +533,7 @@ Partial Public Class Frm11PuantajHesapla
         Dim font_bilgi As Integer = 6
         Dim pagen = "Sayfa " & pdfyazar.PageNumber & " / " & xSayfaSayısı
         Dim len As Single
-        len = arial.GetWidthPoint(pagen, font_bilgi)
+        len = tahoma.GetWidthPoint(pagen, font_bilgi)
         Dim basefont1 As BaseFont
         basefont1 = BaseFont.CreateFont(BaseFont.HELVETICA, BaseFont.CP1252,
                                         BaseFont.NOT_EMBEDDED)

@@ -5,13 +5,13 @@ Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
     Public Sub YazdirPuantaj()
-        Dim Da As String = "ekderspuantaj"
+        Dim DosyaÖneki As String = "ekderspuantaj"
         Dim iDosyaAdı As Integer = 0
         Dim dosyaAdı As String
 ' Any failure while clearing an existing file moves on to the next numbered name, e.g. from
 ' ekderspuantaj0.pdf to ekderspuantaj1.pdf, until a name is free or can be deleted.
 again:
-        dosyaAdı = Application.StartupPath + "\" + Da + iDosyaAdı.ToString + ".pdf"
+        dosyaAdı = Application.StartupPath + "\" + DosyaÖneki + iDosyaAdı.ToString + ".pdf"
         Try
             If (System.IO.File.Exists(dosyaAdı)) Then
                 ' The existing file is opened in its viewer and a viewer process that is returned
@@ -89,11 +89,11 @@ again:
         ' Rows 0 and 1 are header rows, so staff rows start at index 2; the grid needs at least
         ' three rows. Consecutive rows with the same column 1 value form one group of brt rows.
         Do
-            Dim SutunAdi As String = GridPuantaj.Rows(i).Cells(1).Value
+            Dim GrupTCNO As String = GridPuantaj.Rows(i).Cells(1).Value
             Dim brt = 1
             Dim r As Integer
             For r = i + 1 To GridPuantaj.Rows.Count - 1
-                If SutunAdi = GridPuantaj.Rows(r).Cells(1).Value Then
+                If GrupTCNO = GridPuantaj.Rows(r).Cells(1).Value Then
                     brt = brt + 1
                 Else
                     Exit For

@@ -172,7 +172,7 @@ Partial Public Class Frm11PuantajHesapla
 
                     '-----------GRUP KODU İLE BAŞLAYAN BİR ÖNCEKİ SATIRA KADAR 1.SATIR BİLGİSİNİ ALALIM
                     Dim TekSat As Integer = 1
-                    Dim Utarih As String = .Rows(satır).Cells(1).Value 'değişen grup olmadığı için
+                    Dim GrupTCNO As String = .Rows(satır).Cells(1).Value 'değişen grup olmadığı için
                     'BAŞLIK KISMI SABİT İKİ TANE SATIR OLACAK ONLARIN HÜCRE GENİŞLİĞİ ÖZEL OLUYOR
                     Dim header2() As Single = {10.0F, 4.0F, 4.0F}
                     Dim Table2 As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(3)
@@ -186,13 +186,13 @@ Partial Public Class Frm11PuantajHesapla
                     Dim CümleAçıklama As String = ""
 
                     ' Scans from this teacher's first row to the end of the grid and keeps only
-                    ' rows whose column 1 equals Utarih. Setting satır = sat inside the loop makes
+                    ' rows whose column 1 equals GrupTCNO. Setting satır = sat inside the loop makes
                     ' the outer For resume after the last matched row, so rows folded into this
                     ' PDF are not exported again as PDFs of their own.
                     For sat As Integer = satır To .Rows.Count - 1
 
                         '--'SORUN BURADA 'VARSA BRANŞ DEĞİŞTİ GRUP KODU DEĞİŞTİYSE 1.SAT KISMI ÇIKSIN
-                        If Utarih = .Rows(sat).Cells(1).Value Then
+                        If GrupTCNO = .Rows(sat).Cells(1).Value Then
 
 
                             ' A row whose column 5 is this marker text is not data. It writes the

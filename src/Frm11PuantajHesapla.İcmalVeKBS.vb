@@ -280,28 +280,28 @@ Son:
             .Rows.Clear()
             .Columns.Clear()
 
-            Dim GK001 As New DataGridViewTextBoxColumn
-            GK001 = New DataGridViewTextBoxColumn
-            GK001.HeaderText = "TCKN"
-            GK001.FillWeight = 25
-            GK001.ReadOnly = True
-            .Columns.Add(GK001)
+            Dim Kolon As New DataGridViewTextBoxColumn
+            Kolon = New DataGridViewTextBoxColumn
+            Kolon.HeaderText = "TCKN"
+            Kolon.FillWeight = 25
+            Kolon.ReadOnly = True
+            .Columns.Add(Kolon)
 
-            GK001 = New DataGridViewTextBoxColumn
-            GK001.HeaderText = "Veri Tip"
-            GK001.FillWeight = 40
-            GK001.ReadOnly = True
-            .Columns.Add(GK001)
+            Kolon = New DataGridViewTextBoxColumn
+            Kolon.HeaderText = "Veri Tip"
+            Kolon.FillWeight = 40
+            Kolon.ReadOnly = True
+            .Columns.Add(Kolon)
 
             ' Day columns in GridPuantaj run from index 6 to ColumnCount - 4. With 40 columns that
             ' gives 31 columns, Gun1 to Gun31, with column 6 as Gun1.
             For Sütun = 6 To GridPuantaj.ColumnCount - 4
-                GK001 = New DataGridViewTextBoxColumn
-                GK001.HeaderText = "Gun" & Sütun - 5
-                GK001.FillWeight = 40
-                GK001.ReadOnly = True
+                Kolon = New DataGridViewTextBoxColumn
+                Kolon.HeaderText = "Gun" & Sütun - 5
+                Kolon.FillWeight = 40
+                Kolon.ReadOnly = True
 
-                .Columns.Add(GK001)
+                .Columns.Add(Kolon)
             Next
 
         End With
@@ -522,10 +522,10 @@ Başa:
             AnaKolon.HeaderText = "SIRA"
             .Columns.Add(AnaKolon)
 
-            Dim AnaKolon999 As New DataGridViewCheckBoxColumn
-            AnaKolon999.FillWeight = 25
-            AnaKolon999.HeaderText = "SEÇ"
-            .Columns.Add(AnaKolon999)
+            Dim SeçKolonu As New DataGridViewCheckBoxColumn
+            SeçKolonu.FillWeight = 25
+            SeçKolonu.HeaderText = "SEÇ"
+            .Columns.Add(SeçKolonu)
 
             AnaKolon = New DataGridViewTextBoxColumn
             AnaKolon.FillWeight = 60
