@@ -121,8 +121,7 @@ hata:
         Komut.Parameters.Append(Komut.CreateParameter("kod", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, kKOD & ""))
 
 
-        ' 2 and 3 are adOpenDynamic and adLockOptimistic.
-        rs.Open(Komut, , 2, 3)
+        rs.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' EOF and BOF both true means no matching record, so the grid row keeps its current
         ' values.
         If rs.EOF And rs.BOF Then
@@ -167,7 +166,7 @@ hata:
 
             ' Table names cannot be bound as parameters, so AktifTabloAdı is concatenated into the
             ' query.
-            rs.Open(Sorgu, connA, 2, 3)
+            rs.Open(Sorgu, connA, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.EOF And rs.BOF Then
             Else
                 rs.MoveFirst()
@@ -211,7 +210,7 @@ hata:
         Komut.CommandText = Sorgu
         Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, kTCNO & ""))
 
-        rs0.Open(Komut, , 2, 3)
+        rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs0.EOF And rs0.BOF Then
         Else
             rs0.MoveFirst()
@@ -383,7 +382,7 @@ hata:
             Dim Grdrow = .Rows.Count + 1
 
 
-            rs.Open(Sorgu, conn, 2, 3)
+            rs.Open(Sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.EOF And rs.EOF Then
             Else
                 rs.MoveFirst()
@@ -461,12 +460,12 @@ hata:
         ' A4 is rotated to landscape, with 20pt margins on every side.
         pdfDoc = New iTextSharp.text.Document(PageSize.A4.Rotate, 20, 20, 20, 20)
         pdfyazar = PdfWriter.GetInstance(pdfDoc, New FileStream(PDF_YolDosyaAdi, FileMode.OpenOrCreate))
-        arial = BaseFont.CreateFont("C:\windows\fonts\arial.ttf", "Identity-H", True)
-        font0 = New Font(arial, 18, 1)
-        font1 = New Font(arial, 8, 1)
-        font2 = New Font(arial, 7, 1)
-        font3 = New Font(arial, 7, 0)
-        font4 = New Font(arial, 6, 0)
+        arial = BaseFont.CreateFont("C:\windows\fonts\arial.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
+        font0 = New Font(arial, 18, iTextSharp.text.Font.BOLD)
+        font1 = New Font(arial, 8, iTextSharp.text.Font.BOLD)
+        font2 = New Font(arial, 7, iTextSharp.text.Font.BOLD)
+        font3 = New Font(arial, 7, iTextSharp.text.Font.NORMAL)
+        font4 = New Font(arial, 6, iTextSharp.text.Font.NORMAL)
 
         With pdfDoc
             .AddCreationDate()
@@ -579,7 +578,7 @@ hata:
     Private Sub PDF_üst_baslikİcmal(xSayfaSayısı As Integer)
 
         ' These fonts are created on every call, so once per output page.
-        Dim bfTahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", "Identity-H", True)
+        Dim bfTahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
         Dim font1 = New Font(bfTahoma, 14, 1)
         Dim font2 = New Font(bfTahoma, 13, 1)

@@ -29,7 +29,7 @@ again:
         Dim YapılanGöreviToplamDerSaati As Integer = 0
         Dim SutunBaslangic = 6
         Dim Yukseklik = Val(TxtStrYük.Text)
-        Dim baseFont As iTextSharp.text.pdf.BaseFont = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, True)
+        Dim baseFont As iTextSharp.text.pdf.BaseFont = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
         Dim fontSari As New Font(baseFont, 13, iTextSharp.text.Font.BOLD)
         Dim fontSari11 As New Font(baseFont, 11, iTextSharp.text.Font.BOLD)
         Dim font8 As New Font(baseFont, 9, iTextSharp.text.Font.BOLD)
@@ -201,21 +201,21 @@ atla:
         Loop
 
         Dim pdftable As New PdfPTable(1)
-        pdftable.HorizontalAlignment = 0 'Align-0=Left
+        pdftable.HorizontalAlignment = Element.ALIGN_LEFT
         pdftable.TotalWidth = document.PageSize.Width - document.LeftMargin - document.RightMargin
         pdftable.LockedWidth = True
 
 
         Dim StrTop As String = "Yukarıdaki görevlilerce " & PuantajAyı & "-" & PuantajYılı & " ayında toplam " & YapılanGöreviToplamDerSaati & " saat ekders okutulmuştur."
         cell = New PdfPCell(New Phrase(StrTop, fontBold8))
-        cell.HorizontalAlignment = 0 'Align-0=Left
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_LEFT
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable.AddCell(cell)
         document.Add(pdftable)
 
         Dim pdftable2 As New PdfPTable(3)
-        pdftable2.HorizontalAlignment = 0 'Align-0=Left
+        pdftable2.HorizontalAlignment = Element.ALIGN_LEFT
         pdftable2.WidthPercentage = 100
         pdftable2.SpacingBefore = 10.0F
         pdftable2.SpacingAfter = 10.0F
@@ -226,8 +226,8 @@ atla:
         pdftable2.SetWidths(widths)
         cell = New PdfPCell(New Phrase(vbNewLine & "DÜZENLEYEN" & vbNewLine & DüzenAdSoyad & vbNewLine & DüzenÜnvan, font8k))
         cell.MinimumHeight = 10
-        cell.HorizontalAlignment = 1 'Center
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable2.AddCell(cell)
 
@@ -235,14 +235,14 @@ atla:
         Dim YkseltiOrt As Single = 10
         cell = New PdfPCell(New Phrase(StrOrt, font6k))
         cell.MinimumHeight = YkseltiOrt
-        cell.HorizontalAlignment = 1 'Center
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable2.AddCell(cell)
         cell = New PdfPCell(New Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", font8k))
         cell.MinimumHeight = YkseltiOrt
-        cell.HorizontalAlignment = 1 'Center
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable2.AddCell(cell)
         document.Add(pdftable2)

@@ -57,7 +57,7 @@ Başla:
         dokuman = New iTextSharp.text.Document(iTextSharp.text.PageSize.A4.Rotate(), 20.0F, 20.0F, 58.0F, 20.0F)
         'Tamgenişlik açısından orijinal A4 seçilip rotate edilmiştir.
         iTextSharp.text.pdf.PdfWriter.GetInstance(dokuman, New System.IO.FileStream(path.ToString(), IO.FileMode.OpenOrCreate))
-        bfTurkish = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", "Identity-H", True) 'Unicode olarak türkçe karakterler.
+        bfTurkish = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", iTextSharp.text.pdf.BaseFont.IDENTITY_H, iTextSharp.text.pdf.BaseFont.EMBEDDED) 'Unicode olarak türkçe karakterler.
         sbaslik = New iTextSharp.text.Font(bfTurkish, 9, iTextSharp.text.Font.BOLD)
         HTabloFont = New iTextSharp.text.Font(bfTurkish, 8, iTextSharp.text.Font.BOLD)
         TabloHByazı = New iTextSharp.text.Font(bfTurkish, 6, iTextSharp.text.Font.BOLD)
@@ -125,9 +125,8 @@ sonraki:
                                 NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi.ToString, TabloFByazı))
                             End If
                             NewCell.MinimumHeight = G
-                            ' In iTextSharp, 1 is centre and 5 is middle.
-                            NewCell.HorizontalAlignment = 1
-                            NewCell.VerticalAlignment = 5
+                            NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+                            NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_MIDDLE
                             Satırİçeriği = .Rows(0).Cells(STN).Value & ""
                             ' Shading follows the day name in header row 0 for that column, so a
                             ' Saturday or Sunday column is yellow in every staff row.
@@ -151,7 +150,7 @@ sonraki:
 
         Dim imzatablo As iTextSharp.text.pdf.PdfPTable
         imzatablo = New iTextSharp.text.pdf.PdfPTable(3)
-        imzatablo.HorizontalAlignment = 0
+        imzatablo.HorizontalAlignment = iTextSharp.text.Element.ALIGN_LEFT
         imzatablo.WidthPercentage = 100
         imzatablo.SpacingBefore = 10
         imzatablo.SpacingAfter = 10
@@ -165,8 +164,8 @@ sonraki:
 
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(vbNewLine & "DÜZENLEYEN" & vbNewLine & DüzenAdSoyad & vbNewLine & DüzenÜnvan, TabloFByazı))
         NewCell.MinimumHeight = 10
-        NewCell.HorizontalAlignment = 1
-        NewCell.VerticalAlignment = 1
+        NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
@@ -174,15 +173,15 @@ sonraki:
         Dim hücreİçYükseklik As Single = 10
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(hücreİçAciklama, TabloFByazı))
         NewCell.MinimumHeight = hücreİçYükseklik
-        NewCell.HorizontalAlignment = 1
-        NewCell.VerticalAlignment = 1
+        NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", TabloFByazı))
         NewCell.MinimumHeight = hücreİçYükseklik
-        NewCell.HorizontalAlignment = 1
-        NewCell.VerticalAlignment = 1
+        NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
