@@ -200,8 +200,7 @@ hata:
 
     End Sub
     Public Sub GridKodAl(kTCNO As String)
-        Dim GP = GridKodlar
-        GP.Rows.Clear()
+        GridKodlar.Rows.Clear()
 
         rs0 = New ADODB.Recordset
         Dim Sorgu As String = "Select * from " & AktifTabloAdı & " where tcno=?"
@@ -215,7 +214,7 @@ hata:
         Else
             rs0.MoveFirst()
             While Not rs0.EOF
-                With GP
+                With GridKodlar
                     Dim RowIdx As Integer
                     RowIdx = .Rows.Count
                     For k = 0 To .Rows.Count - 1
@@ -238,8 +237,7 @@ hata:
 
         rs0.Close()
         rs0 = Nothing
-        GP.Sort(GP.Columns(0), ListSortDirection.Ascending)
-        GP = Nothing
+        GridKodlar.Sort(GridKodlar.Columns(0), ListSortDirection.Ascending)
     End Sub
     Private Sub İlkHücreyeGöreSırala(
                                     ByVal comparer As System.Collections.IComparer, DGV As DataGridView)
@@ -688,7 +686,7 @@ hata:
                 Else
                     strBaslik = .Columns.Item(j).HeaderText & ""
                 End If
-                cell = New PdfPCell(New Phrase(strBaslik.ToString, font4))
+                cell = New PdfPCell(New Phrase(strBaslik, font4))
                 cell.HorizontalAlignment = Element.ALIGN_CENTER
                 cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 cell.MinimumHeight = Height

@@ -256,8 +256,6 @@ Partial Public Class Frm11PuantajHesapla
 
         ' This handler does not recompute the totals.
         If Sonuç = Windows.Forms.DialogResult.OK Then
-            Dim sırano As String() = New String() {pSıraNo.ToString}
-
             GridPuantaj.Rows.Insert(RowindPTJ)
             GridPuantaj.Rows(RowindPTJ).Cells(0).Value = pSıraNo
             GridPuantaj.Rows(RowindPTJ).Cells(1).Value = pTCNO

@@ -19,7 +19,6 @@ Partial Public Class Frm11PuantajHesapla
             .DefaultCellStyle.WrapMode = DataGridViewTriState.True
             'Veri Giriş Tablosunun Kolonlarını hazırlıyoruz.
             Dim Kolon As New DataGridViewTextBoxColumn
-            Kolon = New DataGridViewTextBoxColumn
             With Kolon
                 .HeaderText = "SIRA NO"
                 .Width = 25
@@ -495,7 +494,7 @@ DEMO:   Exit Sub
                 Yazi = .Columns(j).HeaderText & ""
                 TabloDegeri = .Rows(0).Cells(j).Value & ""
 
-                Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi.ToString(), ByazKucStil))
+                Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi, ByazKucStil))
                 cell3.HorizontalAlignment = PdfPCell.ALIGN_CENTER
                 cell3.VerticalAlignment = PdfPCell.ALIGN_MIDDLE
                 cell3.BorderWidth = 0.2
@@ -532,7 +531,7 @@ DEMO:   Exit Sub
                     If q = 2 And Yazi = "" Then Yazi = " " ' this iTextSharp port drops the text above a wholly empty row
                     TabloDegeri = .Rows(0).Cells(j).Value & ""
 
-                    Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi.ToString(), ByazKucStil))
+                    Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi, ByazKucStil))
                     ' Day names (row 0) and holiday notes (row 2) cover both columns of a day. Row
                     ' 1 keeps one rotated cell per column so DEVAM and DEVAMSIZ stay separate.
                     If q = 0 Or q = 2 Then

@@ -53,7 +53,7 @@ Partial Public Class Frm11PuantajHesapla
         ' Landscape A4 is 842 points wide. The 100 point top margin leaves room above the table
         ' that the 20 point margins elsewhere do not.
         belge = New Document(PageSize.A4.Rotate(), 20, 20, 100, 20)
-        PdfWriter.GetInstance(belge, New FileStream(pdfYolu.ToString(), FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(belge, New FileStream(pdfYolu, FileMode.OpenOrCreate))
         ' IDENTITY_H with an embedded font lets Turkish letters such as ı, ş and İ appear in the
         ' PDF.
         yaziTipi = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
@@ -107,14 +107,14 @@ Partial Public Class Frm11PuantajHesapla
                 For sutun = 0 To .ColumnCount - 1
                     Yazi = .Rows(satir).Cells(sutun).Value & ""
                     If sutun = 1 Then
-                        hucre = New PdfPCell(New Phrase(Yazi.ToString(), font5Kalin))
+                        hucre = New PdfPCell(New Phrase(Yazi, font5Kalin))
                     ElseIf sutun = 2 Then
                         ' Only the first 16 characters of column 2 are printed, so long names stay
                         ' on one line at 5 points.
                         Yazi = Mid(.Rows(satir).Cells(sutun).Value & "", 1, 16)
-                        hucre = New PdfPCell(New Phrase(Yazi.ToString(), font5Normal))
+                        hucre = New PdfPCell(New Phrase(Yazi, font5Normal))
                     Else
-                        hucre = New PdfPCell(New Phrase(Yazi.ToString(), font5Normal))
+                        hucre = New PdfPCell(New Phrase(Yazi, font5Normal))
                     End If
                     hucre.MinimumHeight = satirYuksekligi
                     hucre.HorizontalAlignment = Element.ALIGN_CENTER
@@ -237,7 +237,6 @@ Partial Public Class Frm11PuantajHesapla
             Dim tarihdonusumbir As Double
 
             Dim Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
-            Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn
             Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn
             Column1.HeaderText = "SIRA"
             Column1.FillWeight = 25

@@ -74,7 +74,7 @@ Partial Class Frm11PuantajHesapla
         Me.SATIREKLEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SATIRSİLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
-        Me.ımageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
         Me.GroupBox5.SuspendLayout()
@@ -714,11 +714,11 @@ Partial Class Frm11PuantajHesapla
         Me.SATIRSİLToolStripMenuItem.Size = New System.Drawing.Size(132, 22)
         Me.SATIRSİLToolStripMenuItem.Text = "SATIR SİL"
         '
-        'ımageList1
+        'ImageList1
         '
-        Me.ımageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
-        Me.ımageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ımageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Frm11PuantajHesapla
         '
@@ -803,7 +803,7 @@ Partial Class Frm11PuantajHesapla
     Friend WithEvents BtnDefterOlustur As System.Windows.Forms.Button
     Friend WithEvents BtnDefterPDFaktar As System.Windows.Forms.Button
     Friend WithEvents BarDef As System.Windows.Forms.ProgressBar
-    Friend WithEvents ımageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents SATIREKLEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SATIRSİLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -511,7 +511,7 @@ Partial Public Class Frm11PuantajHesapla
                 End If
 
 
-                cell = New PdfPCell(New Phrase(str.ToString(), font2))
+                cell = New PdfPCell(New Phrase(str, font2))
                 cell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
                 cell.VerticalAlignment = iTextSharp.text.Element.ALIGN_MIDDLE
                 cell.MinimumHeight = 15.0F

@@ -9,7 +9,7 @@ Partial Public Class Frm11PuantajHesapla
             ' Every value is sent as text of up to 255 characters and binds to the ? markers in
             ' order. Nothing or DBNull becomes an empty string, and dates take their
             ' current-culture text form.
-            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, CStr(değer & "")))
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, değer & ""))
         Next
         Return cmd
     End Function

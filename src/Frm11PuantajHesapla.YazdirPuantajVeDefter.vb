@@ -45,7 +45,7 @@ again:
         satirsay = GridPuantaj.Rows.Count
         kolonsay = GridPuantaj.Columns.Count - 1
         Dim document = New Document(PageSize.A4.Rotate, 20, 20, 65, 20)
-        PdfWriter.GetInstance(document, New FileStream(dosyaAdı.ToString, FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(document, New FileStream(dosyaAdı, FileMode.OpenOrCreate))
 
         If document.IsOpen = False Then
             document.Open()
@@ -119,14 +119,14 @@ again:
             For r = 0 To 3
                 Yazi = GridPuantaj.Rows(i).Cells(r).Value & ""
                 If r = 2 Then
-                    cell = New PdfPCell(New Phrase(Yazi.ToString, fontBold6))
+                    cell = New PdfPCell(New Phrase(Yazi, fontBold6))
                 Else
                     If r = 3 Then
                         If Len(Yazi) > 27 Then
                             Yazi = Mid(Yazi, 1, 27)
                         End If
                     End If
-                    cell = New PdfPCell(New Phrase(Yazi.ToString, font5k))
+                    cell = New PdfPCell(New Phrase(Yazi, font5k))
                 End If
                 cell.MinimumHeight = Yukseklik
                 cell.Rowspan = brt
@@ -145,11 +145,11 @@ again:
                     Yazi = GridPuantaj.Rows(i).Cells(colind).Value & ""
                     If colind = 4 Or colind = 5 Then
                         If Len(Yazi) > 15 Then Yazi = Mid(Yazi, 1, 15)
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, font5k))
+                        cell = New PdfPCell(New Phrase(Yazi, font5k))
                     ElseIf colind = GridPuantaj.ColumnCount - 3 Then
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, fontBold7))
+                        cell = New PdfPCell(New Phrase(Yazi, fontBold7))
                     ElseIf colind = GridPuantaj.ColumnCount - 2 Then
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, fontBold7))
+                        cell = New PdfPCell(New Phrase(Yazi, fontBold7))
                         ' The group's first row gets its own cell here. On the second row one cell
                         ' spans the remaining brt - 1 rows, and later rows add no cell.
                         If indi = IlkStr + 1 Then
@@ -166,14 +166,14 @@ again:
                                 alttoptan = alttoptan & vbNewLine & GridPuantaj.Rows(y).Cells(colind).Value & ""
                             End If
                         Next
-                        cell = New PdfPCell(New Phrase(alttoptan.ToString, font6k))
+                        cell = New PdfPCell(New Phrase(alttoptan, font6k))
                         If indi = IlkStr Then
                             cell.Rowspan = brt
                         ElseIf indi > IlkStr Then
                             GoTo atla
                         End If
                     Else
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, font6k))
+                        cell = New PdfPCell(New Phrase(Yazi, font6k))
                     End If
 
                     cell.MinimumHeight = Yukseklik

@@ -60,7 +60,7 @@ Partial Public Class Frm11PuantajHesapla
                     ' FileMode.OpenOrCreate does not truncate an existing file, so a shorter new
                     ' PDF would keep stale bytes at its end. The deletion pass above has to run
                     ' first for that reason.
-                    iTextSharp.text.pdf.PdfWriter.GetInstance(Doc, New FileStream(yenidosyaAdı.ToString, FileMode.OpenOrCreate))
+                    iTextSharp.text.pdf.PdfWriter.GetInstance(Doc, New FileStream(yenidosyaAdı, FileMode.OpenOrCreate))
                     Dim Table As iTextSharp.text.pdf.PdfPTable = New iTextSharp.text.pdf.PdfPTable(2)
                     Table.SpacingAfter = 1.0F
                     ' The usable width is 595 - 40 - 40 = 515 points. Split 2:13, that gives a

@@ -56,7 +56,7 @@ Başla:
         ' are 20.
         dokuman = New iTextSharp.text.Document(iTextSharp.text.PageSize.A4.Rotate(), 20.0F, 20.0F, 58.0F, 20.0F)
         'Tamgenişlik açısından orijinal A4 seçilip rotate edilmiştir.
-        iTextSharp.text.pdf.PdfWriter.GetInstance(dokuman, New System.IO.FileStream(path.ToString(), IO.FileMode.OpenOrCreate))
+        iTextSharp.text.pdf.PdfWriter.GetInstance(dokuman, New System.IO.FileStream(path, IO.FileMode.OpenOrCreate))
         bfTurkish = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", iTextSharp.text.pdf.BaseFont.IDENTITY_H, iTextSharp.text.pdf.BaseFont.EMBEDDED) 'Unicode olarak türkçe karakterler.
         sbaslik = New iTextSharp.text.Font(bfTurkish, 9, iTextSharp.text.Font.BOLD)
         HTabloFont = New iTextSharp.text.Font(bfTurkish, 8, iTextSharp.text.Font.BOLD)
@@ -120,9 +120,9 @@ sonraki:
                                 Yazi = .Rows(Sıra).Cells(STN).Value & ""
                             End If
                             If STN = 3 Then 'görevi eklendi
-                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi.ToString, Tabloİzİn))
+                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi, Tabloİzİn))
                             Else
-                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi.ToString, TabloFByazı))
+                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi, TabloFByazı))
                             End If
                             NewCell.MinimumHeight = G
                             NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
@@ -280,7 +280,6 @@ Son:
             .Columns.Clear()
 
             Dim Kolon As New DataGridViewTextBoxColumn
-            Kolon = New DataGridViewTextBoxColumn
             Kolon.HeaderText = "TCKN"
             Kolon.FillWeight = 25
             Kolon.ReadOnly = True
@@ -516,7 +515,6 @@ Başa:
             .Columns.Clear()
             'SÜTUNLAR TEK TEK EKLENİYOR
             Dim AnaKolon As New DataGridViewTextBoxColumn
-            AnaKolon = New DataGridViewTextBoxColumn
             AnaKolon.FillWeight = 25
             AnaKolon.HeaderText = "SIRA"
             .Columns.Add(AnaKolon)
