@@ -184,7 +184,7 @@ Partial Public Class Frm11PuantajHesapla
     Dim RowindPTJ As Integer
 #End Region
 
-#Region "PDF VERGİ LİSTESİ"
+#Region "PDF Değişkenleri"
     Dim Yazi As String
     ''' <summary>
     ''' Dispose does not close this document or its writer. Whatever opens them is responsible for
