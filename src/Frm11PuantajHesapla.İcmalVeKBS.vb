@@ -56,8 +56,8 @@ Başla:
         ' are 20.
         dokuman = New iTextSharp.text.Document(iTextSharp.text.PageSize.A4.Rotate(), 20.0F, 20.0F, 58.0F, 20.0F)
         'Tamgenişlik açısından orijinal A4 seçilip rotate edilmiştir.
-        iTextSharp.text.pdf.PdfWriter.GetInstance(dokuman, New System.IO.FileStream(path.ToString(), IO.FileMode.OpenOrCreate))
-        bfTurkish = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", "Identity-H", True) 'Unicode olarak türkçe karakterler.
+        iTextSharp.text.pdf.PdfWriter.GetInstance(dokuman, New System.IO.FileStream(path, IO.FileMode.OpenOrCreate))
+        bfTurkish = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", iTextSharp.text.pdf.BaseFont.IDENTITY_H, iTextSharp.text.pdf.BaseFont.EMBEDDED) 'Unicode olarak türkçe karakterler.
         sbaslik = New iTextSharp.text.Font(bfTurkish, 9, iTextSharp.text.Font.BOLD)
         HTabloFont = New iTextSharp.text.Font(bfTurkish, 8, iTextSharp.text.Font.BOLD)
         TabloHByazı = New iTextSharp.text.Font(bfTurkish, 6, iTextSharp.text.Font.BOLD)
@@ -120,14 +120,13 @@ sonraki:
                                 Yazi = .Rows(Sıra).Cells(STN).Value & ""
                             End If
                             If STN = 3 Then 'görevi eklendi
-                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi.ToString, Tabloİzİn))
+                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi, Tabloİzİn))
                             Else
-                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi.ToString, TabloFByazı))
+                                NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(Yazi, TabloFByazı))
                             End If
                             NewCell.MinimumHeight = G
-                            ' In iTextSharp, 1 is centre and 5 is middle.
-                            NewCell.HorizontalAlignment = 1
-                            NewCell.VerticalAlignment = 5
+                            NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+                            NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_MIDDLE
                             Satırİçeriği = .Rows(0).Cells(STN).Value & ""
                             ' Shading follows the day name in header row 0 for that column, so a
                             ' Saturday or Sunday column is yellow in every staff row.
@@ -151,7 +150,7 @@ sonraki:
 
         Dim imzatablo As iTextSharp.text.pdf.PdfPTable
         imzatablo = New iTextSharp.text.pdf.PdfPTable(3)
-        imzatablo.HorizontalAlignment = 0
+        imzatablo.HorizontalAlignment = iTextSharp.text.Element.ALIGN_LEFT
         imzatablo.WidthPercentage = 100
         imzatablo.SpacingBefore = 10
         imzatablo.SpacingAfter = 10
@@ -165,8 +164,8 @@ sonraki:
 
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(vbNewLine & "DÜZENLEYEN" & vbNewLine & DüzenAdSoyad & vbNewLine & DüzenÜnvan, TabloFByazı))
         NewCell.MinimumHeight = 10
-        NewCell.HorizontalAlignment = 1
-        NewCell.VerticalAlignment = 1
+        NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
@@ -174,15 +173,15 @@ sonraki:
         Dim hücreİçYükseklik As Single = 10
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(hücreİçAciklama, TabloFByazı))
         NewCell.MinimumHeight = hücreİçYükseklik
-        NewCell.HorizontalAlignment = 1
-        NewCell.VerticalAlignment = 1
+        NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", TabloFByazı))
         NewCell.MinimumHeight = hücreİçYükseklik
-        NewCell.HorizontalAlignment = 1
-        NewCell.VerticalAlignment = 1
+        NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
@@ -205,14 +204,14 @@ sonraki:
             Exit Sub
         End If
 
-        KBSaktar2()
+        KBSaktar()
     End Sub
 
     ''' <summary>
     ''' Rebuilds GridKBS from GridPuantaj and writes it to an .xls file: headers in row 1, one row
     ''' per TCKN and KBS code.
     ''' </summary>
-    Sub KBSaktar2()
+    Sub KBSaktar()
 
         Dim KBS_DosyaİSİM As String = PuantajYılı & "_" & PuantajAyı & "_KBS_aktarim_dosyasi"
         Dim KBSDosyaKonumu As String = ""
@@ -280,28 +279,27 @@ Son:
             .Rows.Clear()
             .Columns.Clear()
 
-            Dim GK001 As New DataGridViewTextBoxColumn
-            GK001 = New DataGridViewTextBoxColumn
-            GK001.HeaderText = "TCKN"
-            GK001.FillWeight = 25
-            GK001.ReadOnly = True
-            .Columns.Add(GK001)
+            Dim Kolon As New DataGridViewTextBoxColumn
+            Kolon.HeaderText = "TCKN"
+            Kolon.FillWeight = 25
+            Kolon.ReadOnly = True
+            .Columns.Add(Kolon)
 
-            GK001 = New DataGridViewTextBoxColumn
-            GK001.HeaderText = "Veri Tip"
-            GK001.FillWeight = 40
-            GK001.ReadOnly = True
-            .Columns.Add(GK001)
+            Kolon = New DataGridViewTextBoxColumn
+            Kolon.HeaderText = "Veri Tip"
+            Kolon.FillWeight = 40
+            Kolon.ReadOnly = True
+            .Columns.Add(Kolon)
 
             ' Day columns in GridPuantaj run from index 6 to ColumnCount - 4. With 40 columns that
             ' gives 31 columns, Gun1 to Gun31, with column 6 as Gun1.
             For Sütun = 6 To GridPuantaj.ColumnCount - 4
-                GK001 = New DataGridViewTextBoxColumn
-                GK001.HeaderText = "Gun" & Sütun - 5
-                GK001.FillWeight = 40
-                GK001.ReadOnly = True
+                Kolon = New DataGridViewTextBoxColumn
+                Kolon.HeaderText = "Gun" & Sütun - 5
+                Kolon.FillWeight = 40
+                Kolon.ReadOnly = True
 
-                .Columns.Add(GK001)
+                .Columns.Add(Kolon)
             Next
 
         End With
@@ -517,15 +515,14 @@ Başa:
             .Columns.Clear()
             'SÜTUNLAR TEK TEK EKLENİYOR
             Dim AnaKolon As New DataGridViewTextBoxColumn
-            AnaKolon = New DataGridViewTextBoxColumn
             AnaKolon.FillWeight = 25
             AnaKolon.HeaderText = "SIRA"
             .Columns.Add(AnaKolon)
 
-            Dim AnaKolon999 As New DataGridViewCheckBoxColumn
-            AnaKolon999.FillWeight = 25
-            AnaKolon999.HeaderText = "SEÇ"
-            .Columns.Add(AnaKolon999)
+            Dim SeçKolonu As New DataGridViewCheckBoxColumn
+            SeçKolonu.FillWeight = 25
+            SeçKolonu.HeaderText = "SEÇ"
+            .Columns.Add(SeçKolonu)
 
             AnaKolon = New DataGridViewTextBoxColumn
             AnaKolon.FillWeight = 60
@@ -595,8 +592,8 @@ Başa:
                 .Columns(x).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
         End With
-        ' PersonelAl1 is called only once every column is in place.
-        PersonelAl1()
+        ' PersonelAl is called only once every column is in place.
+        PersonelAl()
     End Sub
 
 

@@ -19,7 +19,6 @@ Partial Public Class Frm11PuantajHesapla
             .DefaultCellStyle.WrapMode = DataGridViewTriState.True
             'Veri Giriş Tablosunun Kolonlarını hazırlıyoruz.
             Dim Kolon As New DataGridViewTextBoxColumn
-            Kolon = New DataGridViewTextBoxColumn
             With Kolon
                 .HeaderText = "SIRA NO"
                 .Width = 25
@@ -273,7 +272,7 @@ Partial Public Class Frm11PuantajHesapla
         Me.Cursor = Cursors.Default
 
     End Sub
-    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+    Private Sub BtnDefterKapat_Click(sender As Object, e As EventArgs) Handles BtnDefterKapat.Click
         Me.Close()
     End Sub
     Private Sub BtnDefterPDFaktar_Click(sender As Object, e As EventArgs) Handles BtnDefterPDFaktar.Click
@@ -457,10 +456,10 @@ DEMO:   Exit Sub
         pdfDoc.Add(table)
 
         '####################################################
-        Dim adresBasliklar As New PdfPTable(ToplamTabloSütunSayısı)
-        adresBasliklar.WidthPercentage = 100
-        adresBasliklar.TotalWidth = pdfDoc.PageSize.Width - pdfDoc.LeftMargin - pdfDoc.RightMargin
-        adresBasliklar.LockedWidth = True
+        Dim sütunBaşlıkları As New PdfPTable(ToplamTabloSütunSayısı)
+        sütunBaşlıkları.WidthPercentage = 100
+        sütunBaşlıkları.TotalWidth = pdfDoc.PageSize.Width - pdfDoc.LeftMargin - pdfDoc.RightMargin
+        sütunBaşlıkları.LockedWidth = True
 
         Dim SutunGenislikleri(0 To ToplamTabloSütunSayısı - 1) As Integer
 
@@ -485,7 +484,7 @@ DEMO:   Exit Sub
                 SutunGenislikleri(c) = 1
             End If
         Next
-        adresBasliklar.SetWidths(SutunGenislikleri)
+        sütunBaşlıkları.SetWidths(SutunGenislikleri)
         Dim TabloDegeri As String = ""
 
         Yazi = ""
@@ -495,7 +494,7 @@ DEMO:   Exit Sub
                 Yazi = .Columns(j).HeaderText & ""
                 TabloDegeri = .Rows(0).Cells(j).Value & ""
 
-                Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi.ToString(), ByazKucStil))
+                Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi, ByazKucStil))
                 cell3.HorizontalAlignment = PdfPCell.ALIGN_CENTER
                 cell3.VerticalAlignment = PdfPCell.ALIGN_MIDDLE
                 cell3.BorderWidth = 0.2
@@ -521,7 +520,7 @@ DEMO:   Exit Sub
                 If TabloDegeri = "Cmt" Or TabloDegeri = "Paz" Then
                     cell3.BackgroundColor = New BaseColor(Color.Yellow)
                 End If
-                adresBasliklar.AddCell(cell3)
+                sütunBaşlıkları.AddCell(cell3)
             Next
             For q As Integer = 0 To 2
                 ' Only the day columns are copied here: from index 6 up to the column just before
@@ -532,7 +531,7 @@ DEMO:   Exit Sub
                     If q = 2 And Yazi = "" Then Yazi = " " ' this iTextSharp port drops the text above a wholly empty row
                     TabloDegeri = .Rows(0).Cells(j).Value & ""
 
-                    Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi.ToString(), ByazKucStil))
+                    Dim cell3 As PdfPCell = New PdfPCell(New Phrase(Yazi, ByazKucStil))
                     ' Day names (row 0) and holiday notes (row 2) cover both columns of a day. Row
                     ' 1 keeps one rotated cell per column so DEVAM and DEVAMSIZ stay separate.
                     If q = 0 Or q = 2 Then
@@ -552,13 +551,13 @@ DEMO:   Exit Sub
                     If TabloDegeri = "Cmt" Or TabloDegeri = "Paz" Then
                         cell3.BackgroundColor = New BaseColor(Color.Yellow)
                     End If
-                    adresBasliklar.AddCell(cell3)
+                    sütunBaşlıkları.AddCell(cell3)
 
                 Next
             Next
         End With
 
-        pdfDoc.Add(adresBasliklar)
+        pdfDoc.Add(sütunBaşlıkları)
 
         'Sayfa numarasıyla birlikte sayfa sayısını belirt
         Dim fontSize As Integer = 6

@@ -33,9 +33,9 @@ Partial Public Class Frm11PuantajHesapla
     End Sub
     Private Sub BtnHesapla_Click(sender As System.Object, e As System.EventArgs) Handles BtnHesapla.Click
         BtnYazdirPuantaj.Enabled = False
-        Button1.Enabled = False
+        BtnYazdirİcmal.Enabled = False
         BtnKBSaktar.Enabled = False
-        Button5.Enabled = False
+        BtnPuantajKaydet.Enabled = False
         BtnPDFögretmen.Enabled = False
         ÜcretliArtıkNOR = 0
         ÜcretliArtıkDYK = 0
@@ -51,9 +51,9 @@ Partial Public Class Frm11PuantajHesapla
             ' they stay disabled from the start of this click.
             If GridPuantaj.Rows.Count > 3 Then
                 BtnYazdirPuantaj.Enabled = True
-                Button1.Enabled = True
+                BtnYazdirİcmal.Enabled = True
                 BtnKBSaktar.Enabled = True
-                Button5.Enabled = True
+                BtnPuantajKaydet.Enabled = True
                 BtnPDFögretmen.Enabled = True
             End If
             '*******************************************************
@@ -62,9 +62,9 @@ Partial Public Class Frm11PuantajHesapla
             For v As Integer = 6 To N
                 ' Keeps characters 1–2 and 4–5 and drops the separator at position 3, so a header
                 ' "ab.cd" becomes "abcd".
-                Dim AA As String = Mid(.Columns(v).HeaderText, 1, 2)
-                Dim BB As String = Mid(.Columns(v).HeaderText, 4, 2)
-                GridPuantaj.Columns(v).HeaderText = AA & BB
+                Dim Gün As String = Mid(.Columns(v).HeaderText, 1, 2)
+                Dim Ay As String = Mid(.Columns(v).HeaderText, 4, 2)
+                GridPuantaj.Columns(v).HeaderText = Gün & Ay
             Next
             '*******************************************************
             For kk As Integer = 0 To .ColumnCount - 1
@@ -82,13 +82,13 @@ Partial Public Class Frm11PuantajHesapla
                 .Rows(SS).Cells(8).Value = "" 'eklenen ekders sıfrlanıyor
             Next
             '''''''''''''''''''''''''''''''''''''''''''''''
-            Zbar1.Maximum = pSay
-            Zbar1.Minimum = 0
-            Zbar1.Value = 0
+            BarHesapla.Maximum = pSay
+            BarHesapla.Minimum = 0
+            BarHesapla.Value = 0
             Dim y As Integer = .Rows.Count - 1
             For satır As Integer = 0 To y
                 If .Rows(satır).Cells(1).Value = True Then
-                    Zbar1.Value += 1
+                    BarHesapla.Value += 1
                     .Rows(satır).Selected = True
                     ' CurrentCell is set first because Rowind is read from it and DTgöster runs
                     ' after.
@@ -132,9 +132,9 @@ Partial Public Class Frm11PuantajHesapla
                 End If
             Next
         End With
-        ' This enables Button5 at more than two rows, a lower limit than the click handler uses
+        ' This enables BtnPuantajKaydet at more than two rows, a lower limit than the click handler uses
         ' for its buttons.
-        If GridPuantaj.Rows.Count > 2 Then Button5.Enabled = True
+        If GridPuantaj.Rows.Count > 2 Then BtnPuantajKaydet.Enabled = True
     End Sub
     Public Sub AylıkPuantajHesaplama()
         Cursor = Cursors.WaitCursor

@@ -5,13 +5,13 @@ Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
     Public Sub YazdirPuantaj()
-        Dim Da As String = "ekderspuantaj"
+        Dim DosyaÖneki As String = "ekderspuantaj"
         Dim iDosyaAdı As Integer = 0
         Dim dosyaAdı As String
 ' Any failure while clearing an existing file moves on to the next numbered name, e.g. from
 ' ekderspuantaj0.pdf to ekderspuantaj1.pdf, until a name is free or can be deleted.
 again:
-        dosyaAdı = Application.StartupPath + "\" + Da + iDosyaAdı.ToString + ".pdf"
+        dosyaAdı = Application.StartupPath + "\" + DosyaÖneki + iDosyaAdı.ToString + ".pdf"
         Try
             If (System.IO.File.Exists(dosyaAdı)) Then
                 ' The existing file is opened in its viewer and a viewer process that is returned
@@ -29,7 +29,7 @@ again:
         Dim YapılanGöreviToplamDerSaati As Integer = 0
         Dim SutunBaslangic = 6
         Dim Yukseklik = Val(TxtStrYük.Text)
-        Dim baseFont As iTextSharp.text.pdf.BaseFont = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, True)
+        Dim baseFont As iTextSharp.text.pdf.BaseFont = iTextSharp.text.pdf.BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
         Dim fontSari As New Font(baseFont, 13, iTextSharp.text.Font.BOLD)
         Dim fontSari11 As New Font(baseFont, 11, iTextSharp.text.Font.BOLD)
         Dim font8 As New Font(baseFont, 9, iTextSharp.text.Font.BOLD)
@@ -45,7 +45,7 @@ again:
         satirsay = GridPuantaj.Rows.Count
         kolonsay = GridPuantaj.Columns.Count - 1
         Dim document = New Document(PageSize.A4.Rotate, 20, 20, 65, 20)
-        PdfWriter.GetInstance(document, New FileStream(dosyaAdı.ToString, FileMode.OpenOrCreate))
+        PdfWriter.GetInstance(document, New FileStream(dosyaAdı, FileMode.OpenOrCreate))
 
         If document.IsOpen = False Then
             document.Open()
@@ -89,11 +89,11 @@ again:
         ' Rows 0 and 1 are header rows, so staff rows start at index 2; the grid needs at least
         ' three rows. Consecutive rows with the same column 1 value form one group of brt rows.
         Do
-            Dim SutunAdi As String = GridPuantaj.Rows(i).Cells(1).Value
+            Dim GrupTCNO As String = GridPuantaj.Rows(i).Cells(1).Value
             Dim brt = 1
             Dim r As Integer
             For r = i + 1 To GridPuantaj.Rows.Count - 1
-                If SutunAdi = GridPuantaj.Rows(r).Cells(1).Value Then
+                If GrupTCNO = GridPuantaj.Rows(r).Cells(1).Value Then
                     brt = brt + 1
                 Else
                     Exit For
@@ -119,14 +119,14 @@ again:
             For r = 0 To 3
                 Yazi = GridPuantaj.Rows(i).Cells(r).Value & ""
                 If r = 2 Then
-                    cell = New PdfPCell(New Phrase(Yazi.ToString, fontBold6))
+                    cell = New PdfPCell(New Phrase(Yazi, fontBold6))
                 Else
                     If r = 3 Then
                         If Len(Yazi) > 27 Then
                             Yazi = Mid(Yazi, 1, 27)
                         End If
                     End If
-                    cell = New PdfPCell(New Phrase(Yazi.ToString, font5k))
+                    cell = New PdfPCell(New Phrase(Yazi, font5k))
                 End If
                 cell.MinimumHeight = Yukseklik
                 cell.Rowspan = brt
@@ -145,11 +145,11 @@ again:
                     Yazi = GridPuantaj.Rows(i).Cells(colind).Value & ""
                     If colind = 4 Or colind = 5 Then
                         If Len(Yazi) > 15 Then Yazi = Mid(Yazi, 1, 15)
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, font5k))
+                        cell = New PdfPCell(New Phrase(Yazi, font5k))
                     ElseIf colind = GridPuantaj.ColumnCount - 3 Then
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, fontBold7))
+                        cell = New PdfPCell(New Phrase(Yazi, fontBold7))
                     ElseIf colind = GridPuantaj.ColumnCount - 2 Then
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, fontBold7))
+                        cell = New PdfPCell(New Phrase(Yazi, fontBold7))
                         ' The group's first row gets its own cell here. On the second row one cell
                         ' spans the remaining brt - 1 rows, and later rows add no cell.
                         If indi = IlkStr + 1 Then
@@ -166,14 +166,14 @@ again:
                                 alttoptan = alttoptan & vbNewLine & GridPuantaj.Rows(y).Cells(colind).Value & ""
                             End If
                         Next
-                        cell = New PdfPCell(New Phrase(alttoptan.ToString, font6k))
+                        cell = New PdfPCell(New Phrase(alttoptan, font6k))
                         If indi = IlkStr Then
                             cell.Rowspan = brt
                         ElseIf indi > IlkStr Then
                             GoTo atla
                         End If
                     Else
-                        cell = New PdfPCell(New Phrase(Yazi.ToString, font6k))
+                        cell = New PdfPCell(New Phrase(Yazi, font6k))
                     End If
 
                     cell.MinimumHeight = Yukseklik
@@ -201,21 +201,21 @@ atla:
         Loop
 
         Dim pdftable As New PdfPTable(1)
-        pdftable.HorizontalAlignment = 0 'Align-0=Left
+        pdftable.HorizontalAlignment = Element.ALIGN_LEFT
         pdftable.TotalWidth = document.PageSize.Width - document.LeftMargin - document.RightMargin
         pdftable.LockedWidth = True
 
 
         Dim StrTop As String = "Yukarıdaki görevlilerce " & PuantajAyı & "-" & PuantajYılı & " ayında toplam " & YapılanGöreviToplamDerSaati & " saat ekders okutulmuştur."
         cell = New PdfPCell(New Phrase(StrTop, fontBold8))
-        cell.HorizontalAlignment = 0 'Align-0=Left
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_LEFT
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable.AddCell(cell)
         document.Add(pdftable)
 
         Dim pdftable2 As New PdfPTable(3)
-        pdftable2.HorizontalAlignment = 0 'Align-0=Left
+        pdftable2.HorizontalAlignment = Element.ALIGN_LEFT
         pdftable2.WidthPercentage = 100
         pdftable2.SpacingBefore = 10.0F
         pdftable2.SpacingAfter = 10.0F
@@ -226,8 +226,8 @@ atla:
         pdftable2.SetWidths(widths)
         cell = New PdfPCell(New Phrase(vbNewLine & "DÜZENLEYEN" & vbNewLine & DüzenAdSoyad & vbNewLine & DüzenÜnvan, font8k))
         cell.MinimumHeight = 10
-        cell.HorizontalAlignment = 1 'Center
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable2.AddCell(cell)
 
@@ -235,14 +235,14 @@ atla:
         Dim YkseltiOrt As Single = 10
         cell = New PdfPCell(New Phrase(StrOrt, font6k))
         cell.MinimumHeight = YkseltiOrt
-        cell.HorizontalAlignment = 1 'Center
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable2.AddCell(cell)
         cell = New PdfPCell(New Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", font8k))
         cell.MinimumHeight = YkseltiOrt
-        cell.HorizontalAlignment = 1 'Center
-        cell.VerticalAlignment = 1 'Center
+        cell.HorizontalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = Element.ALIGN_CENTER
         cell.Border = 0
         pdftable2.AddCell(cell)
         document.Add(pdftable2)

@@ -238,7 +238,7 @@ Partial Public Class Frm11PuantajHesapla
         'SEÇİLİ ÖĞRETMEN İÇİN SATIR EKLER
 
         Dim f As Frm11PuantajSatırekle
-        Dim AtmaBilgisi As DialogResult
+        Dim Sonuç As DialogResult
 
         With GridPuantaj
 
@@ -252,12 +252,10 @@ Partial Public Class Frm11PuantajHesapla
         End With
 
         f = New Frm11PuantajSatırekle
-        AtmaBilgisi = f.ShowDialog
+        Sonuç = f.ShowDialog
 
         ' This handler does not recompute the totals.
-        If AtmaBilgisi = Windows.Forms.DialogResult.OK Then
-            Dim sırano As String() = New String() {pSıraNo.ToString}
-
+        If Sonuç = Windows.Forms.DialogResult.OK Then
             GridPuantaj.Rows.Insert(RowindPTJ)
             GridPuantaj.Rows(RowindPTJ).Cells(0).Value = pSıraNo
             GridPuantaj.Rows(RowindPTJ).Cells(1).Value = pTCNO
@@ -293,7 +291,7 @@ Partial Public Class Frm11PuantajHesapla
         End With
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub BtnPuantajKapat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPuantajKapat.Click
         Me.Close()
     End Sub
 

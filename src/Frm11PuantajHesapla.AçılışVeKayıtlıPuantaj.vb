@@ -9,10 +9,10 @@ Partial Public Class Frm11PuantajHesapla
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
+    Private Sub BtnKayıtlıPuantajAl_Click(sender As System.Object, e As System.EventArgs) Handles BtnKayıtlıPuantajAl.Click
         On Error GoTo hata
         Me.Cursor = Cursors.WaitCursor
-        Button5.Enabled = False
+        BtnPuantajKaydet.Enabled = False
 
         ' Each period is read from its own table, named PuantajYılı and PuantajAyı joined by an
         ' underscore.
@@ -26,12 +26,12 @@ Partial Public Class Frm11PuantajHesapla
 
         With GridPuantaj
             For j = 6 To .ColumnCount - 4
-                Dim Ay As String = Mid(.Columns.Item(j).HeaderText, 1, 2)
-                Dim gn As String = Mid(.Columns.Item(j).HeaderText, 4, 2)
+                Dim Gün As String = Mid(.Columns.Item(j).HeaderText, 1, 2)
+                Dim Ay As String = Mid(.Columns.Item(j).HeaderText, 4, 2)
 
-                ' Keeps characters 1-2 and 4-5 and drops the third, e.g. a header "03/07" becomes
-                ' "0307". GridVeriAl builds field names from this text.
-                GridPuantaj.Columns.Item(j).HeaderText = Ay & gn
+                ' Keeps characters 1-2 and 4-5 and drops the third, e.g. a header "01.03.2024"
+                ' becomes "0103". GridVeriAl builds field names from this text.
+                GridPuantaj.Columns.Item(j).HeaderText = Gün & Ay
             Next j
         End With
         Application.DoEvents()
@@ -43,10 +43,10 @@ Partial Public Class Frm11PuantajHesapla
             ' The progress bar appears only with at least two teachers, and Maximum equals the
             ' last k.
             If .Rows.Count - 1 > 0 Then
-                Bar2.Maximum = .Rows.Count - 1
-                Bar2.Minimum = 0
-                Bar2.Value = 0
-                Bar2.Visible = True
+                BarKayıtlıPuantaj.Maximum = .Rows.Count - 1
+                BarKayıtlıPuantaj.Minimum = 0
+                BarKayıtlıPuantaj.Value = 0
+                BarKayıtlıPuantaj.Visible = True
             End If
             For k = 0 To .Rows.Count - 1
                 GridKodAl(.Rows.Item(k).Cells(1).Value)
@@ -64,7 +64,7 @@ Partial Public Class Frm11PuantajHesapla
                     GridPuantaj.Rows.Item(Idx).Cells(5).Value = GridKodlar.Rows.Item(j).Cells(1).Value
 
                 Next j
-                Bar2.Value = k
+                BarKayıtlıPuantaj.Value = k
                 Application.DoEvents()
             Next k
         End With
@@ -80,12 +80,12 @@ Partial Public Class Frm11PuantajHesapla
 
 
         AylıkPuantajToplamGenel2()
-        Bar2.Visible = False
+        BarKayıtlıPuantaj.Visible = False
         If GridPuantaj.Rows.Count > 3 Then
             BtnYazdirPuantaj.Enabled = True
-            Button1.Enabled = True
+            BtnYazdirİcmal.Enabled = True
             BtnKBSaktar.Enabled = True
-            Button5.Enabled = True
+            BtnPuantajKaydet.Enabled = True
             BtnPDFögretmen.Enabled = True
             MsgBox("Kayıtlı olan " & AktifTabloAdı & " puantajı alındı.", vbInformation, "BİLGİ")
         Else
@@ -121,8 +121,7 @@ hata:
         Komut.Parameters.Append(Komut.CreateParameter("kod", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, kKOD & ""))
 
 
-        ' 2 and 3 are adOpenDynamic and adLockOptimistic.
-        rs.Open(Komut, , 2, 3)
+        rs.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' EOF and BOF both true means no matching record, so the grid row keeps its current
         ' values.
         If rs.EOF And rs.BOF Then
@@ -139,7 +138,7 @@ hata:
                     For j = 6 To .ColumnCount - 4
                         Dim FldTarh As String
                         ' The field name is the column header followed by that column's row-0
-                        ' text, so the header reformat in Button6_Click must already have run. A
+                        ' text, so the header reformat in BtnKayıtlıPuantajAl_Click must already have run. A
                         ' name with no matching field makes ADO raise an error.
                         FldTarh = .Columns(j).HeaderText & .Rows.Item(0).Cells(j).Value & ""
                         .Rows.Item(kRow).Cells(j).Value = rs.Fields(FldTarh).Value & ""
@@ -167,7 +166,7 @@ hata:
 
             ' Table names cannot be bound as parameters, so AktifTabloAdı is concatenated into the
             ' query.
-            rs.Open(Sorgu, connA, 2, 3)
+            rs.Open(Sorgu, connA, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.EOF And rs.BOF Then
             Else
                 rs.MoveFirst()
@@ -201,8 +200,7 @@ hata:
 
     End Sub
     Public Sub GridKodAl(kTCNO As String)
-        Dim GP = GridKodlar
-        GP.Rows.Clear()
+        GridKodlar.Rows.Clear()
 
         rs0 = New ADODB.Recordset
         Dim Sorgu As String = "Select * from " & AktifTabloAdı & " where tcno=?"
@@ -211,12 +209,12 @@ hata:
         Komut.CommandText = Sorgu
         Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, kTCNO & ""))
 
-        rs0.Open(Komut, , 2, 3)
+        rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs0.EOF And rs0.BOF Then
         Else
             rs0.MoveFirst()
             While Not rs0.EOF
-                With GP
+                With GridKodlar
                     Dim RowIdx As Integer
                     RowIdx = .Rows.Count
                     For k = 0 To .Rows.Count - 1
@@ -239,10 +237,9 @@ hata:
 
         rs0.Close()
         rs0 = Nothing
-        GP.Sort(GP.Columns(0), ListSortDirection.Ascending)
-        GP = Nothing
+        GridKodlar.Sort(GridKodlar.Columns(0), ListSortDirection.Ascending)
     End Sub
-    Private Sub SortByPriorityAndDesigner(
+    Private Sub İlkHücreyeGöreSırala(
                                     ByVal comparer As System.Collections.IComparer, DGV As DataGridView)
 
 
@@ -265,7 +262,7 @@ hata:
         End Function
     End Class
     Sub AylıkPuantajToplamGenel2()
-        Dim ADIx As String = ""
+        Dim BlokTCNO As String = ""
         Dim RowSnc As Integer = 0
         Dim RowBasla As Integer
         Dim RowPls As Integer
@@ -277,14 +274,14 @@ hata:
                 ' A "500" row opens a teacher's block. Later rows with the same tcno are summed
                 ' into it until the next "500" row or the next tcno.
                 If .Rows.Item(j).Cells(4).Value = "500" Then
-                    ADIx = .Rows.Item(j).Cells(1).Value
+                    BlokTCNO = .Rows.Item(j).Cells(1).Value
                     RowSnc = j
                     RowPls = j + 1
                     Genel = 0
                 Else
                     ' A saved month has no "500" rows: a teacher's block starts at the first code row.
-                    If ADIx <> Convert.ToString(.Rows.Item(j).Cells(1).Value) Then ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) : RowPls = j : Genel = 0
-                    If ADIx = Convert.ToString(.Rows.Item(j).Cells(1).Value) Then
+                    If BlokTCNO <> Convert.ToString(.Rows.Item(j).Cells(1).Value) Then BlokTCNO = Convert.ToString(.Rows.Item(j).Cells(1).Value) : RowPls = j : Genel = 0
+                    If BlokTCNO = Convert.ToString(.Rows.Item(j).Cells(1).Value) Then
                         RowSnc = 0
                         For h = 0 To .ColumnCount - 1
                             ' Adds every column after 5 except the last, which holds the
@@ -383,7 +380,7 @@ hata:
             Dim Grdrow = .Rows.Count + 1
 
 
-            rs.Open(Sorgu, conn, 2, 3)
+            rs.Open(Sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.EOF And rs.EOF Then
             Else
                 rs.MoveFirst()
@@ -410,17 +407,17 @@ hata:
         End With
         StrYaz()
     End Sub
-    Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
+    Private Sub BtnDur_Click(sender As System.Object, e As System.EventArgs) Handles BtnDur.Click
         DurDur = True
     End Sub
 
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+    Private Sub BtnYazdirİcmal_Click(sender As System.Object, e As System.EventArgs) Handles BtnYazdirİcmal.Click
         Yazdırİcmal()
     End Sub
 
     Sub AddHeaderToPDFİcmal(KayıtDosyaAdi As String)
-        Dim PdfBasilacakYazici = False
+        Dim DosyaVar = False
         Dim XSayfa = 0
         Dim XSayfaSayısı = 0
         Dim pdfstring As String = String.Empty
@@ -440,8 +437,8 @@ hata:
         Dim PDF_YolDosyaAdi = Application.StartupPath & "\" &
             "ekders_puantaj_icmal" & CStr(i) & ".pdf"
         Try
-            PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
-            If PdfBasilacakYazici = True Then
+            DosyaVar = File.Exists(PDF_YolDosyaAdi)
+            If DosyaVar = True Then
                 Dim Result As System.Diagnostics.Process
                 Result = Process.Start(PDF_YolDosyaAdi)
                 If Result IsNot Nothing Then Result.Kill() : Result.WaitForExit()
@@ -461,12 +458,12 @@ hata:
         ' A4 is rotated to landscape, with 20pt margins on every side.
         pdfDoc = New iTextSharp.text.Document(PageSize.A4.Rotate, 20, 20, 20, 20)
         pdfyazar = PdfWriter.GetInstance(pdfDoc, New FileStream(PDF_YolDosyaAdi, FileMode.OpenOrCreate))
-        arial = BaseFont.CreateFont("C:\windows\fonts\arial.ttf", "Identity-H", True)
-        font0 = New Font(arial, 18, 1)
-        font1 = New Font(arial, 8, 1)
-        font2 = New Font(arial, 7, 1)
-        font3 = New Font(arial, 7, 0)
-        font4 = New Font(arial, 6, 0)
+        arial = BaseFont.CreateFont("C:\windows\fonts\arial.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
+        font0 = New Font(arial, 18, iTextSharp.text.Font.BOLD)
+        font1 = New Font(arial, 8, iTextSharp.text.Font.BOLD)
+        font2 = New Font(arial, 7, iTextSharp.text.Font.BOLD)
+        font3 = New Font(arial, 7, iTextSharp.text.Font.NORMAL)
+        font4 = New Font(arial, 6, iTextSharp.text.Font.NORMAL)
 
         With pdfDoc
             .AddCreationDate()
@@ -524,13 +521,13 @@ hata:
             sayfaBoyutu = reader.GetPageSizeWithRotation(1)
             Dim demoAkışı As New FileStream(pdfOpath, FileMode.Create)
             stamper = New PdfStamper(reader, demoAkışı)
-            PdfBasilacakYazici = File.Exists(jpegPath)
+            DosyaVar = File.Exists(jpegPath)
             ' Without img.jpg the report is refused and the intermediate file is deleted.
-            If PdfBasilacakYazici = False Then
+            If DosyaVar = False Then
                 MsgBox("Programı DEMO olarak çalıştırdığınız için raporlar bölümünü kullanamazsınız.", vbCritical, "UYARI")
                 demoAkışı.Close()
-                PdfBasilacakYazici = File.Exists(PDF_YolDosyaAdi)
-                If PdfBasilacakYazici = True Then
+                DosyaVar = File.Exists(PDF_YolDosyaAdi)
+                If DosyaVar = True Then
                     File.Delete(PDF_YolDosyaAdi)
                 End If
             Else
@@ -579,13 +576,13 @@ hata:
     Private Sub PDF_üst_baslikİcmal(xSayfaSayısı As Integer)
 
         ' These fonts are created on every call, so once per output page.
-        Dim bfTimes As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", "Identity-H", True)
+        Dim bfTahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
-        Dim font1 = New Font(bfTimes, 14, 1)
-        Dim font2 = New Font(bfTimes, 13, 1)
-        Dim font3 = New Font(bfTimes, 9, 1)
-        Dim font4 = New Font(bfTimes, 6, 1)
-        Dim font5 = New Font(bfTimes, 6, 0)
+        Dim font1 = New Font(bfTahoma, 14, 1)
+        Dim font2 = New Font(bfTahoma, 13, 1)
+        Dim font3 = New Font(bfTahoma, 9, 1)
+        Dim font4 = New Font(bfTahoma, 6, 1)
+        Dim font5 = New Font(bfTahoma, 6, 0)
 
         Dim kbColor As New BaseColor(Color.LightBlue)
 
@@ -689,7 +686,7 @@ hata:
                 Else
                     strBaslik = .Columns.Item(j).HeaderText & ""
                 End If
-                cell = New PdfPCell(New Phrase(strBaslik.ToString, font4))
+                cell = New PdfPCell(New Phrase(strBaslik, font4))
                 cell.HorizontalAlignment = Element.ALIGN_CENTER
                 cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 cell.MinimumHeight = Height
@@ -711,7 +708,7 @@ hata:
         ' pdfyazar.PageNumber is the current output page and xSayfaSayısı the source page count,
         ' e.g. "Sayfa 2 / 5".
         Dim PageXN As String = "Sayfa " & pdfyazar.PageNumber & " / " & xSayfaSayısı
-        Dim ptDpiX = bfTimes.GetWidthPoint(PageXN, yaziBoyutu)
+        Dim ptDpiX = bfTahoma.GetWidthPoint(PageXN, yaziBoyutu)
 
         ' Creating a new BaseFont Object to be used on Pdf File ,
         ' otherwise there would be problems in different 

@@ -9,7 +9,7 @@ Partial Public Class Frm11PuantajHesapla
             ' Every value is sent as text of up to 255 characters and binds to the ? markers in
             ' order. Nothing or DBNull becomes an empty string, and dates take their
             ' current-culture text form.
-            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, CStr(değer & "")))
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, değer & ""))
         Next
         Return cmd
     End Function
@@ -320,7 +320,7 @@ L2:
         rs.Close()
         rs = Nothing
     End Sub
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+    Private Sub BtnPuantajKaydet_Click(sender As Object, e As EventArgs) Handles BtnPuantajKaydet.Click
         ' Any error jumps to hata, which skips the remaining rows, undoes the deletes and inserts
         ' of this save and closes what is open.
         On Error GoTo hata
