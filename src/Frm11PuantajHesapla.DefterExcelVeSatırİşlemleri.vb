@@ -2,8 +2,6 @@ Imports System.IO
 Imports System.Data.OleDb
 Imports System
 Imports Microsoft.Office.Interop
-Imports Microsoft.Office.Core
-Imports word = Microsoft.Office.Interop.Word
 
 
 Partial Public Class Frm11PuantajHesapla
