@@ -37,7 +37,7 @@ Partial Class Frm551Bordro
         Me.BtnNakit = New System.Windows.Forms.Button()
         Me.BtnNakitBilgiler = New System.Windows.Forms.Button()
         Me.BtnKapat = New System.Windows.Forms.Button()
-        Me.ımageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.GroupBox7 = New System.Windows.Forms.GroupBox()
         Me.ComboStatü = New System.Windows.Forms.ComboBox()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -339,11 +339,11 @@ Partial Class Frm551Bordro
         Me.BtnKapat.Text = "KAPAT"
         Me.BtnKapat.UseVisualStyleBackColor = True
         '
-        'ımageList1
+        'ImageList1
         '
-        Me.ımageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
-        Me.ımageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ımageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'GroupBox7
         '

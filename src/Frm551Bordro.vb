@@ -27,7 +27,7 @@ Partial Public Class Frm551Bordro
     Friend WithEvents GroupBox6 As GroupBox
     Friend WithEvents BtnYazdırBordro As Button
     Friend WithEvents BtnKapat As Button
-    Friend WithEvents ımageList1 As ImageList
+    Friend WithEvents ImageList1 As ImageList
     Friend WithEvents GroupBox7 As GroupBox
     Friend WithEvents ComboStatü As ComboBox
     Friend WithEvents Label2 As Label
