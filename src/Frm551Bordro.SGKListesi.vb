@@ -62,7 +62,7 @@ Partial Public Class Frm551Bordro
         Dim pontoFont As iTextSharp.text.Font = New iTextSharp.text.Font(BF, 5, iTextSharp.text.Font.BOLD)
 
 
-        Dim sgkno As String = ""
+        Dim HücreYazısı As String = ""
         Dim sAmaç As String = "SGK ÖDEME - BİLDİRGE TUTARLARI"
 
         ' The title spans both columns. Each later label and value pair then fills exactly one
@@ -239,26 +239,26 @@ Partial Public Class Frm551Bordro
         ' Each pass must add exactly five cells, to match the five columns. Row 4 adds 1 + 1 + a
         ' colspan of 2 + 1. If the count changes, later cells shift into the wrong columns.
         For ı As Integer = 1 To 4
-            sgkno = ""
+            HücreYazısı = ""
 
             If ı = 1 Then
-                sgkno = ı
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = ı
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_CENTER
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = 20
                 SecondTable.AddCell(Cell)
-                sgkno = "Kısa Vadeli Sigorta Kolları Primi"
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = "Kısa Vadeli Sigorta Kolları Primi"
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_LEFT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloBürütÜcret)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(SoloBürütÜcret)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
@@ -266,16 +266,16 @@ Partial Public Class Frm551Bordro
                 SecondTable.AddCell(Cell)
 
                 ' The rate is a fixed text, not a value read from either grid.
-                sgkno = FormatNumber("2")
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber("2")
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloHakSGK2)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(SoloHakSGK2)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
@@ -283,61 +283,61 @@ Partial Public Class Frm551Bordro
                 SecondTable.AddCell(Cell)
 
             ElseIf ı = 2 Then
-                sgkno = ı
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = ı
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_CENTER
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
-                sgkno = "Malullük Yaşlılık ve Ölüm Sigortası Primi"
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = "Malullük Yaşlılık ve Ölüm Sigortası Primi"
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_LEFT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloBürütÜcret)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(SoloBürütÜcret)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber("20")
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber("20")
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
-                sgkno = FormatNumber(SoloKesSGK11 + SoloKesSGK9)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(SoloKesSGK11 + SoloKesSGK9)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
             ElseIf ı = 3 Then
-                sgkno = ı
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = ı
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_CENTER
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
-                sgkno = "Genel Sağlık Sigortası Primi"
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = "Genel Sağlık Sigortası Primi"
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_LEFT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloBürütÜcret)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(SoloBürütÜcret)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
@@ -345,37 +345,37 @@ Partial Public Class Frm551Bordro
                 SecondTable.AddCell(Cell)
 
                 ' The rate is a number, so FormatNumber prints 12.5 in the current culture's form.
-                sgkno = FormatNumber(12.5)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(12.5)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
 
-                sgkno = FormatNumber(SoloHakSGK75 + SoloKesSGK5)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = FormatNumber(SoloHakSGK75 + SoloKesSGK5)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.2F
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
             ElseIf ı = 4 Then
-                sgkno = ""
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                HücreYazısı = ""
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_CENTER
                 Cell.BorderWidth = 0
                 Cell.MinimumHeight = 35
                 SecondTable.AddCell(Cell)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, tinyFont1))
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, tinyFont1))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_LEFT
                 Cell.BorderWidth = 0
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
-                sgkno = "TOPLAM PİRİM:"
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+                HücreYazısı = "TOPLAM PİRİM:"
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.0F
@@ -383,8 +383,8 @@ Partial Public Class Frm551Bordro
                 Cell.MinimumHeight = rowHeight
                 SecondTable.AddCell(Cell)
                 SoloToplamPirim = SoloKesSGK75 + SoloKesSGK5 + SoloKesSGK11 + SoloKesSGK9 + SoloKesSGK2
-                sgkno = FormatNumber(SoloToplamPirim)
-                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+                HücreYazısı = FormatNumber(SoloToplamPirim)
+                Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
                 Cell.VerticalAlignment = Element.ALIGN_MIDDLE
                 Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
                 Cell.BorderWidth = 0.0F
@@ -410,73 +410,73 @@ Partial Public Class Frm551Bordro
 
         Table2.SetWidths(GridArray2)
 
-        sgkno = "KİŞİ SAYISI:"
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = "KİŞİ SAYISI:"
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.MinimumHeight = 10
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
         ' This matches the number of rows in GridÖgretmenler.
-        sgkno = CStr(KisiSayisi)
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = CStr(KisiSayisi)
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
-        sgkno = "NET PİRİM TUTARI:"
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = "NET PİRİM TUTARI:"
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
-        sgkno = FormatNumber(SoloToplamPirim)
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = FormatNumber(SoloToplamPirim)
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
-        sgkno = "GÜN SAYISI:"
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = "GÜN SAYISI:"
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.MinimumHeight = 10
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
         ' CStr prints the summed day count without grouping. For example, 30 + 25 gives "55".
-        sgkno = CStr(SoloPirimGün)
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = CStr(SoloPirimGün)
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
         'gelir vergisi
-        sgkno = "GELİR VERGİSİ: "
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = "GELİR VERGİSİ: "
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
-        sgkno = FormatNumber(SoloGelir)
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = FormatNumber(SoloGelir)
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.BorderWidth = 0
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Table2.AddCell(Cell)
 
         ' The blank pairs keep the tax and net figures in columns 3 and 4. The 16 cells form four
         ' full rows.
-        sgkno = ""
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = ""
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.MinimumHeight = 10
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
-        sgkno = ""
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = ""
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
         'DAMGA VERGİSİ
-        sgkno = "DAMGA VERGİSİ: "
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = "DAMGA VERGİSİ: "
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
-        sgkno = FormatNumber(SoloDAMGA)
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = FormatNumber(SoloDAMGA)
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.BorderWidth = 0
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Table2.AddCell(Cell)
@@ -484,25 +484,25 @@ Partial Public Class Frm551Bordro
         'net ödenecek tutar
         Dim SoloNetÖdenecek As Double = SoloToplamPirim + SoloDAMGA + SoloGelir
 
-        sgkno = ""
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = ""
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.MinimumHeight = 10
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
-        sgkno = ""
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = ""
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
-        sgkno = "NET ÖDENECEK TUTAR: "
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = "NET ÖDENECEK TUTAR: "
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)
 
-        sgkno = FormatNumber(SoloNetÖdenecek)
-        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(sgkno, MFontX))
+        HücreYazısı = FormatNumber(SoloNetÖdenecek)
+        Cell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(HücreYazısı, MFontX))
         Cell.HorizontalAlignment = PdfPCell.ALIGN_RIGHT
         Cell.BorderWidth = 0.0F
         Table2.AddCell(Cell)

@@ -460,155 +460,155 @@ Partial Public Class Frm551Bordro
                         NakitVeriAl()
                     End If
                     If satır > 1 Then
-                        Dim Harfff_ As String = ""
+                        Dim Ayrıntı As String = ""
 
                         ' Rows 2–4 set a debit (NktBORC) and rows 7–13, 15 and 17 set a credit
                         ' (NktALACAK); the other rows pass an empty label. NakitKodAl runs once
                         ' per cell with the row's label. The column switch below reads NktHesapNo,
                         ' NktK1–NktK5, NktF1–NktF4, NktFN and NktE1–NktE4 right after that call.
                         If satır = 2 Then
-                            Harfff_ = "Ders Ücreti Karşılığında Görevlendirilenler"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Ders Ücreti Karşılığında Görevlendirilenler"
+                            NakitKodAl(Ayrıntı)
                             NktBORC = DersÜcretiToplam
                         End If
                         If satır = 3 Then
-                            Harfff_ = "Sosyal Güvenlik Pirimi Ödemeleri - Geçici Personel"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Sosyal Güvenlik Pirimi Ödemeleri - Geçici Personel"
+                            NakitKodAl(Ayrıntı)
                             NktBORC = SosyalGüvenlikToplam
                         End If
                         If satır = 4 Then
-                            Harfff_ = "Sağlık Pirimi Ödemeleri - Geçici Personel"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Sağlık Pirimi Ödemeleri - Geçici Personel"
+                            NakitKodAl(Ayrıntı)
                             NktBORC = SağlıkSigortaToplam
                         End If
                         If satır = 5 Then
-                            Harfff_ = ""
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = ""
+                            NakitKodAl(Ayrıntı)
                         End If
                         If satır = 6 Then
-                            Harfff_ = ""
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = ""
+                            NakitKodAl(Ayrıntı)
                         End If
                         If satır = 7 Then
-                            Harfff_ = "Gelir Vergisi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Gelir Vergisi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = GelirVergisiToplam
                         End If
                         If satır = 8 Then
-                            Harfff_ = "Damga Vergisi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Damga Vergisi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = DamgaVergisiToplam
                         End If
                         If satır = 9 Then
-                            Harfff_ = "Kısa Vadeli Sig. Kol. Primi İşveren-İşçi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Kısa Vadeli Sig. Kol. Primi İşveren-İşçi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = kısavadeliToplam
                         End If
                         If satır = 10 Then
-                            Harfff_ = "Malüllük Yaşlılık ve Emeklilik Pirimi İştirakçi-işçi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Malüllük Yaşlılık ve Emeklilik Pirimi İştirakçi-işçi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = MalüllükİşçiToplam
                         End If
                         If satır = 11 Then
-                            Harfff_ = "Malüllük Yaşlılık ve Emeklilik Pirimi İşveren-işçi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Malüllük Yaşlılık ve Emeklilik Pirimi İşveren-işçi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = MalüllükİşverenToplam
                         End If
                         If satır = 12 Then
-                            Harfff_ = "Genel Sağlık Sigorta Primi İştirakçi-işçi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Genel Sağlık Sigorta Primi İştirakçi-işçi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = GenSağlıkİşçiToplam
                         End If
                         If satır = 13 Then
-                            Harfff_ = "Genel Sağlık Sigorta Primi İşveren-işçi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Genel Sağlık Sigorta Primi İşveren-işçi"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = GenSağlıkİşverenToplam
                         End If
                         If satır = 14 Then
-                            Harfff_ = ""
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = ""
+                            NakitKodAl(Ayrıntı)
                         End If
                         If satır = 15 Then
-                            Harfff_ = "Sosyal Güvenlik Destek Pirimi"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "Sosyal Güvenlik Destek Pirimi"
+                            NakitKodAl(Ayrıntı)
                             ' A zero credit prints as an empty cell through the "0,00" rule below.
                             NktALACAK = 0
                         End If
                         If satır = 16 Then
-                            Harfff_ = ""
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = ""
+                            NakitKodAl(Ayrıntı)
                         End If
                         If satır = 17 Then
-                            Harfff_ = "PERSONEL GİDERLERİ"
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = "PERSONEL GİDERLERİ"
+                            NakitKodAl(Ayrıntı)
                             NktALACAK = PersonelGideriToplam
                         End If
                         If satır = 18 Then
-                            Harfff_ = ""
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = ""
+                            NakitKodAl(Ayrıntı)
                         End If
                         If satır = 19 Then
-                            Harfff_ = ""
-                            NakitKodAl(Harfff_)
+                            Ayrıntı = ""
+                            NakitKodAl(Ayrıntı)
                         End If
 
                         If kolon = 0 Then
-                            Harfff_ = NktHesapNo
+                            Ayrıntı = NktHesapNo
                         End If
                         If kolon = 1 Then
-                            Harfff_ = NktK1
+                            Ayrıntı = NktK1
                         End If
                         If kolon = 2 Then
-                            Harfff_ = NktK2
+                            Ayrıntı = NktK2
                         End If
                         If kolon = 3 Then
-                            Harfff_ = NktK3
+                            Ayrıntı = NktK3
                         End If
                         If kolon = 4 Then
-                            Harfff_ = NktK4
+                            Ayrıntı = NktK4
                         End If
                         If kolon = 5 Then
-                            Harfff_ = NktK5
+                            Ayrıntı = NktK5
                         End If
                         If kolon = 6 Then
-                            Harfff_ = NktF1
+                            Ayrıntı = NktF1
                         End If
                         If kolon = 7 Then
-                            Harfff_ = NktF2
+                            Ayrıntı = NktF2
                         End If
                         If kolon = 8 Then
-                            Harfff_ = NktF3
+                            Ayrıntı = NktF3
                         End If
                         If kolon = 9 Then
-                            Harfff_ = NktF4
+                            Ayrıntı = NktF4
                         End If
                         If kolon = 10 Then
-                            Harfff_ = NktFN
+                            Ayrıntı = NktFN
                         End If
                         If kolon = 11 Then
-                            Harfff_ = NktE1
+                            Ayrıntı = NktE1
                         End If
                         If kolon = 12 Then
-                            Harfff_ = NktE2
+                            Ayrıntı = NktE2
                         End If
                         If kolon = 13 Then
-                            Harfff_ = NktE3
+                            Ayrıntı = NktE3
                         End If
                         If kolon = 14 Then
-                            Harfff_ = NktE4
+                            Ayrıntı = NktE4
                         End If
                         If kolon = 15 Then
-                            Harfff_ = FormatNumber(NktBORC)
+                            Ayrıntı = FormatNumber(NktBORC)
                         End If
                         If kolon = 16 Then
-                            Harfff_ = FormatNumber(NktALACAK)
+                            Ayrıntı = FormatNumber(NktALACAK)
                         End If
                         If kolon = 17 Then
                             ' Column 17 keeps the row label, so the same string passed to
                             ' NakitKodAl is printed as the account name.
-                            Harfff_ = Harfff_
+                            Ayrıntı = Ayrıntı
                         End If
-                        Gelen = Harfff_
+                        Gelen = Ayrıntı
                         ' Zero amounts print blank. The match is against FormatNumber's output
                         ' for 0 in the current culture ("0,00" in Turkish), while any non-zero
                         ' amount stays.
