@@ -62,10 +62,10 @@ Partial Public Class Frm11PuantajHesapla
             ' No whole block means nothing is written, but the leftover was already updated above.
             If sayaç <= 0 Then Exit Sub
 
-            Dim AyBasla As Integer = 1
+            Dim GünSütunu As Integer = 1
             ' Day columns are visited in the order 1, 5, 3, 2, 4, 6, 7. Esitücret "no" starts that
             ' order at column 5.
-            If Esitücret = "no" Then AyBasla = 5
+            If Esitücret = "no" Then GünSütunu = 5
             For kredi = 1 To sayaç
 Tekrar:
                 ' Skipped days jump back with GoTo and never reach Next. This counter caps the
@@ -76,111 +76,111 @@ Tekrar:
                 End If
                 StrYaz()
                 ' Row 0 "Cmt" or "Paz" takes no credit.
-                If Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Cmt" Or
-    Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Paz" Then
-                ElseIf Convert.ToString(.Rows(2).Cells(AyBasla).Value) = "RT" Or
-                    Convert.ToString(.Rows(2).Cells(AyBasla).Value) = "X" Or
-                   Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "R" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "O" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "Ü" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "İ" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "S" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "D" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "" Then
+                If Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Cmt" Or
+    Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Paz" Then
+                ElseIf Convert.ToString(.Rows(2).Cells(GünSütunu).Value) = "RT" Or
+                    Convert.ToString(.Rows(2).Cells(GünSütunu).Value) = "X" Or
+                   Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "R" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "O" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "Ü" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "İ" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "S" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "D" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "" Then
                     ' A skipped day moves to the next column in the order without using up a
                     ' credit. From column 7 it falls through to the reset below.
                     If sayaç <= 0 Then
                         Exit For
-                    ElseIf AyBasla = 1 Then
-                        AyBasla = 5
+                    ElseIf GünSütunu = 1 Then
+                        GünSütunu = 5
                         GoTo Tekrar
-                    ElseIf AyBasla = 5 Then
-                        AyBasla = 3
+                    ElseIf GünSütunu = 5 Then
+                        GünSütunu = 3
                         GoTo Tekrar
-                    ElseIf AyBasla = 3 Then
-                        AyBasla = 2
+                    ElseIf GünSütunu = 3 Then
+                        GünSütunu = 2
                         GoTo Tekrar
-                    ElseIf AyBasla = 2 Then
-                        AyBasla = 4
+                    ElseIf GünSütunu = 2 Then
+                        GünSütunu = 4
                         GoTo Tekrar
-                    ElseIf AyBasla = 4 Then
-                        AyBasla = 6
+                    ElseIf GünSütunu = 4 Then
+                        GünSütunu = 6
                         GoTo Tekrar
-                    ElseIf AyBasla = 6 Then
-                        AyBasla = 7
+                    ElseIf GünSütunu = 6 Then
+                        GünSütunu = 7
                         GoTo Tekrar
                     End If
                 Else
-                    If Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Cmt" Or
-    Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Paz" Then
-                    ElseIf Val(.Rows(Str000).Cells(AyBasla).Value) < 2 Then
+                    If Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Cmt" Or
+    Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Paz" Then
+                    ElseIf Val(.Rows(Str000).Cells(GünSütunu).Value) < 2 Then
                         ' Each credit adds 1, so one day can collect several credits.
-                        .Rows(Str000).Cells(AyBasla).Value = Val(.Rows(Str000).Cells(AyBasla).Value) + 1
+                        .Rows(Str000).Cells(GünSütunu).Value = Val(.Rows(Str000).Cells(GünSütunu).Value) + 1
                         'Aynı işlemleri yapan kod satırlarının teker teker yazılmasına tercih ettik.
-                        If AyBasla = 1 Then
-                            AyBasla = 5
-                        ElseIf AyBasla = 5 Then
-                            AyBasla = 3
-                        ElseIf AyBasla = 3 Then
-                            AyBasla = 2
-                        ElseIf AyBasla = 2 Then
-                            AyBasla = 4
-                        ElseIf AyBasla = 4 Then
-                            AyBasla = 6
-                        ElseIf AyBasla = 6 Then
-                            AyBasla = 7
+                        If GünSütunu = 1 Then
+                            GünSütunu = 5
+                        ElseIf GünSütunu = 5 Then
+                            GünSütunu = 3
+                        ElseIf GünSütunu = 3 Then
+                            GünSütunu = 2
+                        ElseIf GünSütunu = 2 Then
+                            GünSütunu = 4
+                        ElseIf GünSütunu = 4 Then
+                            GünSütunu = 6
+                        ElseIf GünSütunu = 6 Then
+                            GünSütunu = 7
                         End If
-                    ElseIf Val(.Rows(Str000).Cells(AyBasla).Value) >= 2 Then
-                        .Rows(Str000).Cells(AyBasla).Value = Val(.Rows(Str000).Cells(AyBasla).Value) + 1
+                    ElseIf Val(.Rows(Str000).Cells(GünSütunu).Value) >= 2 Then
+                        .Rows(Str000).Cells(GünSütunu).Value = Val(.Rows(Str000).Cells(GünSütunu).Value) + 1
                         'Aynı işlemleri yapan kod satırlarının teker teker yazılmasına tercih ettik.
-                        If AyBasla = 1 Then
-                            AyBasla = 5
-                        ElseIf AyBasla = 5 Then
-                            AyBasla = 3
-                        ElseIf AyBasla = 3 Then
-                            AyBasla = 2
-                        ElseIf AyBasla = 2 Then
-                            AyBasla = 4
-                        ElseIf AyBasla = 4 Then
-                            AyBasla = 6
-                        ElseIf AyBasla = 6 Then
-                            AyBasla = 7
+                        If GünSütunu = 1 Then
+                            GünSütunu = 5
+                        ElseIf GünSütunu = 5 Then
+                            GünSütunu = 3
+                        ElseIf GünSütunu = 3 Then
+                            GünSütunu = 2
+                        ElseIf GünSütunu = 2 Then
+                            GünSütunu = 4
+                        ElseIf GünSütunu = 4 Then
+                            GünSütunu = 6
+                        ElseIf GünSütunu = 6 Then
+                            GünSütunu = 7
                         End If
                     Else
-                        If AyBasla = 1 Then
-                            AyBasla = 5
+                        If GünSütunu = 1 Then
+                            GünSütunu = 5
                             GoTo Tekrar
-                        ElseIf AyBasla = 5 Then
-                            AyBasla = 3
+                        ElseIf GünSütunu = 5 Then
+                            GünSütunu = 3
                             GoTo Tekrar
-                        ElseIf AyBasla = 3 Then
-                            AyBasla = 2
+                        ElseIf GünSütunu = 3 Then
+                            GünSütunu = 2
                             GoTo Tekrar
-                        ElseIf AyBasla = 2 Then
-                            AyBasla = 4
+                        ElseIf GünSütunu = 2 Then
+                            GünSütunu = 4
                             GoTo Tekrar
-                        ElseIf AyBasla = 4 Then
-                            AyBasla = 6
+                        ElseIf GünSütunu = 4 Then
+                            GünSütunu = 6
                             GoTo Tekrar
-                        ElseIf AyBasla = 6 Then
-                            AyBasla = 7
+                        ElseIf GünSütunu = 6 Then
+                            GünSütunu = 7
                             GoTo Tekrar
-                        ElseIf AyBasla = 7 Then
-                            AyBasla = 1
+                        ElseIf GünSütunu = 7 Then
+                            GünSütunu = 1
                             GoTo Tekrar
                         End If
                     End If
                     ' After a credit, moving on to column 6 or 7 restarts at column 1. Credits
                     ' therefore rotate over 1, 5, 3, 2, 4, and columns 6 and 7 are tried only when
                     ' an earlier day was skipped.
-                    If AyBasla >= 6 Then
-                        AyBasla = 1
+                    If GünSütunu >= 6 Then
+                        GünSütunu = 1
                     End If
                 End If
                 ' Restarts the order at column 1 for paths that leave the pointer at 6 or 7. It
                 ' retries at once, without spending a credit.
-                If AyBasla >= 6 Then
-                    AyBasla = 1
+                If GünSütunu >= 6 Then
+                    GünSütunu = 1
                     GoTo Tekrar
                 End If
             Next
@@ -203,8 +203,8 @@ Tekrar:
             ÜcretliArtıkDYK = (DDHPtoplamıDYK + ÜcretliArtıkDYK) Mod ücDestek
             If sayaç <= 0 Then Exit Sub
 
-            Dim AyBasla As Integer = 1
-            If Esitücret = "no" Then AyBasla = 5
+            Dim GünSütunu As Integer = 1
+            If Esitücret = "no" Then GünSütunu = 5
             For kredi = 1 To sayaç
 Tekrar:
                 sutun_sıra = sutun_sıra + 1
@@ -212,103 +212,103 @@ Tekrar:
                     Exit For
                 End If
                 StrYaz()
-                If Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Cmt" Or
-    Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Paz" Then
-                ElseIf Convert.ToString(.Rows(2).Cells(AyBasla).Value) = "RT" Or
-                    Convert.ToString(.Rows(2).Cells(AyBasla).Value) = "X" Or
-                Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "R" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "O" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "Ü" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "İ" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "S" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "D" Or
-    Convert.ToString(.Rows(str500).Cells(AyBasla).Value) = "" Then
+                If Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Cmt" Or
+    Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Paz" Then
+                ElseIf Convert.ToString(.Rows(2).Cells(GünSütunu).Value) = "RT" Or
+                    Convert.ToString(.Rows(2).Cells(GünSütunu).Value) = "X" Or
+                Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "R" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "O" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "Ü" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "İ" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "S" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "D" Or
+    Convert.ToString(.Rows(str500).Cells(GünSütunu).Value) = "" Then
                     If sayaç <= 0 Then
                         Exit For
-                    ElseIf AyBasla = 1 Then
-                        AyBasla = 5
+                    ElseIf GünSütunu = 1 Then
+                        GünSütunu = 5
                         GoTo Tekrar
-                    ElseIf AyBasla = 5 Then
-                        AyBasla = 3
+                    ElseIf GünSütunu = 5 Then
+                        GünSütunu = 3
                         GoTo Tekrar
-                    ElseIf AyBasla = 3 Then
-                        AyBasla = 2
+                    ElseIf GünSütunu = 3 Then
+                        GünSütunu = 2
                         GoTo Tekrar
-                    ElseIf AyBasla = 2 Then
-                        AyBasla = 4
+                    ElseIf GünSütunu = 2 Then
+                        GünSütunu = 4
                         GoTo Tekrar
-                    ElseIf AyBasla = 4 Then
-                        AyBasla = 6
+                    ElseIf GünSütunu = 4 Then
+                        GünSütunu = 6
                         GoTo Tekrar
-                    ElseIf AyBasla = 6 Then
-                        AyBasla = 7
+                    ElseIf GünSütunu = 6 Then
+                        GünSütunu = 7
                         GoTo Tekrar
                     End If
                 Else
-                    If Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Cmt" Or
-    Convert.ToString(.Rows(0).Cells(AyBasla).Value) = "Paz" Then
-                    ElseIf Val(.Rows(Str000).Cells(AyBasla).Value) < 2 Then
-                        .Rows(Str000).Cells(AyBasla).Value = Val(.Rows(Str000).Cells(AyBasla).Value) + 1
+                    If Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Cmt" Or
+    Convert.ToString(.Rows(0).Cells(GünSütunu).Value) = "Paz" Then
+                    ElseIf Val(.Rows(Str000).Cells(GünSütunu).Value) < 2 Then
+                        .Rows(Str000).Cells(GünSütunu).Value = Val(.Rows(Str000).Cells(GünSütunu).Value) + 1
                         'Aynı işlemleri yapan kod satırlarının teker teker yazılmasına tercih ettik.
-                        If AyBasla = 1 Then
-                            AyBasla = 5
-                        ElseIf AyBasla = 5 Then
-                            AyBasla = 3
-                        ElseIf AyBasla = 3 Then
-                            AyBasla = 2
-                        ElseIf AyBasla = 2 Then
-                            AyBasla = 4
-                        ElseIf AyBasla = 4 Then
-                            AyBasla = 6
-                        ElseIf AyBasla = 6 Then
-                            AyBasla = 7
+                        If GünSütunu = 1 Then
+                            GünSütunu = 5
+                        ElseIf GünSütunu = 5 Then
+                            GünSütunu = 3
+                        ElseIf GünSütunu = 3 Then
+                            GünSütunu = 2
+                        ElseIf GünSütunu = 2 Then
+                            GünSütunu = 4
+                        ElseIf GünSütunu = 4 Then
+                            GünSütunu = 6
+                        ElseIf GünSütunu = 6 Then
+                            GünSütunu = 7
                         End If
-                    ElseIf Val(.Rows(Str000).Cells(AyBasla).Value) >= 2 Then
-                        .Rows(Str000).Cells(AyBasla).Value = Val(.Rows(Str000).Cells(AyBasla).Value) + 1
+                    ElseIf Val(.Rows(Str000).Cells(GünSütunu).Value) >= 2 Then
+                        .Rows(Str000).Cells(GünSütunu).Value = Val(.Rows(Str000).Cells(GünSütunu).Value) + 1
                         'Aynı işlemleri yapan kod satırlarının teker teker yazılmasına tercih ettik.
-                        If AyBasla = 1 Then
-                            AyBasla = 5
-                        ElseIf AyBasla = 5 Then
-                            AyBasla = 3
-                        ElseIf AyBasla = 3 Then
-                            AyBasla = 2
-                        ElseIf AyBasla = 2 Then
-                            AyBasla = 4
-                        ElseIf AyBasla = 4 Then
-                            AyBasla = 6
-                        ElseIf AyBasla = 6 Then
-                            AyBasla = 7
+                        If GünSütunu = 1 Then
+                            GünSütunu = 5
+                        ElseIf GünSütunu = 5 Then
+                            GünSütunu = 3
+                        ElseIf GünSütunu = 3 Then
+                            GünSütunu = 2
+                        ElseIf GünSütunu = 2 Then
+                            GünSütunu = 4
+                        ElseIf GünSütunu = 4 Then
+                            GünSütunu = 6
+                        ElseIf GünSütunu = 6 Then
+                            GünSütunu = 7
                         End If
                     Else
-                        If AyBasla = 1 Then
-                            AyBasla = 5
+                        If GünSütunu = 1 Then
+                            GünSütunu = 5
                             GoTo Tekrar
-                        ElseIf AyBasla = 5 Then
-                            AyBasla = 3
+                        ElseIf GünSütunu = 5 Then
+                            GünSütunu = 3
                             GoTo Tekrar
-                        ElseIf AyBasla = 3 Then
-                            AyBasla = 2
+                        ElseIf GünSütunu = 3 Then
+                            GünSütunu = 2
                             GoTo Tekrar
-                        ElseIf AyBasla = 2 Then
-                            AyBasla = 4
+                        ElseIf GünSütunu = 2 Then
+                            GünSütunu = 4
                             GoTo Tekrar
-                        ElseIf AyBasla = 4 Then
-                            AyBasla = 6
+                        ElseIf GünSütunu = 4 Then
+                            GünSütunu = 6
                             GoTo Tekrar
-                        ElseIf AyBasla = 6 Then
-                            AyBasla = 7
+                        ElseIf GünSütunu = 6 Then
+                            GünSütunu = 7
                             GoTo Tekrar
-                        ElseIf AyBasla = 7 Then
-                            AyBasla = 1
+                        ElseIf GünSütunu = 7 Then
+                            GünSütunu = 1
                             GoTo Tekrar
                         End If
                     End If
-                    If AyBasla >= 6 Then
-                        AyBasla = 1
+                    If GünSütunu >= 6 Then
+                        GünSütunu = 1
                     End If
                 End If
-                If AyBasla >= 6 Then
-                    AyBasla = 1
+                If GünSütunu >= 6 Then
+                    GünSütunu = 1
                     GoTo Tekrar
                 End If
             Next
