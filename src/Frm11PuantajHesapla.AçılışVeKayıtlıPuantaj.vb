@@ -381,7 +381,7 @@ hata:
 
 
             rs.Open(Sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.EOF And rs.EOF Then
+            If rs.EOF Then
             Else
                 rs.MoveFirst()
                 While Not rs.EOF

@@ -155,7 +155,7 @@ Partial Public Class Frm11PuantajHesapla
         rs0.Open(str, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' With no matching row, slots 1 to 7 stay Nothing. With several rows, the values of the
         ' last row read are kept.
-        If rs0.EOF And rs0.EOF Then
+        If rs0.EOF Then
         Else
             rs0.MoveFirst()
             Do Until rs0.EOF = True

@@ -18,7 +18,7 @@ Partial Public Class Frm11PuantajHesapla
         rs = New ADODB.Recordset
         Dim rSTR As String = "Select * from ProgramBilgileri where tcno=? and kod='500'"
         rs.Open(KomutHazırla(conn, rSTR, pTCNO), , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If rs.EOF And rs.EOF Then
+        If rs.EOF Then
             ' VeriYok is set only here and never cleared in this class.
             VeriYok = True
         Else
@@ -57,7 +57,7 @@ Partial Public Class Frm11PuantajHesapla
             rs1 = New ADODB.Recordset
             Dim rSTR As String = "Select * from ücrettürleri"
             rs1.Open(rSTR, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs1.EOF And rs1.EOF Then
+            If rs1.EOF Then
             Else
                 rs1.MoveFirst()
                 Do While Not rs1.EOF
@@ -175,7 +175,7 @@ TRH01:      For C = 1 To .Columns.Count - 1
         rs1 = New ADODB.Recordset
         Dim rSTR As String = "Select * from görevkayıtları where tcno=? and tarih=?"
         rs1.Open(KomutHazırla(conn, rSTR, pTCNO, TRH), , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If rs1.EOF And rs1.EOF Then
+        If rs1.EOF Then
         Else
             rs1.MoveFirst()
             Do While Not rs1.EOF

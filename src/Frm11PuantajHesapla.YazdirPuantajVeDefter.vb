@@ -338,7 +338,7 @@ atla:
 
         ' With no record, 0 is returned. Otherwise only the first record counts, and an empty day
         ' field adds 0.
-        If rs2.EOF And rs2.EOF Then
+        If rs2.EOF Then
             '**************************************************************************************** 
         Else
             rs2.MoveFirst()

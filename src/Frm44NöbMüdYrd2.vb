@@ -101,7 +101,7 @@ Public Class Frm44NöbMüdYrd2
         rs = New ADODB.Recordset
         sorgu = "Select * from Ögretmenler"
         rs.Open(sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If rs.BOF And rs.EOF Then
+        If rs.EOF Then
 
         Else
 
@@ -149,7 +149,7 @@ Public Class Frm44NöbMüdYrd2
         sorgu = "Select * from ProgramBilgileri where tcno='" & Replace(TcNo & "", "'", "''") & "'"
         rs0.Open(sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
-        If rs0.BOF And rs0.EOF Then
+        If rs0.EOF Then
 
         Else
             rs0.MoveFirst()

@@ -54,7 +54,7 @@ Public Class Frm44NöbetYeriBelirleme
             SQLcümlesi = "Select * from NöbetYerleri"
 
             rs.Open(SQLcümlesi, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.BOF And rs.EOF Then
+            If rs.EOF Then
             Else
                 rs.MoveFirst()
 
@@ -141,7 +141,7 @@ Public Class Frm44NöbetYeriBelirleme
             SQLcümlesi = "Select * from Ögretmenler"
 
             rs.Open(SQLcümlesi, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.BOF And rs.EOF Then
+            If rs.EOF Then
             Else
                 rs.MoveFirst()
 
@@ -252,7 +252,7 @@ Public Class Frm44NöbetYeriBelirleme
         Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, TcNo))
 
         rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If rs0.BOF And rs0.EOF Then
+        If rs0.EOF Then
         Else
             rs0.MoveFirst()
 
@@ -500,7 +500,7 @@ Public Class Frm44NöbetYeriBelirleme
                 Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, NbtTCNO))
 
                 rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-                If rs0.BOF And rs0.EOF Then
+                If rs0.EOF Then
                     ' With no record for this tcno, a new one is added with the default kod and
                     ' flag values shown.
                     rs0.AddNew()

@@ -19,7 +19,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         Dim Sql$
         Sql = "Select * from ProgramBilgileri where tcno='" & Replace(TcNox, "'", "''") & "'"
         rs0.Open(Sql, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If Not (rs0.EOF And rs0.EOF) Then
+        If Not rs0.EOF Then
             rs0.MoveFirst()
             Do While Not rs0.EOF
                 ' Appending "" turns a database Null into an empty string.
@@ -206,7 +206,7 @@ Dongu2:
         Sql = "Select * from NöbetYeritarih where tarih='" & Replace(xNbtTarihi, "'", "''") & "' and yerkodu='" & Replace(xNbtKodu, "'", "''") & "'"
         rs1 = New ADODB.Recordset
         rs1.Open(Sql, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If Not (rs1.EOF And rs1.EOF) Then
+        If Not rs1.EOF Then
             rs1.MoveFirst()
             ' When several rows match, the last one read wins. No match returns "".
             While Not rs1.EOF

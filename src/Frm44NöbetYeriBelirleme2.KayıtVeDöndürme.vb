@@ -62,7 +62,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         Dim sorgu As String = "Select * from NöbetYeritarih where tarih='" & Replace(xNbtTarih, "'", "''") & "' and yerkodu='" & Replace(xYerKodu, "'", "''") & "' and nöbetci='" & Replace(xNöbetci, "'", "''") & "'"
         rs1 = New Recordset
         rs1.Open(sorgu, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs1.EOF And rs1.EOF Then
+        If rs1.EOF Then
             rs1.AddNew()
             rs1.Fields("tarih").Value = xNbtTarih
             rs1.Fields("gün").Value = xNbtGünü

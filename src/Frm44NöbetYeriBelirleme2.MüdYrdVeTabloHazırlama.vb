@@ -201,7 +201,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             Dim Sorgu As String
             Sorgu = "Select * from Ögretmenler"
             rs.Open(Sorgu, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-            If rs.EOF And rs.EOF Then
+            If rs.EOF Then
 
             Else
                 rs.MoveFirst()
@@ -345,7 +345,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
         Dim sql As String = "Select * from NöbetYeritarih where tarih='" & Replace(xNbtTarihi, "'", "''") & "' and yeradı='" & Replace(xNbtYeri, "'", "''") & "'"
         rs1 = New Recordset
         rs1.Open(sql, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        If rs1.EOF And rs1.EOF Then
+        If rs1.EOF Then
 
         Else
             rs1.MoveFirst()

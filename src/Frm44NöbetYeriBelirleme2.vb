@@ -78,7 +78,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             rs = New ADODB.Recordset
             Sorgu = "Select * from NöbetYerleriMüdYrd"
             rs.Open(Sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.EOF And rs.EOF Then
+            If rs.EOF Then
             Else
                 rs.MoveFirst()
                 Do While rs.EOF = False
@@ -259,7 +259,7 @@ Partial Public Class Frm44NöbetYeriBelirleme2
             rs = New ADODB.Recordset
             Sorgu = "Select * from NöbetYerleri"
             rs.Open(Sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.EOF And rs.EOF Then
+            If rs.EOF Then
             Else
                 rs.MoveFirst()
                 RenkYeni = Renk1
@@ -362,7 +362,7 @@ YAZILMIŞ:
             rs = New ADODB.Recordset
             Sorgu = "Select * from Ögretmenler"
             rs.Open(Sorgu, conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.EOF And rs.EOF Then
+            If rs.EOF Then
             Else
                 rs.MoveFirst()
                 Do While rs.EOF = False

@@ -354,7 +354,7 @@ Partial Public Class Frm551Bordro
         ' SQL text.
         Komut.Parameters.Append(Komut.CreateParameter("tcno", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, xTCNO & ""))
         rs0.Open(Komut, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If (rs0.EOF And rs0.EOF) = True Then
+        If rs0.EOF Then
         Else
             rs0.MoveFirst()
             Do While rs0.EOF = False

@@ -36,7 +36,7 @@ Partial Public Class Frm551Bordro
 
         Dim ss As String
 
-        If rs.EOF And rs.EOF Then
+        If rs.EOF Then
         Else
             rs.MoveFirst()
             ss = ""

@@ -88,7 +88,7 @@ Partial Public Class Frm551Bordro
             rs.Open(xSQL, conn,
             ADODB.CursorTypeEnum.adOpenDynamic,
             ADODB.LockTypeEnum.adLockOptimistic)
-            If rs.EOF And rs.EOF Then
+            If rs.EOF Then
 
             Else
                 rs.MoveFirst()
