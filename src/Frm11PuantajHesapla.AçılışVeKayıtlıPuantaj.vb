@@ -578,11 +578,11 @@ hata:
         ' These fonts are created on every call, so once per output page.
         Dim bfTahoma As BaseFont = BaseFont.CreateFont("C:\windows\fonts\tahoma.ttf", BaseFont.IDENTITY_H, BaseFont.EMBEDDED)
 
-        Dim font1 = New Font(bfTahoma, 14, 1)
-        Dim font2 = New Font(bfTahoma, 13, 1)
-        Dim font3 = New Font(bfTahoma, 9, 1)
-        Dim font4 = New Font(bfTahoma, 6, 1)
-        Dim font5 = New Font(bfTahoma, 6, 0)
+        Dim font1 = New Font(bfTahoma, 14, iTextSharp.text.Font.BOLD)
+        Dim font2 = New Font(bfTahoma, 13, iTextSharp.text.Font.BOLD)
+        Dim font3 = New Font(bfTahoma, 9, iTextSharp.text.Font.BOLD)
+        Dim font4 = New Font(bfTahoma, 6, iTextSharp.text.Font.BOLD)
+        Dim font5 = New Font(bfTahoma, 6, iTextSharp.text.Font.NORMAL)
 
         Dim kbColor As New BaseColor(Color.LightBlue)
 

@@ -209,7 +209,7 @@ atla:
         Dim StrTop As String = "Yukarıdaki görevlilerce " & PuantajAyı & "-" & PuantajYılı & " ayında toplam " & YapılanGöreviToplamDerSaati & " saat ekders okutulmuştur."
         cell = New PdfPCell(New Phrase(StrTop, fontBold8))
         cell.HorizontalAlignment = Element.ALIGN_LEFT
-        cell.VerticalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = 1 'Center
         cell.Border = 0
         pdftable.AddCell(cell)
         document.Add(pdftable)
@@ -227,7 +227,7 @@ atla:
         cell = New PdfPCell(New Phrase(vbNewLine & "DÜZENLEYEN" & vbNewLine & DüzenAdSoyad & vbNewLine & DüzenÜnvan, font8k))
         cell.MinimumHeight = 10
         cell.HorizontalAlignment = Element.ALIGN_CENTER
-        cell.VerticalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = 1 'Center
         cell.Border = 0
         pdftable2.AddCell(cell)
 
@@ -236,13 +236,13 @@ atla:
         cell = New PdfPCell(New Phrase(StrOrt, font6k))
         cell.MinimumHeight = YkseltiOrt
         cell.HorizontalAlignment = Element.ALIGN_CENTER
-        cell.VerticalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = 1 'Center
         cell.Border = 0
         pdftable2.AddCell(cell)
         cell = New PdfPCell(New Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", font8k))
         cell.MinimumHeight = YkseltiOrt
         cell.HorizontalAlignment = Element.ALIGN_CENTER
-        cell.VerticalAlignment = Element.ALIGN_CENTER
+        cell.VerticalAlignment = 1 'Center
         cell.Border = 0
         pdftable2.AddCell(cell)
         document.Add(pdftable2)

@@ -165,7 +165,7 @@ sonraki:
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(vbNewLine & "DÜZENLEYEN" & vbNewLine & DüzenAdSoyad & vbNewLine & DüzenÜnvan, TabloFByazı))
         NewCell.MinimumHeight = 10
         NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
-        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = 1
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
@@ -174,14 +174,14 @@ sonraki:
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase(hücreİçAciklama, TabloFByazı))
         NewCell.MinimumHeight = hücreİçYükseklik
         NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
-        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = 1
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
         NewCell = New iTextSharp.text.pdf.PdfPCell(New iTextSharp.text.Phrase("....../....../20......" & vbNewLine & OnayAdSoyad & vbNewLine & "Okul Müdürü", TabloFByazı))
         NewCell.MinimumHeight = hücreİçYükseklik
         NewCell.HorizontalAlignment = iTextSharp.text.Element.ALIGN_CENTER
-        NewCell.VerticalAlignment = iTextSharp.text.Element.ALIGN_CENTER
+        NewCell.VerticalAlignment = 1
         NewCell.Border = 0
         imzatablo.AddCell(NewCell)
 
